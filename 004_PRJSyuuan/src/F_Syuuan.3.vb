@@ -1,0 +1,5 @@
+Partial Public Class F_Syuuan
+    Inherits PRJ_Syuuan.F_SyuuanMain
+
+
+End Class

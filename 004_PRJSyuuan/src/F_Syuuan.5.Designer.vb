@@ -1,0 +1,4 @@
+Partial Class F_Syuuan
+    Inherits PRJ_Syuuan.F_SyuuanMain
+
+End Class

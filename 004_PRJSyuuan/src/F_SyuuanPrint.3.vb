@@ -1,0 +1,67 @@
+Option Strict Off
+Option Explicit On
+
+Imports CL_JD_MSUBJECT = ComClass.CL_JD_MSUBJECT
+Imports ComTeacher
+Imports ComClass
+Partial Public Class F_SyuuanPrint
+    Inherits ComControl.ComHimaSubForm
+
+    Public Property C_CL As CL
+    Public Property C_TC_PERIOD As LIST_TC_PERIOD
+    Public Property C_TC_PERIOD_WEEK As LIST_TC_PERIOD_WEEK
+    Public Property C_TC_PLANS As LIST_TC_PLANS
+    Public Property C_TC_YOTEI As LIST_TC_YOTEI
+    Public Property C_TC_PRINT_DEFAULT As LIST_TC_PRINT_DEFAULT
+    Public Property C_JD_MSUBJECT As LIST_JD_MSUBJECT
+    Public Property C_JD_SYUUAN As LIST_JD_SYUUAN
+    Public Property C_JD_SYUUAN_SAVE As LIST_JD_SYUUAN_SAVE
+    Public Property P_JidoId As String
+    Public Property _dtcmbWeek As DataTable
+    Public Property _TcGakiSei As Integer
+    Public Property Z_TeacherId As String
+
+    ''' <summary>
+    ''' Write-only, so a caller can set the start mode but cannot read it back from the dialog.
+    ''' </summary>
+    Public WriteOnly Property SyuuanMode As F_Syuuan.起動モード
+        Set(value As F_Syuuan.起動モード)
+            _SyuuanMode = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Load fires during the first ShowDialog call, so values set on this form before that call are
+    ''' in place when subInit runs.
+    ''' </summary>
+    Private Sub F_SyuuanPrint_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Try
+            ' _LoadFlg is True only while subInit runs.
+            _LoadFlg = True
+            subInit()
+        Catch ex As Exception
+            Throw ex
+        Finally
+            ' Cleared in Finally so the flag goes back to False even when subInit throws.
+            _LoadFlg = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Overloads ShowDialog to take the output file name. Calling the parameterless ShowDialog
+    ''' instead leaves _outPutFileName unset.
+    ''' </summary>
+    Public Overloads Function ShowDialog(outPutFileName As String) As DialogResult
+        Try
+            ' Stored before MyBase.ShowDialog because Load, and with it subInit, runs inside that
+            ' call.
+            _outPutFileName = outPutFileName
+            txtTannin.Focus()
+
+        Catch ex As Exception
+            Throw ex
+        End Try
+        Return MyBase.ShowDialog()
+    End Function
+
+End Class
