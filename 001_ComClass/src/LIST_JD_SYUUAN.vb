@@ -1,0 +1,47 @@
+''' <summary>
+''' 先生 (と学級・児童) の一年分の週案 (D_SYUUAN)。
+''' </summary>
+Public Class LIST_JD_SYUUAN
+
+    Public Enum Enum週案種別
+        クラス週案 = 0
+        児童週案 = 1
+    End Enum
+
+    Public Property LIST As New List(Of JD_SYUUAN)
+
+    ''' <summary>
+    ''' クラス週案は JidoId が空の行、児童週案は G_JidoId の行を読む。
+    ''' </summary>
+    Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String, ByVal prmType As Enum週案種別, ByVal prmClassId As String)
+        Dim jido As String = If(prmType = Enum週案種別.児童週案, ComShare.GL.G_JidoId, String.Empty)
+        Dim cur As JD_SYUUAN = Nothing
+        Using dt As DataTable = prmDB.Fill("SELECT * FROM D_SYUUAN WHERE TeacherId = ? AND Nendo = ? AND ClassId = ? AND JidoId = ?" &
+                                           " ORDER BY YmdDate, Time, YojitsuKbn, ModuleNo",
+                                           prmTeacherId, ComShare.GL.G_Nendo, prmClassId, jido)
+            For Each dr As DataRow In dt.Rows
+                If cur Is Nothing OrElse cur.datDate <> CStr(dr("YmdDate")) OrElse cur.intTime <> CInt(dr("Time")) OrElse cur.YojitsuKbn <> CInt(dr("YojitsuKbn")) Then
+                    cur = New JD_SYUUAN With {.TeacherId = prmTeacherId, .Nendo = CInt(dr("Nendo")), .ClassId = prmClassId, .JidoId = jido,
+                                              .datDate = CStr(dr("YmdDate")), .intTime = CInt(dr("Time")), .YojitsuKbn = CInt(dr("YojitsuKbn"))}
+                    LIST.Add(cur)
+                End If
+                cur.Modules.Add(New JD_MODULE With {.SubjectCd = CInt(dr("SubjectCd")), .SubjectSeqNo = CInt(dr("SubjectSeqNo")), .Minutes = CDec(dr("Minutes"))})
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' prmFrom から prmTo (yyyyMMdd、両端を含む) までの、科目 prmSeqNo の予定 (0) か実施 (1) の分数の合計。
+    ''' </summary>
+    Public Function GetJisuu(ByVal prmCL As CL, ByVal prmYJ As Integer, ByVal prmSeqNo As Integer, ByVal prmFrom As String, ByVal prmTo As String) As Decimal
+        Dim total As Decimal = 0D
+        For Each syu As JD_SYUUAN In LIST
+            If syu.YojitsuKbn <> prmYJ OrElse syu.datDate < prmFrom OrElse syu.datDate > prmTo Then Continue For
+            For Each mdl As JD_MODULE In syu.Modules
+                If mdl.SubjectSeqNo = prmSeqNo Then total += mdl.Minutes
+            Next
+        Next
+        Return total
+    End Function
+
+End Class
