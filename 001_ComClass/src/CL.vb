@@ -7,6 +7,7 @@ Public Class CL
     Public Property L_JD_SYUUAN As LIST_JD_SYUUAN
     Public Property L_JD_JISUU As LIST_JD_JISUU
     Public Property L_JD_SYUUAN_SAVE As LIST_JD_SYUUAN_SAVE
+    Public Property L_JD_SYUUAN_JUNKYO As LIST_JD_SYUUAN_JUNKYO
 
     ''' <summary>
     ''' 先生 prmTeacherId、学級 prmClassId の今年度 (G_Nendo) のデータを読む。G_JidoId があれば児童週案。
@@ -18,6 +19,7 @@ Public Class CL
         L_JD_JISUU = New LIST_JD_JISUU(db, prmTeacherId)
         L_JD_SYUUAN = New LIST_JD_SYUUAN(db, prmTeacherId, kind, prmClassId)
         L_JD_SYUUAN_SAVE = New LIST_JD_SYUUAN_SAVE(db, prmTeacherId, kind, prmClassId)
+        L_JD_SYUUAN_JUNKYO = New LIST_JD_SYUUAN_JUNKYO(db, prmTeacherId)
     End Sub
 
 End Class

@@ -588,12 +588,14 @@ Public Class ComPrintSettei
                 , .ShowIcon = False _
             }
 
-        Dim toolstrip As ToolStrip = DirectCast(ppd.Controls(1), ToolStrip)
-        toolstrip.Items(3).Visible = False
-        toolstrip.Items(4).Visible = False
-        toolstrip.Items(5).Visible = False
-        toolstrip.Items(6).Visible = False
-        toolstrip.Items(7).Visible = False
+        Dim toolstrip As ToolStrip = TryCast(ppd.Controls(1), ToolStrip)
+        If toolstrip IsNot Nothing Then   ' Mono のプレビュー画面は ToolStrip を持たない
+            toolstrip.Items(3).Visible = False
+            toolstrip.Items(4).Visible = False
+            toolstrip.Items(5).Visible = False
+            toolstrip.Items(6).Visible = False
+            toolstrip.Items(7).Visible = False
+        End If
 
         _FpSpread.SetPrintPreview(ppd)
 

@@ -65,7 +65,8 @@ Namespace Global.ComLib.DB
 
         ''' <summary>SELECT の結果を返す。SQL 中の ? に prmValues を順に渡す。</summary>
         Public Function Fill(ByVal prmSQL As String, ByVal ParamArray prmValues() As Object) As DataTable
-            Dim dt As New DataTable
+            ' 主キーを制約にしない (Mono.Data.Sqlite は整数で始まる複合主キーの列を一意と報告する)
+            Dim dt As DataTable = New DataSet With {.EnforceConstraints = False}.Tables.Add()
             Using cmd As SqliteCommand = Me.CreateCommand(prmSQL, prmValues)
                 Using rd As SqliteDataReader = cmd.ExecuteReader()
                     dt.Load(rd)

@@ -15,6 +15,14 @@ Namespace Global.ComShare.GL
         Public G_TeacherKbn As String = String.Empty
         Public G_ClassId As String = String.Empty
         Public G_JidoId As String = String.Empty
+        ''' <summary>クラス区分</summary>
+        Public G_ClassKbn As String = String.Empty
+        ''' <summary>選択中の教科コード</summary>
+        Public G_SubjectCd As Integer = 0
+        ''' <summary>サポート動画・手順書・お問い合わせのページ</summary>
+        Public G_MovieUrl As String = String.Empty
+        Public G_GuideUrl As String = String.Empty
+        Public G_ToiawaseUrl As String = String.Empty
     End Module
 
     ''' <summary>
@@ -25,6 +33,8 @@ Namespace Global.ComShare.GL
         Public Shared Property P_ORIGINALDB As String = String.Empty
         ''' <summary>固定マスタのデータファイル</summary>
         Public Shared Property P_FixPass As String = String.Empty
+        ''' <summary>よくある質問のページ (HTML)</summary>
+        Public Shared Property P_FAQ As String = String.Empty
     End Class
 
 End Namespace

@@ -14,6 +14,24 @@ Namespace Global.ComShare.CS
             勤務校設定 = 4
         End Enum
 
+        ''' <summary>先生区分 (M_TEACHER.TeacherKbn)</summary>
+        Public Enum 先生区分
+            学級担任 = 1
+            T_FIV_KBN_学担 = 1
+            全校 = 9
+            T_FIV_KBN_全校 = 9
+        End Enum
+
     End Class
+
+    Public Module InputCharTypeExtend
+
+        ''' <summary>区分の値を、データベースに持つ文字列にする。</summary>
+        <Runtime.CompilerServices.Extension()>
+        Public Function ToID(ByVal prmValue As [Enum]) As String
+            Return Convert.ToInt32(prmValue).ToString()
+        End Function
+
+    End Module
 
 End Namespace

@@ -15,6 +15,9 @@ Namespace Global.ComTeacher
     ''' </summary>
     Public Class TC
         Public Property D_TC_INFO As TC_INFO
+        Public Property L_TC_CLASS As LIST_TC_CLASS
+        Public Property L_TC_PERIOD As LIST_TC_PERIOD
+        Public Property L_TC_PRINT_DEFAULT As LIST_TC_PRINT_DEFAULT
 
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmSY As ComSys.SY, ByVal prmTeacherId As String)
             D_TC_INFO = New TC_INFO With {.TeacherId = prmTeacherId}
@@ -24,6 +27,9 @@ Namespace Global.ComTeacher
                     D_TC_INFO.TeacherKbn = CStr(dt.Rows(0)("TeacherKbn"))
                 End If
             End Using
+            L_TC_CLASS = New LIST_TC_CLASS(prmDB, prmTeacherId)
+            L_TC_PERIOD = New LIST_TC_PERIOD(prmDB, prmTeacherId)
+            L_TC_PRINT_DEFAULT = New LIST_TC_PRINT_DEFAULT(prmDB, prmTeacherId)
         End Sub
     End Class
 

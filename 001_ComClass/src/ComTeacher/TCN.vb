@@ -9,7 +9,7 @@ Namespace Global.ComTeacher
 
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             L_TC_PERIOD = New LIST_TC_PERIOD(prmDB, prmTeacherId)
-            L_TC_PERIOD_WEEK = New LIST_TC_PERIOD_WEEK(prmDB, prmTeacherId)
+            L_TC_PERIOD_WEEK = New LIST_TC_PERIOD_WEEK(prmDB, prmTeacherId, L_TC_PERIOD.LIST(0))
         End Sub
     End Class
 

@@ -32,6 +32,22 @@ Namespace Global.ComTeacher
                         .JidoSyuuan = CInt(dr("JidoSyuuan")), .KanryoFlg = CInt(dr("KanryoFlg"))})
                 Next
             End Using
+            ' 学期がまだ設定されていなければ、年度の標準の三学期 (保存はしない)
+            If LIST.Count = 0 Then
+                Dim y As String = ComShare.GL.G_Nendo.ToString(), y1 As String = (ComShare.GL.G_Nendo + 1).ToString()
+                LIST.Add(New TC_PERIOD With {.TeacherId = prmTeacherId, .Nendo = ComShare.GL.G_Nendo, .Gakisei = 1,
+                                             .Period1F = y & "0406", .Period1T = y & "0720", .Period2F = y & "0901",
+                                             .Period2T = y & "1224", .Period3F = y1 & "0108", .Period3T = y1 & "0324"})
+            End If
+        End Sub
+
+        ''' <summary>学期を G_DB (接続済み) に書く (有れば更新、無ければ追加)。</summary>
+        Public Sub updateM_PERIOD(ByVal prmData As TC_PERIOD)
+            With prmData
+                ComDB.DBGlobal.G_DB.Execute("INSERT OR REPLACE INTO M_PERIOD (TeacherId, Nendo, Gakisei, Period1F, Period1T, Period2F, Period2T, Period3F, Period3T, JidoSyuuan, KanryoFlg)" &
+                                            " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", False,
+                                            .TeacherId, .Nendo, .Gakisei, .Period1F, .Period1T, .Period2F, .Period2T, .Period3F, .Period3T, .JidoSyuuan, .KanryoFlg)
+            End With
         End Sub
     End Class
 
@@ -43,17 +59,65 @@ Namespace Global.ComTeacher
         Public Property Gaki As Integer = -1
         Public Property WeekF As String = String.Empty
         Public Property WeekT As String = String.Empty
+
+        ''' <summary>その週の月曜日 (yyyyMMdd)</summary>
+        Public ReadOnly Property Monday As String
+            Get
+                Dim d As Date = ComShare.clsUtil.StringToDate(WeekF, "yyyyMMdd")
+                Return d.AddDays(-((CInt(d.DayOfWeek) + 6) Mod 7)).ToString("yyyyMMdd")
+            End Get
+        End Property
+
+        ''' <summary>例: 第3週 4/20～4/26</summary>
+        Public Overrides Function ToString() As String
+            Return "第" & Week.ToString() & "週 " & ComShare.clsUtil.StringToDate(WeekF, "yyyyMMdd").ToString("M/d") & "～" &
+                   ComShare.clsUtil.StringToDate(WeekT, "yyyyMMdd").ToString("M/d")
+        End Function
     End Class
 
     Public Class LIST_TC_PERIOD_WEEK
         Public Property LIST As New List(Of TC_PERIOD_WEEK)
 
-        Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
+        ''' <summary>空の一覧 (SetWeeks で作る)</summary>
+        Public Sub New()
+        End Sub
+
+        ''' <summary>週が未保存なら、prmPeriod の学期から作る。</summary>
+        Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String, ByVal prmPeriod As TC_PERIOD)
             Using dt As DataTable = prmDB.Fill("SELECT * FROM M_PERIOD_WEEK WHERE TeacherId = ? AND Nendo = ? ORDER BY Week", prmTeacherId, ComShare.GL.G_Nendo)
                 For Each dr As DataRow In dt.Rows
                     LIST.Add(New TC_PERIOD_WEEK With {.Week = CInt(dr("Week")), .Gaki = CInt(dr("Gaki")), .WeekF = CStr(dr("WeekF")), .WeekT = CStr(dr("WeekT"))})
                 Next
             End Using
+            If LIST.Count = 0 Then SetWeeks(prmPeriod)
+        End Sub
+
+        ''' <summary>
+        ''' 学期ごとに、月曜から日曜までの週を学期の初日・最終日で切って並べ、年度を通して番号を振る。
+        ''' 例: 学期が水曜 4/8 に始まれば、第1週は 4/8～4/12。
+        ''' </summary>
+        Public Sub SetWeeks(ByVal prmPeriod As TC_PERIOD)
+            LIST.Clear()
+            Dim terms As String()() = {({prmPeriod.Period1F, prmPeriod.Period1T}), ({prmPeriod.Period2F, prmPeriod.Period2T}), ({prmPeriod.Period3F, prmPeriod.Period3T})}
+            For gaki As Integer = 1 To If(prmPeriod.Gakisei = 1, 3, 2)
+                Dim f As Date = ComShare.clsUtil.StringToDate(terms(gaki - 1)(0), "yyyyMMdd")
+                Dim t As Date = ComShare.clsUtil.StringToDate(terms(gaki - 1)(1), "yyyyMMdd")
+                Do While f <= t
+                    Dim sunday As Date = f.AddDays((7 - CInt(f.DayOfWeek)) Mod 7)
+                    LIST.Add(New TC_PERIOD_WEEK With {.Week = LIST.Count + 1, .Gaki = gaki, .WeekF = f.ToString("yyyyMMdd"),
+                                                      .WeekT = If(sunday < t, sunday, t).ToString("yyyyMMdd")})
+                    f = sunday.AddDays(1)
+                Loop
+            Next
+        End Sub
+
+        ''' <summary>prmTeacherId の今年度の週を G_DB (接続済み) に書き直す。</summary>
+        Public Sub updateM_PERIOD_WEEK(ByVal prmTeacherId As String)
+            ComDB.DBGlobal.G_DB.Execute("DELETE FROM M_PERIOD_WEEK WHERE TeacherId = ? AND Nendo = ?", False, prmTeacherId, ComShare.GL.G_Nendo)
+            For Each w As TC_PERIOD_WEEK In LIST
+                ComDB.DBGlobal.G_DB.Execute("INSERT INTO M_PERIOD_WEEK (TeacherId, Nendo, Week, Gaki, WeekF, WeekT) VALUES (?, ?, ?, ?, ?, ?)", False,
+                                            prmTeacherId, ComShare.GL.G_Nendo, w.Week, w.Gaki, w.WeekF, w.WeekT)
+            Next
         End Sub
     End Class
 

@@ -1,0 +1,54 @@
+Namespace Global.ComShare.MS
+
+    ''' <summary>
+    ''' 利用者へのメッセージ。{0} には ShowMessage の prmArg が入る。問い合わせ (_Q 等) は はい/いいえ で答える。
+    ''' </summary>
+    Public Class clsMsg
+
+        Public Enum メッセージID
+            プリンター未設定
+            出力
+            P01
+            Misc0901
+            Nen0018
+            MSG020
+            DetailDel_Q
+            存在しません
+            必須入力エラー
+            既に存在しています
+            開始週以降の週を指定してください
+            学期の期間が正しくありません
+        End Enum
+
+        Private Shared ReadOnly _Text As New Dictionary(Of メッセージID, String) From {
+            {メッセージID.プリンター未設定, "プリンターが設定されていません。プリンターを設定してから、もう一度実行してください。"},
+            {メッセージID.出力, "出力しました。"},
+            {メッセージID.P01, "Excel に出力しました。"},
+            {メッセージID.Misc0901, "全校の標準時数を読み込みます。今の標準時数は置き換わります。よろしいですか。"},
+            {メッセージID.Nen0018, "年間指導計画を読み込みます。今の時間割と標準時数は置き換わります。よろしいですか。"},
+            {メッセージID.MSG020, "{0}をクリアします。よろしいですか。"},
+            {メッセージID.DetailDel_Q, "{0}を削除します。よろしいですか。"},
+            {メッセージID.存在しません, "{0}が重複しています。"},
+            {メッセージID.必須入力エラー, "{0}を入力してください。"},
+            {メッセージID.既に存在しています, "{0}は既に存在しています。"},
+            {メッセージID.開始週以降の週を指定してください, "終了週には開始週以降の週を指定してください。"},
+            {メッセージID.学期の期間が正しくありません, "学期の期間が正しくありません。各学期は初日を最終日より前にし、前の学期の後に続けてください。"}}
+
+        ''' <summary>問い合わせのメッセージ (はい/いいえ で答える)</summary>
+        Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q}
+
+        Public Shared Function ShowMessage(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, Optional ByVal prmArg As String = "") As DialogResult
+            If _Question.Contains(prmID) Then
+                Return ShowMessageEx(prmOwner, prmID, MessageBoxButtons.YesNo, MessageBoxIcon.Question, prmArg)
+            End If
+            Return ShowMessageEx(prmOwner, prmID, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, prmArg)
+        End Function
+
+        Public Shared Function ShowMessageEx(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, ByVal prmButtons As MessageBoxButtons,
+                                             ByVal prmIcon As MessageBoxIcon, Optional ByVal prmArg As String = "") As DialogResult
+            Return MessageBox.Show(prmOwner, String.Format(_Text(prmID), prmArg), "週案", prmButtons, prmIcon)
+        End Function
+
+    End Class
+
+End Namespace

@@ -1,0 +1,43 @@
+Namespace Global.ComTeacher
+
+    ''' <summary>
+    ''' 学級 (M_CLASS)。
+    ''' </summary>
+    Public Class TC_CLASS
+        Public Property ClassId As String = String.Empty
+        Public Property TeacherId As String = String.Empty
+        Public Property Nen As Integer = -1
+        Public Property Kumi As String = String.Empty
+
+        Public Overrides Function ToString() As String
+            Return Nen.ToString() & "年" & Kumi & "組"
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' 今年度の学級。全校管理アカウント ("ZENKO") は学校の全学級、先生は担任の学級。
+    ''' </summary>
+    Public Class LIST_TC_CLASS
+        Public Property LIST As New List(Of TC_CLASS)
+
+        Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
+            Using dt As DataTable = prmDB.Fill("SELECT * FROM M_CLASS WHERE Nendo = ? AND (TeacherId = ? OR ? = 'ZENKO') ORDER BY Nen, Kumi",
+                                               ComShare.GL.G_Nendo, prmTeacherId, prmTeacherId)
+                For Each dr As DataRow In dt.Rows
+                    LIST.Add(New TC_CLASS With {.ClassId = CStr(dr("ClassId")), .TeacherId = CStr(dr("TeacherId")), .Nen = CInt(dr("Nen")), .Kumi = CStr(dr("Kumi"))})
+                Next
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' 学級コンボに並べる学級。全校管理は学年 prmNen (0 以下なら全学年) の学級、それ以外は持っている学級すべて。
+        ''' </summary>
+        Public Function FindList(ByVal prmTeacherKbn As String, ByVal prmClassKbn As String, ByVal prmNen As Integer) As List(Of TC_CLASS)
+            If prmTeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.全校) AndAlso prmNen > 0 Then
+                Return LIST.FindAll(Function(c) c.Nen = prmNen)
+            End If
+            Return New List(Of TC_CLASS)(LIST)
+        End Function
+    End Class
+
+End Namespace

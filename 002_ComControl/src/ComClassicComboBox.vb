@@ -1,0 +1,19 @@
+''' <summary>
+''' 文字の一覧から選ぶコンボ。Value は選択中の文字。
+''' </summary>
+Public Class ComClassicComboBox
+    Inherits ComboBox
+
+    ''' <summary>先頭に空白の項目を置く一覧か</summary>
+    Public Property FirstBrank As Boolean = False
+
+    Public Property Value As String
+        Get
+            Return Me.Text
+        End Get
+        Set(value As String)
+            Me.Text = value
+        End Set
+    End Property
+
+End Class

@@ -1,0 +1,50 @@
+Imports GrapeCity.Win.Input.Interop
+
+''' <summary>
+''' 文字の入力欄。入力中は ActiveBackColor の背景になる (NoChangeBackColor が True なら変えない)。
+''' </summary>
+Public Class ComEdit
+    Inherits TextBox
+
+    ''' <summary>Enter で次に移る先の決め方</summary>
+    Public Enum 遷移タイプ
+        標準
+        名前指定
+    End Enum
+
+    Public Property ActiveBackColor As Color = Color.Empty
+    Public Property NoChangeBackColor As Boolean = False
+    Public Property MoveType As 遷移タイプ = 遷移タイプ.標準
+    Public Property Ellipsis As EllipsisMode
+    Public Property GridLine As Line
+    Public Property ScrollBarControl As Boolean = False
+    Public Property ShowContextMenu As Boolean = True
+    Public Property TagSave As Boolean = False
+    Public Property TextVAlign As AlignVertical
+    Public Property TextMargins As Margins
+    Public Property WrapMode As WrapMode
+
+    Public Property TextHAlign As AlignHorizontal
+        Get
+            Return If(Me.TextAlign = HorizontalAlignment.Center, AlignHorizontal.Center, If(Me.TextAlign = HorizontalAlignment.Right, AlignHorizontal.Right, AlignHorizontal.Left))
+        End Get
+        Set(value As AlignHorizontal)
+            Me.TextAlign = If(value = AlignHorizontal.Center, HorizontalAlignment.Center, If(value = AlignHorizontal.Right, HorizontalAlignment.Right, HorizontalAlignment.Left))
+        End Set
+    End Property
+
+    Private _BackColor As Color
+    Protected Overrides Sub OnEnter(e As EventArgs)
+        MyBase.OnEnter(e)
+        If Not NoChangeBackColor AndAlso Not ActiveBackColor.IsEmpty Then
+            _BackColor = Me.BackColor
+            Me.BackColor = ActiveBackColor
+        End If
+    End Sub
+
+    Protected Overrides Sub OnLeave(e As EventArgs)
+        MyBase.OnLeave(e)
+        If Not NoChangeBackColor AndAlso Not ActiveBackColor.IsEmpty Then Me.BackColor = _BackColor
+    End Sub
+
+End Class
