@@ -12,6 +12,10 @@ Module Program
         ComShare.GL.G_ClassId = "C0101"
         ComShare.GL.Path.P_ORIGINALDB = IO.Path.GetFullPath("example.db")
         ComShare.GL.Path.P_FAQ = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "help", "qa.html")
+        ' ヘルプのボタンが開くページ: この例では同梱の FAQ
+        ComShare.GL.G_MovieUrl = ComShare.GL.Path.P_FAQ
+        ComShare.GL.G_GuideUrl = ComShare.GL.Path.P_FAQ
+        ComShare.GL.G_ToiawaseUrl = ComShare.GL.Path.P_FAQ
         Dim isNew As Boolean = Not IO.File.Exists(ComShare.GL.Path.P_ORIGINALDB)
         ComLib.DB.clsDB.CreateIfMissing(ComShare.GL.Path.P_ORIGINALDB, "Schema", "Seed")
         ComDB.DBGlobal.G_DB = New ComLib.DB.clsDB
