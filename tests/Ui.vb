@@ -38,4 +38,11 @@ Public Module Ui
         Return Function() text
     End Function
 
+    ''' <summary>Answers a file dialog (Mono's Save/Open window prmForm) with the file prmPath.</summary>
+    Public Sub AnswerFileDialog(ByVal prmForm As Form, ByVal prmPath As String)
+        Dim ctls = prmForm.Controls.Cast(Of Control)()
+        ctls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = prmPath
+        ctls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+    End Sub
+
 End Module

@@ -27,4 +27,9 @@ Public Class LIST_JD_BASE
             Next
         End Using
     End Sub
+
+    ''' <summary>児童 prmJidoId (いなければ Nothing)。</summary>
+    Public Function FindData(ByVal prmJidoId As String) As JD_BASE
+        Return LIST.Find(Function(j) j.JidoId = prmJidoId)
+    End Function
 End Class

@@ -26,4 +26,10 @@ Public Class JD_JISUU
     Public Function GetTuki(ByVal prmMonth As Integer) As Decimal
         Return CDec(CallByName(Me, "Tuki" & ((prmMonth + 8) Mod 12 + 1).ToString, CallType.Get))
     End Function
+
+    ''' <summary>時数表の一行: 学期1-3、年間 (学期の合計)、4月から3月の12か月。</summary>
+    Public Function GetJisuuList() As List(Of Decimal)
+        Return New List(Of Decimal) From {Default1, Default2, Default3, Default1 + Default2 + Default3,
+                                          Tuki1, Tuki2, Tuki3, Tuki4, Tuki5, Tuki6, Tuki7, Tuki8, Tuki9, Tuki10, Tuki11, Tuki12}
+    End Function
 End Class

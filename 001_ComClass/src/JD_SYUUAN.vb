@@ -12,6 +12,8 @@ Public Class JD_SYUUAN
     Public Property intTime As Integer = -1
     ''' <summary>0:予定 1:実施</summary>
     Public Property YojitsuKbn As Integer = -1
+    ''' <summary>1:場所を取るだけの空のコマ (授業が無いものとして扱う)</summary>
+    Public Property DummyFlag As Integer = 0
     Public Property Modules As New LIST_JD_MODULE
 End Class
 

@@ -27,4 +27,32 @@ Public Class LIST_JD_MSUBJECT
         Next
     End Sub
 
+    ''' <summary>
+    ''' 学年 prmNen (-1 は全学年) の親科目を並び順に。その学年 (-1 は G_Nen) の科目が登録されていなければ、
+    ''' 固定マスタで標準時数のある教科を、基本科目 (BaseFlg = 1、科目連番は教科コード) として返す。
+    ''' </summary>
+    Public Function FindListByNen(ByVal prmNen As Integer) As List(Of JD_MSUBJECT)
+        Dim ls As List(Of JD_MSUBJECT) = LIST.FindAll(Function(s) prmNen = -1 OrElse s.Nen = prmNen)
+        If ls.Count > 0 Then Return ls
+        Dim nen As Integer = If(prmNen = -1, ComShare.GL.G_Nen, prmNen)
+        Dim sy As ComSys.SY = ComDB.DBGlobal.G_SY
+        Return sy.L_SY_SUBJECT.Where(Function(y) sy.L_SY_JISUU.Exists(Function(j) j.Nen = nen AndAlso j.SubjectCd = y.SubjectCd)).
+            Select(Function(y) New JD_MSUBJECT With {.Nen = nen, .SubjectCd = y.SubjectCd, .SubjectSeqNo = y.SubjectCd, .SubjectNm = y.SubjectNm, .BaseFlg = 1}).ToList()
+    End Function
+
+    ''' <summary>科目連番 prmSeqNo の科目 (子科目も探す)。無ければ Nothing。</summary>
+    Public Function FindData(ByVal prmSeqNo As Integer) As JD_MSUBJECT
+        Return LIST.Concat(LIST.SelectMany(Function(p) p.SubKamoku)).FirstOrDefault(Function(s) s.SubjectSeqNo = prmSeqNo)
+    End Function
+
+    ''' <summary>prmTeacherId の今年度の科目 (子科目も) を G_DB (接続済み) に書き直す。</summary>
+    Public Sub Save(ByVal prmTeacherId As String)
+        ComDB.DBGlobal.G_DB.Execute("DELETE FROM M_SUBJECT WHERE TeacherId = ? AND Nendo = ?", False, prmTeacherId, ComShare.GL.G_Nendo)
+        For Each s As JD_MSUBJECT In LIST.Concat(LIST.SelectMany(Function(p) p.SubKamoku))
+            ComDB.DBGlobal.G_DB.Execute("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, KeiHyojiFlg, ParentSeqNo, Sort)" &
+                                        " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", False, prmTeacherId, ComShare.GL.G_Nendo, s.Nen, s.SubjectSeqNo, s.SubjectCd,
+                                        s.SubjectNm, s.PrintSubNm, s.BaseFlg, s.KeiHyojiFlg, s.ParentSeqNo, s.Sort)
+        Next
+    End Sub
+
 End Class

@@ -22,13 +22,20 @@ Public Class LIST_JD_SYUUAN
             For Each dr As DataRow In dt.Rows
                 If cur Is Nothing OrElse cur.datDate <> CStr(dr("YmdDate")) OrElse cur.intTime <> CInt(dr("Time")) OrElse cur.YojitsuKbn <> CInt(dr("YojitsuKbn")) Then
                     cur = New JD_SYUUAN With {.TeacherId = prmTeacherId, .Nendo = CInt(dr("Nendo")), .ClassId = prmClassId, .JidoId = jido,
-                                              .datDate = CStr(dr("YmdDate")), .intTime = CInt(dr("Time")), .YojitsuKbn = CInt(dr("YojitsuKbn"))}
+                                              .datDate = CStr(dr("YmdDate")), .intTime = CInt(dr("Time")), .YojitsuKbn = CInt(dr("YojitsuKbn")),
+                                              .DummyFlag = CInt(dr("DummyFlag"))}
                     LIST.Add(cur)
                 End If
                 cur.Modules.Add(New JD_MODULE With {.SubjectCd = CInt(dr("SubjectCd")), .SubjectSeqNo = CInt(dr("SubjectSeqNo")), .Minutes = CDec(dr("Minutes"))})
             Next
         End Using
     End Sub
+
+    ''' <summary>予定 (0) か実施 (1) prmYJ の日付 prmDate (yyyyMMdd)・時限 prmTime のコマ。無ければ空の新しいコマ (一覧には入れない)。</summary>
+    Public Function FindData(ByVal prmYJ As Integer, ByVal prmDate As String, ByVal prmTime As Integer) As JD_SYUUAN
+        Dim s As JD_SYUUAN = LIST.Find(Function(x) x.YojitsuKbn = prmYJ AndAlso x.datDate = prmDate AndAlso x.intTime = prmTime)
+        Return If(s, New JD_SYUUAN)
+    End Function
 
     ''' <summary>
     ''' prmFrom から prmTo (yyyyMMdd、両端を含む) までの、科目 prmSeqNo の予定 (0) か実施 (1) の分数の合計。

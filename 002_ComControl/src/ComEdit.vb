@@ -5,6 +5,7 @@ Imports GrapeCity.Win.Input.Interop
 ''' </summary>
 Public Class ComEdit
     Inherits TextBox
+    Implements System.ComponentModel.ISupportInitialize
 
     ''' <summary>Enter で次に移る先の決め方</summary>
     Public Enum 遷移タイプ
@@ -23,6 +24,13 @@ Public Class ComEdit
     Public Property TextVAlign As AlignVertical
     Public Property TextMargins As Margins
     Public Property WrapMode As WrapMode
+
+    ' 画面設計の初期化の前後に呼ばれる (InputMan の入力欄と同じく)。ここでは何もしない。
+    Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+    End Sub
+
+    Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+    End Sub
 
     Public Property TextHAlign As AlignHorizontal
         Get

@@ -6,6 +6,8 @@ Public Class ComHimaCombobox
 
     Public Sub New()
         Me.DropDownStyle = ComboBoxStyle.DropDownList
+        ' 画面設計で BackColor に Transparent を設定するものがある
+        Me.SetStyle(ControlStyles.SupportsTransparentBackColor, True)
     End Sub
 
     Public Property BorderWidth As Integer = 1

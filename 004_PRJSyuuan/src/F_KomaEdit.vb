@@ -248,8 +248,4 @@ Public Class F_KomaEdit
         Return True
 
     End Function
-
-    Private Sub cmnMinute_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbMinutes.SelectedIndexChanged
-
-    End Sub
 End Class

@@ -16,7 +16,7 @@ Partial Public Class F_TukiJisu
     ''' <summary>
     ''' ローカル変数を初期化します。
     ''' </summary>
-    Private Sub ProcInit(ByVal frmLoadFlg As Boolean)
+    Private Function ProcInit(ByVal frmLoadFlg As Boolean) As Boolean
 
         ' Modes not listed here leave both flags at their current values.
         Select Case Me.起動モード
@@ -43,7 +43,7 @@ Partial Public Class F_TukiJisu
         ' In initial-setup modes, the back and next buttons and the step image are shown, and the
         ' close button returns to the menu.
         If _初期設定 = True Then
-            If Me.起動モード = Enum起動モード.全校 Then
+            If Me.起動モード = Enum起動モード.全校初期設定 Then
                 Me.Title = "全校週案の初期設定"
             ElseIf Me.起動モード = Enum起動モード.年間指導計画初期設定 Then
                 Me.Title = "年間指導計画の初期設定"
@@ -100,16 +100,16 @@ Partial Public Class F_TukiJisu
         End If
 
         '学期制
-        If C_TCN.L_TC_PERIOD.LIST(0).Gakisei = 0 Then
-            '学年の学期制に準じる場合
+        If C_TCN.L_TC_PERIOD.LIST(0).Gakisei <> 1 Then
+            '二学期制の場合 (学期の名前は先生の学期制に準じる)
             If DBGlobal.G_TC.D_TC_INFO.Gakisei = 2 Then
-                '前期後期の場合
+                '1学期・2学期の場合
                 _GakiSei = 2
             Else
                 _GakiSei = 1
             End If
         Else
-            '週案年間のどちらかの学期制に統一の場合
+            '三学期制の場合
             _GakiSei = 0
         End If
 
@@ -175,7 +175,9 @@ Partial Public Class F_TukiJisu
 
         SetJisuuToSpread()
 
-    End Sub
+        Return True
+
+    End Function
 
 
     ''' <summary>

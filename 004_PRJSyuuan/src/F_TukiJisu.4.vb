@@ -546,7 +546,10 @@ Continue_For:
 #End Region
 
 #Region "年度変更時の処理"
-    Private Sub cmbJisuuNen_SelectedIndexChanged()
+    Private Sub cmbJisuuNen_SelectedIndexChanged() Handles cmbJisuuNen.SelectedIndexChanged
+
+        ' ProcInit が学年を選ぶ間は何もしない
+        If _LoadFlag Then Return
 
         ' 画面データをクラスに退避する
         SaveToClass()

@@ -44,20 +44,11 @@ Partial Public Class F_TukiJisu
 
         End If
 
-        'Excel出力データの作成
-        Using rpt As New R_TukiJisuu
+        Using dr As DataTable = CreatePrintTable(setJoken)
+            'Excel出力データの作成
 
-            rpt.P_ZENKO = _全校管理
-            rpt.P_TCN = C_TCN
-            rpt.P_CL = C_CL
-
-            Using dr As DataTable = CreatePrintTable(setJoken)
-                'Excel出力データの作成
-
-                'Excel出力
-                OutputExcel(dr)
-
-            End Using
+            'Excel出力
+            OutputExcel(dr)
 
         End Using
 
@@ -460,17 +451,17 @@ Partial Public Class F_TukiJisu
             ' Gakisei 1 gets three term headings. Any other value gets two, and the third
             ' heading is cleared, which is why the data loops skip that column.
             If C_TCN.L_TC_PERIOD.LIST(0).Gakisei = 1 Then
-                .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 0)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.二学期), 1).NmGaki
-                .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 1)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.二学期), 2).NmGaki
-                .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 2)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.二学期), 3).NmGaki
+                .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 0)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.三学期制), 1).NmGaki
+                .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 1)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.三学期制), 2).NmGaki
+                .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 2)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.三学期制), 3).NmGaki
             Else
 
                 '全校管理者
                 If (起動モード = Enum起動モード.全校) _
                   OrElse (起動モード = Enum起動モード.全校メニューから) _
                  Then
-                    .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 0)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.三学期制), 1).NmGaki
-                    .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 1)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.三学期制), 2).NmGaki
+                    .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 0)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.二学期), 1).NmGaki
+                    .Cell(clsUtil.ExlR1C1ToA1(2, intGaki + 1)).Value = G_SY.L_SY_GAKI.FindData(CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.学期制.二学期), 2).NmGaki
 
                 Else
                     ' Outside whole-school mode, the teacher's own term system picks which set

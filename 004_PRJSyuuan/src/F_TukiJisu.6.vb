@@ -15,6 +15,9 @@ Partial Public Class F_TukiJisu
         全校メニューから
         年間指導計画から
         年間指導計画初期設定
+        会計年度初期設定
+        時数以外から
+        全校初期設定
     End Enum
     '学期制区分
     Public Enum GakiSeiKbn
@@ -272,10 +275,6 @@ Partial Public Class F_TukiJisu
         ' Copied to the shared F_Syuuan2021 value as well, so screens that read it use the new
         ' length.
         F_Syuuan2021.G_標準１時数の分数 = tpd.標準１時数の分数
-
-    End Sub
-
-    Private Sub Button1_click(sender As System.Object, e As System.EventArgs) Handles btnNenkanSido.Click
 
     End Sub
 End Class

@@ -28,7 +28,9 @@ Public Class F_WeekPlanName
             For i As Integer = 1 To 6
                 cmbNen.AddNen(i)
             Next
+            _LoadFlag = True
             cmbNen.SelectedValue = P_NEN
+            _LoadFlag = False
             cmbNen.Visible = True
         End If
         '　画面の初期化（見出し以外を表示）
@@ -95,13 +97,13 @@ Public Class F_WeekPlanName
             For i = 1 To 25
                 Dim sa = GetSpreadAndRow(i)
                 Dim DC = P_CL.L_JD_JIKANWARI_NAME.FindData(P_NEN, i)
-                sa.Spread.ActiveSheet.Cells(sa.Row, COL_JikanwariNm).Text = DC.Name
+                sa.Spread.ActiveSheet.Cells(sa.Row, COL_JikanwariNm).Text = If(DC Is Nothing, String.Empty, DC.Name)
             Next
         Else
             For i = 26 To 50
                 Dim sa = GetSpreadAndRow(i)
                 Dim DC = P_CL.L_JD_JIKANWARI_NAME.FindData(P_NEN, i)
-                sa.Spread.ActiveSheet.Cells(sa.Row, COL_JikanwariNm).Text = DC.Name
+                sa.Spread.ActiveSheet.Cells(sa.Row, COL_JikanwariNm).Text = If(DC Is Nothing, String.Empty, DC.Name)
             Next
         End If
     End Sub
@@ -110,13 +112,13 @@ Public Class F_WeekPlanName
             For i = 1 To 25
                 Dim sa = GetSpreadAndRow(i)
                 Dim DC = P_CL.L_JD_JIKANWARI_NAME.FindData(P_NEN, i)
-                DC.Name = sa.Spread.ActiveSheet.Cells(sa.Row, COL_JikanwariNm).Text
+                If DC IsNot Nothing Then DC.Name = sa.Spread.ActiveSheet.Cells(sa.Row, COL_JikanwariNm).Text
             Next
         Else
             For i = 26 To 50
                 Dim sa = GetSpreadAndRow(i)
                 Dim DC = P_CL.L_JD_JIKANWARI_NAME.FindData(P_NEN, i)
-                DC.Name = sa.Spread.ActiveSheet.Cells(sa.Row, COL_JikanwariNm).Text
+                If DC IsNot Nothing Then DC.Name = sa.Spread.ActiveSheet.Cells(sa.Row, COL_JikanwariNm).Text
             Next
         End If
     End Sub
@@ -217,6 +219,16 @@ Public Class F_WeekPlanName
         Next
         For i As Integer = 0 To sprWeekPlanName2_Sheet1.RowCount - 1
             CType(CType(sprWeekPlanName2_Sheet1.Cells(i, COL_JikanwariNm).CellType, FarPoint.Win.Spread.CellType.TextCellType), ComSpread.CustomTextCellType).MaxLength = 37
+        Next
+
+        ' 列幅と見出し (時間割１～２５)。画面設計の Models (.resx) に持っていたもの
+        For Each spr As ComSpread.ComSpread In {sprWeekPlanName, sprWeekPlanName2}
+            spr.ActiveSheet.Columns(COL_Header).Width = 80
+            spr.ActiveSheet.Columns(COL_JikanwariNm).Width = 150
+        Next
+        For i As Integer = 1 To 25
+            Dim sa = GetSpreadAndRow(If(全校, i, i + 25))
+            sa.Spread.ActiveSheet.Cells(sa.Row, COL_Header).Text = "時間割" & StrConv(i.ToString(), VbStrConv.Wide)
         Next
 
         'セル色の自動保存

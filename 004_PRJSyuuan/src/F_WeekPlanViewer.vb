@@ -406,7 +406,8 @@ Public Class F_WeekPlanViewer
                 '2020/03/31 先生以外のログイン時はファイル名に年組を付ける
                 If G_TC.D_TC_INFO.TeacherKbn <> 先生区分.先生.ToID() Then
                     Dim objClass As ComTeacher.TC_CLASS = G_TC.L_TC_CLASS.FindData(G_TeacherId, G_ClassId)
-                    strClassInfo = objClass.Nen & "年" & objClass.Kumi & "組_"
+                    ' 学級を選んでいないとき (全校の学年ごとの時間割) は付けない
+                    If objClass IsNot Nothing Then strClassInfo = objClass.Nen & "年" & objClass.Kumi & "組_"
                 End If
                 strFileNm = strClassInfo + strTempDefaultName
                 ' An empty result means the dialog was cancelled, and nothing is written.

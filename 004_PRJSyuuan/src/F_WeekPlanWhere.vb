@@ -106,6 +106,10 @@ Public Class F_WeekPlanWhere
                 Else
                     tcifoS.SetIntValue("S01", 1)
                 End If
+                ' 次に開いたときのために保存する
+                DBGlobal.G_DB.Connect()
+                tcifoS.updateM_PRINT_DEFAULT(DBGlobal.G_DB)
+                DBGlobal.G_DB.DisConnect(True)
             End If
         End If
         Return True

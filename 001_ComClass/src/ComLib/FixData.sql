@@ -37,3 +37,11 @@ INSERT INTO SY_JUNKYO VALUES
     (7, 9, '開隆堂'), (7, 116, '日本文教出版'),
     (8, 2, '東京書籍'), (8, 9, '開隆堂'),
     (10, 2, '東京書籍'), (10, 9, '開隆堂'), (10, 15, '三省堂'), (10, 17, '教育出版'), (10, 38, '光村図書'), (10, 61, '啓林館');
+-- 学期制 (1:三学期制 2:二学期 3:三学期3学期) ごとの学期の名前
+CREATE TABLE SY_GAKI (
+    Gakisei INTEGER NOT NULL,
+    Gaki INTEGER NOT NULL,
+    NmGaki TEXT NOT NULL,
+    PRIMARY KEY (Gakisei, Gaki)
+);
+INSERT INTO SY_GAKI VALUES (1, 1, '1学期'), (1, 2, '2学期'), (1, 3, '3学期'), (2, 1, '前期'), (2, 2, '後期'), (3, 1, '1学期'), (3, 2, '2学期'), (3, 3, '3学期');

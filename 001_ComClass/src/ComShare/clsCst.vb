@@ -20,7 +20,25 @@ Namespace Global.ComShare.CS
             T_FIV_KBN_学担 = 1
             全校 = 9
             T_FIV_KBN_全校 = 9
+            先生 = 1
+            Tannin = 1
+            ''' <summary>自分の学級の時間割を作る先生 (学級担任)</summary>
+            時間割用 = 1
+            ''' <summary>学級を持たない先生 (専科)</summary>
+            一般教員 = 2
         End Enum
+
+        ''' <summary>学期制 (M_PERIOD.Gakisei、固定マスタ SY_GAKI の学期の名前の組)</summary>
+        Public Enum 学期制
+            三学期制 = 1
+            ''' <summary>前期・後期</summary>
+            二学期 = 2
+            三学期3学期 = 3
+        End Enum
+
+        ''' <summary>標準1時数 (1コマ) の分数に選べる範囲 (5分刻み)</summary>
+        Public Const 最小授業時間 As Integer = 30
+        Public Const 最大授業時間 As Integer = 60
 
     End Class
 

@@ -18,6 +18,8 @@ Namespace Global.ComShare.MS
             既に存在しています
             開始週以降の週を指定してください
             学期の期間が正しくありません
+            科目の初期設定_Q
+            対象がありません
         End Enum
 
         Private Shared ReadOnly _Text As New Dictionary(Of メッセージID, String) From {
@@ -32,10 +34,12 @@ Namespace Global.ComShare.MS
             {メッセージID.必須入力エラー, "{0}を入力してください。"},
             {メッセージID.既に存在しています, "{0}は既に存在しています。"},
             {メッセージID.開始週以降の週を指定してください, "終了週には開始週以降の週を指定してください。"},
-            {メッセージID.学期の期間が正しくありません, "学期の期間が正しくありません。各学期は初日を最終日より前にし、前の学期の後に続けてください。"}}
+            {メッセージID.学期の期間が正しくありません, "学期の期間が正しくありません。各学期は初日を最終日より前にし、前の学期の後に続けてください。"},
+            {メッセージID.科目の初期設定_Q, "科目が登録されていません。標準の教科を科目として登録します。よろしいですか。"},
+            {メッセージID.対象がありません, "{0}がありません。"}}
 
         ''' <summary>問い合わせのメッセージ (はい/いいえ で答える)</summary>
-        Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q}
+        Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q, メッセージID.科目の初期設定_Q}
 
         Public Shared Function ShowMessage(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, Optional ByVal prmArg As String = "") As DialogResult
             If _Question.Contains(prmID) Then

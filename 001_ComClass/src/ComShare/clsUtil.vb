@@ -25,6 +25,38 @@ Namespace Global.ComShare
             Return Array.IndexOf(prmArray, prmValue)
         End Function
 
+        ''' <summary>prmArray に prmValue があるか。</summary>
+        Public Function InArray(ByVal prmValue As Integer, ByVal prmArray() As Integer) As Boolean
+            Return Array.IndexOf(prmArray, prmValue) >= 0
+        End Function
+
+        ''' <summary>
+        ''' Excel の保存先を聞き、実行ファイルの横の excel フォルダのテンプレート prmTemplate をそこへ写す。
+        ''' 写した先のパスを返す (やめたら "")。
+        ''' </summary>
+        Public Function ExcelSaveFileDialog(ByVal prmOwner As IWin32Window, ByVal prmTemplate As String, ByVal prmFileName As String) As String
+            Using dlg As New SaveFileDialog With {.FileName = prmFileName, .Filter = "Excel ブック (*.xlsx)|*.xlsx", .OverwritePrompt = True}
+                If dlg.ShowDialog(prmOwner) <> DialogResult.OK Then Return String.Empty
+                IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel", prmTemplate), dlg.FileName, True)
+                Return dlg.FileName
+            End Using
+        End Function
+
+        ''' <summary>行・列 (1 から) を A1 形式にする。例: (1, 20) は "T1"。</summary>
+        Public Function ExlR1C1ToA1(ByVal prmRow As Integer, ByVal prmCol As Integer) As String
+            Dim s As String = String.Empty
+            Do While prmCol > 0
+                s = ChrW(AscW("A"c) + (prmCol - 1) Mod 26) & s
+                prmCol = (prmCol - 1) \ 26
+            Loop
+            Return s & prmRow.ToString()
+        End Function
+
+        ''' <summary>範囲の A1 形式。例: (3, 2, 5, 2) は "B3:B5"。</summary>
+        Public Function ExlR1C1ToA1(ByVal prmRow1 As Integer, ByVal prmCol1 As Integer, ByVal prmRow2 As Integer, ByVal prmCol2 As Integer) As String
+            Return ExlR1C1ToA1(prmRow1, prmCol1) & ":" & ExlR1C1ToA1(prmRow2, prmCol2)
+        End Function
+
     End Module
 
 End Namespace

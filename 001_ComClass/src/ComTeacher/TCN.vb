@@ -6,6 +6,8 @@ Namespace Global.ComTeacher
     Public Class TCN
         Public Property L_TC_PERIOD As LIST_TC_PERIOD
         Public Property L_TC_PERIOD_WEEK As LIST_TC_PERIOD_WEEK
+        ''' <summary>教科書の単元の学期 (Reload で読む)</summary>
+        Public Property L_TC_KYOUKASHO_TANGEN As New LIST_TC_KYOUKASHO_TANGEN
 
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             L_TC_PERIOD = New LIST_TC_PERIOD(prmDB, prmTeacherId)

@@ -38,6 +38,11 @@ Namespace Global.ComTeacher
             End If
             Return New List(Of TC_CLASS)(LIST)
         End Function
+
+        ''' <summary>先生 prmTeacherId の学級 prmClassId (無ければ Nothing)。</summary>
+        Public Function FindData(ByVal prmTeacherId As String, ByVal prmClassId As String) As TC_CLASS
+            Return LIST.Find(Function(c) c.TeacherId = prmTeacherId AndAlso c.ClassId = prmClassId)
+        End Function
     End Class
 
 End Namespace

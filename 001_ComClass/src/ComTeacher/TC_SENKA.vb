@@ -1,0 +1,30 @@
+Namespace Global.ComTeacher
+
+    ''' <summary>
+    ''' 専科の先生が受け持つ学年と教科。先生の今年度の科目 (M_SUBJECT) のうち基本科目から読む。
+    ''' </summary>
+    Public Class LIST_TC_SENKA
+
+        ''' <summary>(学年, 教科コード) の組</summary>
+        Private ReadOnly _List As New List(Of KeyValuePair(Of Integer, Integer))
+
+        Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
+            For Each dr As DataRow In prmDB.Fill("SELECT DISTINCT Nen, SubjectCd FROM M_SUBJECT WHERE TeacherId = ? AND Nendo = ? AND BaseFlg = 1 ORDER BY SubjectCd, Nen",
+                                                 prmTeacherId, ComShare.GL.G_Nendo).Rows
+                _List.Add(New KeyValuePair(Of Integer, Integer)(CInt(dr("Nen")), CInt(dr("SubjectCd"))))
+            Next
+        End Sub
+
+        ''' <summary>学年 prmNen (-1 は全学年) で受け持つ教科のコード (教科コード順)。</summary>
+        Public Function TantoSubject(ByVal prmNen As Integer) As List(Of Integer)
+            Return _List.Where(Function(x) prmNen = -1 OrElse x.Key = prmNen).Select(Function(x) x.Value).Distinct().ToList()
+        End Function
+
+        ''' <summary>学年 prmNen で教科 prmSubjectCd を受け持つか。</summary>
+        Public Function CheckTantoSubjectNen(ByVal prmNen As Integer, ByVal prmSubjectCd As Integer) As Boolean
+            Return _List.Contains(New KeyValuePair(Of Integer, Integer)(prmNen, prmSubjectCd))
+        End Function
+
+    End Class
+
+End Namespace
