@@ -41,12 +41,12 @@ Public Class ComHimaFormB
     Public Sub New()
         btnClose = New ComHimaButton With {.Name = "btnClose", .ImageName = "メニューに戻る", .Location = New Point(989, 12), .Size = New Size(135, 36)}
         btnCancel = New ComHimaButton With {.Name = "btnCancel", .ImageName = "ポップアップキャンセル", .Location = New Point(854, 12), .Size = New Size(125, 36), .Visible = False}
-        btnExcel = New ComHimaButton With {.Name = "btnExcel", .ImageName = "アイコン_Excel出力", .Caption = "Excel出力", .Location = New Point(719, 12), .Size = New Size(125, 36)}
+        btnExcel = New ComHimaButton With {.Name = "btnExcel", .ImageName = "B_Excel出力", .Location = New Point(719, 12), .Size = New Size(125, 36)}
         pnlTitle.Controls.AddRange({btnClose, btnCancel, btnExcel})
 
         pnlBase = New Panel With {.Name = "pnlBase", .Location = New Point(11, 64), .Size = New Size(1118, 620)}
         cmbSubject = New ComHimaCombobox With {.Name = "cmbSubject", .Location = New Point(32, 7), .Size = New Size(200, 28), .Visible = False}
-        btnPrint = New ComHimaButton With {.Name = "btnPrint", .ImageName = "アイコン_印刷", .Caption = "印刷", .Location = New Point(1002, 7), .Size = New Size(100, 34)}
+        btnPrint = New ComHimaButton With {.Name = "btnPrint", .ImageName = "B_印刷", .Location = New Point(1002, 7), .Size = New Size(100, 34)}
         pnlFill = New Panel With {.Name = "pnlFill", .Location = New Point(13, 47), .Size = New Size(1092, 560)}
         ' 枠: 1 2 3 / 4 9 5 / 6 7 8
         picSubject1 = Frame(0, 0, 33, 47) : picSubject2 = Frame(33, 0, 1052, 47) : picSubject3 = Frame(1085, 0, 33, 47)
