@@ -34,10 +34,10 @@ Public Class ComEdit
 
     Public Property TextHAlign As AlignHorizontal
         Get
-            Return If(Me.TextAlign = HorizontalAlignment.Center, AlignHorizontal.Center, If(Me.TextAlign = HorizontalAlignment.Right, AlignHorizontal.Right, AlignHorizontal.Left))
+            Return ComAlign.ToHAlign(Me.TextAlign)
         End Get
         Set(value As AlignHorizontal)
-            Me.TextAlign = If(value = AlignHorizontal.Center, HorizontalAlignment.Center, If(value = AlignHorizontal.Right, HorizontalAlignment.Right, HorizontalAlignment.Left))
+            Me.TextAlign = ComAlign.ToTextAlign(value)
         End Set
     End Property
 
