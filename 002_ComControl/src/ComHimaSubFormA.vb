@@ -39,7 +39,10 @@ Public Class ComHimaSubFormA
             _ボタン = value
             btnOK.Visible = (value <> ボタン種類.閉じる)
             btnDelete.Visible = (value = ボタン種類.追加)
-            If btnDelete.Visible Then btnDelete.Location = New Point(btnClose.Right + 16, btnClose.Top)
+            If btnDelete.Visible Then
+                btnDelete.Top = btnClose.Top
+                ArrangeButtons(16)
+            End If
         End Set
     End Property
 
@@ -47,15 +50,18 @@ Public Class ComHimaSubFormA
     Public Property ボタン間隔 As Integer = 0
 
     Protected Overrides Sub OnShown(e As EventArgs)
-        If ボタン間隔 > 0 Then
-            Dim btns = {btnOK, btnClose, btnDelete}.Where(Function(b) b.Visible).ToList()
-            Dim x As Integer = (pnlBottom.Width - btns.Sum(Function(b) b.Width) - ボタン間隔 * (btns.Count - 1)) \ 2
-            For Each b In btns
-                b.Left = x
-                x += b.Width + ボタン間隔
-            Next
-        End If
+        If ボタン間隔 > 0 Then ArrangeButtons(ボタン間隔)
         MyBase.OnShown(e)
+    End Sub
+
+    ''' <summary>見えているボタンを prmGap の間隔で pnlBottom の中央に並べる。</summary>
+    Private Sub ArrangeButtons(ByVal prmGap As Integer)
+        Dim btns = {btnOK, btnClose, btnDelete}.Where(Function(b) b.Visible).ToList()
+        Dim x As Integer = (pnlBottom.Width - btns.Sum(Function(b) b.Width) - prmGap * (btns.Count - 1)) \ 2
+        For Each b In btns
+            b.Left = x
+            x += b.Width + prmGap
+        Next
     End Sub
 
     ''' <summary>OK ボタン。True を返すと画面を閉じる。</summary>

@@ -17,6 +17,7 @@ Public Class F_SyuuanMain
         pnlStep = New Panel With {.Name = "pnlStep", .Location = New Point(420, 4), .Size = New Size(280, 50),
                                   .BackgroundImageLayout = ImageLayout.Zoom, .Visible = False}
         pnlTitle.Controls.Add(pnlStep)
+        pnlStep.BringToFront()
     End Sub
 
 End Class
