@@ -18,6 +18,8 @@ Public Class CL
     Public Property L_JD_JIKANWARI_KOMA As LIST_JD_JIKANWARI_KOMA
     Public Property C_JD_JIKANWARI_KOMA As LIST_JD_JIKANWARI_KOMA
     Public Property Z_JD_JIKANWARI_KOMA As LIST_JD_JIKANWARI_KOMA
+    ''' <summary>読み込む全校の標準時数 (CLS_Syuuan.ReadZenko が読む)</summary>
+    Public Property Z_JD_JISUU As LIST_JD_JISUU
     ''' <summary>週案の週ごとの時限の授業時間</summary>
     Public Property L_JD_SYUUAN_KOMA As LIST_JD_SYUUAN_KOMA
 
@@ -85,6 +87,40 @@ Public Class CL
         L_JD_JIKANWARI_KOMA.LIST.RemoveAll(Function(x) x.Nen = prmNen AndAlso x.RenNo = prmRenNo)
         L_JD_JIKANWARI_ASA.LIST.RemoveAll(Function(x) x.Nen = prmNen AndAlso x.RenNo = prmRenNo)
     End Sub
+#End Region
+
+#Region "別の設定の読込"
+    Public Enum Enmロードタイプ
+        教科別
+        学年
+    End Enum
+
+    ''' <summary>
+    ''' 読み込む科目 prmSrc と同じ名前の科目が prmDst の学年 prmNen に二つ以上あれば (どちらへ読むか決まらない)、
+    ''' その一つを (0) に入れて返す。無ければ (0) は Nothing。
+    ''' </summary>
+    Public Shared Function CheckAnotherData(ByVal prmSrc As LIST_JD_MSUBJECT, ByVal prmDst As LIST_JD_MSUBJECT, ByVal prmNen As Integer) As JD_MSUBJECT()
+        Dim names As List(Of String) = prmSrc.FindAllByNen(prmNen).Select(Function(s) s.SubjectNm).ToList()
+        Dim dup = prmDst.FindAllByNen(prmNen).GroupBy(Function(s) s.SubjectNm).FirstOrDefault(Function(g) g.Count() > 1 AndAlso names.Contains(g.Key))
+        Return {If(dup Is Nothing, Nothing, dup.First())}
+    End Function
+
+    ''' <summary>
+    ''' 読み込む科目 prmSrc (学年 prmNen) の時数を、この先生の同じ名前の科目へ読むための表 (読込元の科目連番 → この先生の科目連番、
+    ''' どちらも科目連番変換の番号) を返す。時数 (prmJisuu) は呼び出し元が読んである。同じ名前の科目が無い科目は読まない。
+    ''' </summary>
+    Public Function LoadAnotherData(ByVal prmType As Enmロードタイプ, ByVal prmTCN1 As ComTeacher.TCN, ByVal prmTCN2 As ComTeacher.TCN,
+                                    ByVal prmSrc As LIST_JD_MSUBJECT, ByVal prmJisuu As LIST_JD_JISUU,
+                                    ByVal prmJikanwari As LIST_JD_JIKANWARI, ByVal prmJikanwariFlg As Boolean,
+                                    ByVal prmNen As Integer, ByVal prmTeacherId As String, ByVal prmClassId As String) As Dictionary(Of Integer, Integer)
+        Dim dic As New Dictionary(Of Integer, Integer)
+        Dim mine As List(Of JD_MSUBJECT) = L_JD_MSUBJECT.FindAllByNen(prmNen)
+        For Each s As JD_MSUBJECT In prmSrc.FindAllByNen(prmNen)
+            Dim d As JD_MSUBJECT = mine.Find(Function(x) x.SubjectNm = s.SubjectNm)
+            If d IsNot Nothing Then dic(ComShare.clsUtil.科目連番変換(s.SubjectCd, s.SubjectSeqNo, s.BaseFlg)) = ComShare.clsUtil.科目連番変換(d.SubjectCd, d.SubjectSeqNo, d.BaseFlg)
+        Next
+        Return dic
+    End Function
 #End Region
 
 End Class

@@ -23,6 +23,16 @@ Public Class JD_MSUBJECT
     ''' <summary>子科目</summary>
     Public Property SubKamoku As New List(Of JD_MSUBJECT)
 
+    ''' <summary>読み込んだ設定で保存する科目か</summary>
+    Public Property SaveFlag As Boolean
+
+    ''' <summary>子科目ごとの写し</summary>
+    Public Function Copy() As JD_MSUBJECT
+        Dim c As JD_MSUBJECT = DirectCast(MemberwiseClone(), JD_MSUBJECT)
+        c.SubKamoku = SubKamoku.Select(Function(s) s.Copy()).ToList()
+        Return c
+    End Function
+
     Public Function GetSubKamokuCount() As Integer
         Return SubKamoku.Count
     End Function

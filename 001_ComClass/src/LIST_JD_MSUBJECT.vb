@@ -5,6 +5,17 @@ Public Class LIST_JD_MSUBJECT
 
     Public Property LIST As New List(Of JD_MSUBJECT)
 
+    Public Enum Enum週案種別
+        先生
+        学校
+    End Enum
+
+    ''' <summary>学校 (全校管理) の科目か</summary>
+    Public _SyuuanType As Enum週案種別
+
+    Public Sub New()
+    End Sub
+
     Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
         Dim all As New List(Of JD_MSUBJECT)
         Using dt As DataTable = prmDB.Fill("SELECT * FROM M_SUBJECT WHERE TeacherId = ? AND Nendo = ? ORDER BY Nen, Sort, SubjectSeqNo",
@@ -43,6 +54,22 @@ Public Class LIST_JD_MSUBJECT
     ''' <summary>科目連番 prmSeqNo の科目 (子科目も探す)。無ければ Nothing。</summary>
     Public Function FindData(ByVal prmSeqNo As Integer) As JD_MSUBJECT
         Return LIST.Concat(LIST.SelectMany(Function(p) p.SubKamoku)).FirstOrDefault(Function(s) s.SubjectSeqNo = prmSeqNo)
+    End Function
+
+    ''' <summary>学年 prmNen の科目 (親科目と、その後に子科目) を並び順に。</summary>
+    Public Function FindAllByNen(ByVal prmNen As Integer) As List(Of JD_MSUBJECT)
+        Return FindListByNen(prmNen).SelectMany(Function(p) {p}.Concat(p.SubKamoku)).ToList()
+    End Function
+
+    ''' <summary>prmSrc の科目 (子科目も) の写しを加える。</summary>
+    Public Sub Copy(ByVal prmSrc As LIST_JD_MSUBJECT)
+        LIST.AddRange(prmSrc.LIST.Select(Function(s) s.Copy()))
+    End Sub
+
+    ''' <summary>学年 prmNen に「書写」が二つ以上あれば、その一つを (0) に入れて返す。無ければ (0) は Nothing。</summary>
+    Public Function Check書写(ByVal prmNen As Integer) As JD_MSUBJECT()
+        Dim ls As List(Of JD_MSUBJECT) = FindAllByNen(prmNen).FindAll(Function(s) s.SubjectNm = "書写")
+        Return {If(ls.Count > 1, ls(0), Nothing)}
     End Function
 
     ''' <summary>prmTeacherId の今年度の科目 (子科目も) を G_DB (接続済み) に書き直す。</summary>

@@ -8,6 +8,7 @@ Public Class ComHimaSubForm
         [Default]
         Gray
         緑
+        水色
     End Enum
 
     Protected Friend WithEvents pnlTitle As Panel
@@ -62,6 +63,7 @@ Public Class ComHimaSubForm
             Select Case value
                 Case タイトルカラー.Gray : pnlTitle.BackColor = Color.DimGray
                 Case タイトルカラー.緑 : pnlTitle.BackColor = Color.FromArgb(76, 153, 76)
+                Case タイトルカラー.水色 : pnlTitle.BackColor = Color.FromArgb(70, 160, 210)
                 Case Else : pnlTitle.BackColor = Color.FromArgb(255, 153, 51)
             End Select
         End Set

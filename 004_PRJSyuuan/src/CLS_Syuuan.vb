@@ -37,12 +37,37 @@ Public Class CLS_Syuuan
         Return Nothing
     End Function
 
+    ''' <summary>全校の科目から先生の科目への読込先 (科目連番変換の番号。Nothing は同じ番号へ)。ReadZenko が決め、ReadZenkoEx が使う。</summary>
+    Private Shared _Match As Dictionary(Of Integer, Integer)
+
     ''' <summary>
     ''' 全校の設定を読み込む前に確かめる (Misc0901)。prmNoAsk が True なら聞かない。prmMatch は使わない (Nothing)。
+    ''' 学級担任の学年 (G_Nen) の科目が全校管理アカウントのものと違えば、科目のマッチング (F_KamokuMatching) で読込先を決める。
     ''' </summary>
     Public Shared Function ReadZenko(ByVal prmOwner As Form, ByVal prmKind As Enum全校読込, ByVal prmTCN As ComTeacher.TCN, ByVal prmCL As ComClass.CL,
                                      ByVal prmMatch As Object, ByVal prmNoAsk As Boolean) As Boolean
-        Return prmNoAsk OrElse ComShare.MS.clsMsg.ShowMessage(prmOwner, ComShare.MS.clsMsg.メッセージID.Misc0901) = DialogResult.Yes
+        _Match = Nothing
+        If Not (prmNoAsk OrElse ComShare.MS.clsMsg.ShowMessage(prmOwner, ComShare.MS.clsMsg.メッセージID.Misc0901) = DialogResult.Yes) Then Return False
+        Dim db As ComLib.DB.clsDB = ComDB.DBGlobal.G_DB
+        Dim zenko As ComClass.LIST_JD_MSUBJECT
+        Dim zenkoTCN As ComTeacher.TCN
+        db.Connect()
+        Try
+            zenko = New ComClass.LIST_JD_MSUBJECT(db, "ZENKO")
+            zenkoTCN = New ComTeacher.TCN(db, "ZENKO")
+            prmCL.Z_JD_JISUU = New ComClass.LIST_JD_JISUU(db, "ZENKO")
+        Finally
+            db.DisConnect(True)
+        End Try
+        Dim key As Func(Of ComClass.LIST_JD_MSUBJECT, String) =
+            Function(l) String.Join(",", l.FindAllByNen(ComShare.GL.G_Nen).Select(Function(s) ComShare.clsUtil.科目連番変換(s.SubjectCd, s.SubjectSeqNo, s.BaseFlg) & s.SubjectNm))
+        If key(zenko) = key(prmCL.L_JD_MSUBJECT) Then Return True
+        Using f As New F_KamokuMatching With {.P_起動元 = F_KamokuMatching.Enum起動元.全校読込, .L_JD_MSUBJECT1 = zenko, .L_JD_MSUBJECT2 = prmCL.L_JD_MSUBJECT,
+                                              .P_CL = prmCL, .P_TCN = {zenkoTCN}}
+            If f.ShowDialog(prmOwner) <> DialogResult.OK Then Return False
+            _Match = f.P_DIC
+        End Using
+        Return True
     End Function
 
     ''' <summary>
@@ -62,7 +87,11 @@ Public Class CLS_Syuuan
             db.Connect()
             Try
                 For Each z As ComClass.JD_JISUU In New ComClass.LIST_JD_JISUU(db, "ZENKO").LIST.FindAll(Function(x) x.Nen = ComShare.GL.G_Nen)
-                    SetJisuu(prmCL, z.Nen, z.SubjectSeqNo, z.GetJisuuList())
+                    If _Match Is Nothing Then
+                        SetJisuu(prmCL, z.Nen, z.SubjectSeqNo, z.GetJisuuList())
+                    ElseIf _Match.ContainsKey(z.SubjectSeqNo) Then
+                        SetJisuu(prmCL, z.Nen, _Match(z.SubjectSeqNo), z.GetJisuuList())
+                    End If
                 Next
             Finally
                 db.DisConnect(True)

@@ -9,10 +9,25 @@ Namespace Global.ComTeacher
         ''' <summary>教科書の単元の学期 (Reload で読む)</summary>
         Public Property L_TC_KYOUKASHO_TANGEN As New LIST_TC_KYOUKASHO_TANGEN
 
+        ''' <summary>科目のカテゴリー (分類項目)</summary>
+        Public Property L_TC_BUNRUI_KOMOKU As New List(Of TC_BUNRUI_KOMOKU)
+
+        ''' <summary>prmKomoku (読み込む設定のカテゴリー) に科目 prmSubject の学年のものがあれば、この先生にもその学年のカテゴリーがあるか。</summary>
+        Public Function CheckCategorySetting(ByVal prmKomoku As List(Of TC_BUNRUI_KOMOKU), ByVal prmSubject As ComClass.JD_MSUBJECT) As Boolean
+            Return Not prmKomoku.Exists(Function(k) k.NEN = prmSubject.Nen) OrElse L_TC_BUNRUI_KOMOKU.Exists(Function(k) k.NEN = prmSubject.Nen)
+        End Function
+
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             L_TC_PERIOD = New LIST_TC_PERIOD(prmDB, prmTeacherId)
             L_TC_PERIOD_WEEK = New LIST_TC_PERIOD_WEEK(prmDB, prmTeacherId, L_TC_PERIOD.LIST(0))
         End Sub
+    End Class
+
+    ''' <summary>科目のカテゴリー (分類項目) の一つ</summary>
+    Public Class TC_BUNRUI_KOMOKU
+        Public Property ID As Integer
+        Public Property NAME As String = String.Empty
+        Public Property NEN As Integer
     End Class
 
 End Namespace

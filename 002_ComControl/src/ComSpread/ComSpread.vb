@@ -19,12 +19,14 @@ Namespace Global.ComSpread
         Public Enum 先頭セルアクション
             なし        ' 移動しない
             セル選択    ' 最後の入力セルへ回る
+            ターゲットへ = なし
         End Enum
 
         ''' <summary>最後の入力セルから、さらに先へ移動しようとしたときの動作</summary>
         Public Enum 最終セルアクション
             なし        ' 移動しない
             セル選択    ' 先頭の入力セルへ回る
+            移動しない = なし
         End Enum
 
         ''' <summary>Enter・Tab キーで進む向き</summary>
@@ -32,6 +34,7 @@ Namespace Global.ComSpread
             通常        ' EnterKeyAction・TabKeyAction に従う
             右          ' 右へ（行末では次の行へ）
             下          ' 下へ（列末では次の列へ）
+            Down = 下
         End Enum
 
         Public Enum 移動方向
