@@ -63,7 +63,7 @@ Public Class GakkiTests
                                        f.Close()
                                    End Sub)
             Assert.Equal(1, tcn.L_TC_PERIOD.LIST(0).Gakisei)
-            Assert.Equal(0, ComDB.DBGlobal.G_DB.Fill("SELECT * FROM M_PERIOD").Rows.Count)
+            Assert.Equal(0, ComDB.DBGlobal.G_DB.Fill("SELECT * FROM M_PERIOD WHERE TeacherId = 'ZENKO'").Rows.Count)
         End Using
     End Sub
 

@@ -23,6 +23,13 @@ Public Class JD_MSUBJECT
     ''' <summary>子科目</summary>
     Public Property SubKamoku As New List(Of JD_MSUBJECT)
 
+    ''' <summary>専科の学年 (科目の学年)</summary>
+    Public ReadOnly Property SenkaNen As Integer
+        Get
+            Return Nen
+        End Get
+    End Property
+
     Public Function GetSubKamokuCount() As Integer
         Return SubKamoku.Count
     End Function

@@ -15,6 +15,8 @@ Public Class JD_SYUUAN
     ''' <summary>1:場所を取るだけの空のコマ (授業が無いものとして扱う)</summary>
     Public Property DummyFlag As Integer = 0
     Public Property Modules As New LIST_JD_MODULE
+    ''' <summary>コマに書いた単元・めあて等の文</summary>
+    Public Property Comment As String = String.Empty
 End Class
 
 ''' <summary>

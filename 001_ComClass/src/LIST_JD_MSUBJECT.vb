@@ -40,6 +40,11 @@ Public Class LIST_JD_MSUBJECT
             Select(Function(y) New JD_MSUBJECT With {.Nen = nen, .SubjectCd = y.SubjectCd, .SubjectSeqNo = y.SubjectCd, .SubjectNm = y.SubjectNm, .BaseFlg = 1}).ToList()
     End Function
 
+    ''' <summary>G_Nen の科目 (FindListByNen と同じく) で名前が prmName のもの。無ければ空の新しい科目。</summary>
+    Public Function FindData2(ByVal prmName As String) As JD_MSUBJECT
+        Return If(FindListByNen(-1).Find(Function(s) s.SubjectNm = prmName), New JD_MSUBJECT)
+    End Function
+
     ''' <summary>科目連番 prmSeqNo の科目 (子科目も探す)。無ければ Nothing。</summary>
     Public Function FindData(ByVal prmSeqNo As Integer) As JD_MSUBJECT
         Return LIST.Concat(LIST.SelectMany(Function(p) p.SubKamoku)).FirstOrDefault(Function(s) s.SubjectSeqNo = prmSeqNo)

@@ -4,6 +4,12 @@
 Public Class LIST_JD_SYUUAN_SAVE
 
     Public Property LIST As New List(Of JD_SYUUAN_SAVE)
+
+    ''' <summary>LIST_JD_SYUUAN.Enum週案種別 と同じ</summary>
+    Public Enum Enum週案種別
+        クラス週案 = 0
+        児童週案 = 1
+    End Enum
     Private _DB As ComLib.DB.clsDB
 
     ''' <summary>

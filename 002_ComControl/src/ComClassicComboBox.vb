@@ -17,3 +17,21 @@ Public Class ComClassicComboBox
     End Property
 
 End Class
+
+''' <summary>
+''' 週案の一コマの科目を選ぶコンボ。UNDOREDO対象 は取り消しの対象にするか。
+''' </summary>
+Public Class ComClassicComboBox2
+    Inherits ComClassicComboBox
+    Implements System.ComponentModel.ISupportInitialize
+
+    Public Property UNDOREDO対象 As Boolean = False
+
+    ' 画面設計の初期化の前後に呼ばれる。ここでは何もしない。
+    Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+    End Sub
+
+    Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+    End Sub
+
+End Class

@@ -11,6 +11,7 @@ Public Class ComEdit
     Public Enum 遷移タイプ
         標準
         名前指定
+        Enter
     End Enum
 
     Public Property ActiveBackColor As Color = Color.Empty
@@ -21,6 +22,7 @@ Public Class ComEdit
     Public Property ScrollBarControl As Boolean = False
     Public Property ShowContextMenu As Boolean = True
     Public Property TagSave As Boolean = False
+    Public Property LengthAsByte As Boolean = False
     Public Property TextVAlign As AlignVertical
     Public Property TextMargins As Margins
     Public Property WrapMode As WrapMode

@@ -40,16 +40,24 @@ Public Class ComHimaButton
     End Property
 
     Public Property CaptionPosition As CaptionPositionOption = CaptionPositionOption.中央
+    ''' <summary>Caption を下へずらす点数</summary>
+    Public Property CaptionOffsetY As Integer = 0
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         MyBase.OnPaint(e)
         Dim img As Image = ComImage.GetImage(_ImageName)
         If img IsNot Nothing Then e.Graphics.DrawImage(img, Me.ClientRectangle)
+        ' 画像の無いボタンは、枠と画像の名前 (先頭の B_ を除く) を描く
+        If img Is Nothing AndAlso String.IsNullOrEmpty(_Caption) AndAlso Not String.IsNullOrEmpty(_ImageName) Then
+            ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
+            TextRenderer.DrawText(e.Graphics, System.Text.RegularExpressions.Regex.Replace(_ImageName, "^B_", ""), Me.Font, Me.ClientRectangle, Me.ForeColor,
+                                  TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+        End If
         If Me.Focused Then ControlPaint.DrawFocusRectangle(e.Graphics, Me.ClientRectangle)
         If Not String.IsNullOrEmpty(_Caption) Then
             Dim flags As TextFormatFlags = TextFormatFlags.HorizontalCenter Or
                 If(CaptionPosition = CaptionPositionOption.下, TextFormatFlags.Bottom, TextFormatFlags.VerticalCenter)
-            TextRenderer.DrawText(e.Graphics, _Caption, Me.Font, Me.ClientRectangle, If(Me.Enabled, Me.ForeColor, SystemColors.GrayText), flags)
+            TextRenderer.DrawText(e.Graphics, _Caption, Me.Font, New Rectangle(0, CaptionOffsetY, Me.Width, Me.Height), If(Me.Enabled, Me.ForeColor, SystemColors.GrayText), flags)
         End If
     End Sub
 

@@ -7,6 +7,7 @@ Public Class ComHimaForm
     Public Enum タイトルアイコン
         なし
         園児情報
+        周案
     End Enum
 
     Protected Friend WithEvents pnlTitle As Panel

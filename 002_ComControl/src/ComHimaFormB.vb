@@ -12,6 +12,12 @@ Public Class ComHimaFormB
 
     Public Enum 学期種類
         なし
+        年間
+    End Enum
+
+    Public Enum 学級種類
+        学校の全クラス
+        全て
     End Enum
 
     Public Enum クローズ種類

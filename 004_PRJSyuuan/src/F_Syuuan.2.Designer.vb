@@ -843,12 +843,6 @@ Partial Class F_Syuuan
         Me.PnlSyuuan.Controls.Add(Me.cmbNitiT2_1)
         Me.PnlSyuuan.Controls.Add(Me.txtDoT2)
         Me.InitializeComponentPart2()
-        Me.InitializeComponentPart3()
-        Me.InitializeComponentPart4()
-        Me.InitializeComponentPart5()
-        Me.InitializeComponentPart6()
-        Me.InitializeComponentPart7()
-        Me.InitializeComponentPart8()
         Me.InitializeComponentPart9()
         Me.InitializeComponentPart10()
     End Sub

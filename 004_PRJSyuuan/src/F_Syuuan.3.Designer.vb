@@ -744,11 +744,8 @@ Partial Public Class F_Syuuan
         Me.学級コンボ種類 = ComControl.ComHimaFormB.学級種類.学校の全クラス
         Me.Controls.SetChildIndex(Me.pnlUndoRedo, 0)
         Me.Controls.SetChildIndex(Me.btnTenkey, 0)
-        Me.Controls.SetChildIndex(Me.btnClose, 0)
-        Me.Controls.SetChildIndex(Me.btnCancel, 0)
         Me.Controls.SetChildIndex(Me.cmbClass, 0)
         Me.Controls.SetChildIndex(Me.pnlBase, 0)
-        Me.Controls.SetChildIndex(Me.pnlRight, 0)
         Me.Controls.SetChildIndex(Me.cmbWeek, 0)
         Me.Controls.SetChildIndex(Me.btnNextWeek, 0)
         Me.Controls.SetChildIndex(Me.btnBeforeWeek, 0)

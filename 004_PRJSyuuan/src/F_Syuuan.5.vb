@@ -271,10 +271,10 @@ Partial Public Class F_Syuuan
                         '単元に戻す
                         For Each val As String In tanvalues
 
-                            ' Each unit value must contain "K0UBUNSH01N". The part after it
+                            ' Each unit value contains "BRIDEZA" (fncGetTangen). The part after it
                             ' becomes the caption, and the whole unsplit value is the key into
                             ' Meate for that unit's materials.
-                            Dim menuF0 As String() = Split(val, "K0UBUNSH01N")
+                            Dim menuF0 As String() = Split(val, "BRIDEZA")
                             Dim subitem As New ToolStripMenuItem(menuF0(1))
 
                             MenuE.DropDownItems.Add(subitem)
@@ -366,7 +366,7 @@ Partial Public Class F_Syuuan
                             '単元に戻す
                             For Each val As String In tanvalues
 
-                                Dim menuF0 As String() = Split(val, "K0UBUNSH01N")
+                                Dim menuF0 As String() = Split(val, "BRIDEZA")
                                 Dim subitem As New ToolStripMenuItem(menuF0(1))
 
                                 MenuF.DropDownItems.Add(subitem)
@@ -448,7 +448,7 @@ Partial Public Class F_Syuuan
                             '単元に戻す
                             For Each val As String In tanvalues
 
-                                Dim menuF0 As String() = Split(val, "K0UBUNSH01N")
+                                Dim menuF0 As String() = Split(val, "BRIDEZA")
                                 Dim subitem As New ToolStripMenuItem(menuF0(1))
 
                                 MenuG.DropDownItems.Add(subitem)

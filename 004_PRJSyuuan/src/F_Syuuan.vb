@@ -67,11 +67,6 @@ Partial Public Class F_Syuuan
 
     Dim _ExecDate As DateTime
 
-    Enum 起動モード As Integer
-        FunctionID = 0
-        FuncClick = 1
-    End Enum
-
     Dim cms As ContextMenuStrip 'コンテキストメニュー
 
     ''' <summary>

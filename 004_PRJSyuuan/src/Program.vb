@@ -3,7 +3,8 @@ Imports ComShare.GL
 
 ''' <summary>
 ''' 起動: PRJ_Syuuan.exe 先生ID [年度]
-''' 全校管理アカウントは全校週案の設定 (F_ZenkoSyuuan) を開く。
+''' 全校管理アカウントは全校週案の設定 (F_ZenkoSyuuan)、先生は自分の学級の週案の作成 (F_Syuuan)、
+''' 管理職は学校のどの学級の週案も見る週案の作成 (F_Syuuan の 全校) を開く。
 ''' </summary>
 Module Program
 
@@ -34,9 +35,19 @@ Module Program
         G_DB.Connect()
         G_TC = New ComTeacher.TC(G_DB, G_SY, clsGlobal.G_TeacherId)
         clsGlobal.G_TeacherKbn = G_TC.D_TC_INFO.TeacherKbn
-        If G_TC.D_TC_INFO.TeacherKbn <> ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.全校) Then
+        If Not G_TC.全校管理アカウント Then
+            Dim cls As ComTeacher.TC_CLASS = G_TC.L_TC_CLASS.LIST.FirstOrDefault()
+            If cls IsNot Nothing Then
+                clsGlobal.G_ClassId = cls.ClassId
+                clsGlobal.G_Nen = cls.Nen
+            End If
+            Dim kanri As Boolean = G_TC.D_TC_INFO.TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.管理職)
+            Dim syu As New F_Syuuan With {.SyuuanMode = If(kanri, F_Syuuan.起動モード.全校, F_Syuuan.起動モード.通常), .ExecDate = Today}
+            syu.C_TCN = New ComTeacher.TCN(syu.MenuNo, G_DB, G_SY, G_TC, clsGlobal.G_TeacherId, clsGlobal.G_Nen, False, True)
+            syu.C_CL = New ComClass.CL
+            syu.C_CL.LoadData(clsGlobal.G_TeacherId, clsGlobal.G_ClassId, syu.MenuNo)
             G_DB.DisConnect(True)
-            MessageBox.Show("先生 " & clsGlobal.G_TeacherId & " の週案の画面は、まだありません。", "週案")
+            Application.Run(syu)
             Return
         End If
 

@@ -45,3 +45,28 @@ CREATE TABLE SY_GAKI (
     PRIMARY KEY (Gakisei, Gaki)
 );
 INSERT INTO SY_GAKI VALUES (1, 1, '1学期'), (1, 2, '2学期'), (1, 3, '3学期'), (2, 1, '前期'), (2, 2, '後期'), (3, 1, '1学期'), (3, 2, '2学期'), (3, 3, '3学期');
+-- 教科書 (準拠) ごとの単元 (TangenCd は単元のコード、Gaki は三学期制で教える学期) と、単元のめあて
+CREATE TABLE FX_KYOKASHO_TANGEN (
+    SubjectCd INTEGER NOT NULL,
+    JunkyoCd INTEGER NOT NULL,
+    Nen INTEGER NOT NULL,
+    TangenCd TEXT NOT NULL PRIMARY KEY,
+    TangenNm TEXT NOT NULL,
+    Jisuu INTEGER NOT NULL,
+    Gaki INTEGER NOT NULL
+);
+CREATE TABLE FX_MEATE (
+    TangenCd TEXT NOT NULL,
+    Sort INTEGER NOT NULL,
+    Meate TEXT NOT NULL,
+    PRIMARY KEY (TangenCd, Sort)
+);
+INSERT INTO FX_KYOKASHO_TANGEN VALUES
+    (1, 38, 1, '0138101', 'ひらがなを かこう', 10, 1), (1, 38, 1, '0138102', 'おはなしを よもう', 8, 1),
+    (1, 38, 1, '0138103', 'かたかなを かこう', 8, 2), (1, 38, 1, '0138104', 'しらせたいことを かこう', 10, 3),
+    (3, 2, 1, '0302101', 'なんばんめ', 4, 1), (3, 2, 1, '0302102', 'たしざん', 10, 1),
+    (3, 2, 1, '0302103', 'ひきざん', 10, 2), (3, 2, 1, '0302104', 'おおきい かず', 10, 3);
+INSERT INTO FX_MEATE VALUES
+    ('0138101', 1, 'ひらがなを ただしく かく'), ('0138101', 2, 'ことばを あつめる'),
+    ('0302101', 1, 'じゅんばんを かずで あらわす'),
+    ('0302102', 1, 'あわせて いくつかを かんがえる'), ('0302102', 2, 'ふえると いくつかを かんがえる');

@@ -39,6 +39,7 @@ CREATE TABLE D_SYUUAN (
     SubjectSeqNo INTEGER NOT NULL,
     Minutes NUMERIC NOT NULL DEFAULT 0,
     DummyFlag INTEGER NOT NULL DEFAULT 0,
+    Comment TEXT NOT NULL DEFAULT '',
     PRIMARY KEY (TeacherId, Nendo, ClassId, JidoId, YmdDate, Time, YojitsuKbn, ModuleNo)
 );
 CREATE TABLE M_JISUU (
@@ -186,4 +187,46 @@ CREATE TABLE D_SYUUAN_KOMA (
     Time INTEGER NOT NULL,
     Minutes NUMERIC NOT NULL DEFAULT 0,
     PRIMARY KEY (TeacherId, Nendo, ClassId, JidoId, Monday, YojitsuKbn, Time)
+);
+-- 週案の作成: 行事・朝の時間の行とメモの名前と表示、日ごとの行事予定と休日、先生の単元と道徳の教材
+CREATE TABLE M_PLANS (
+    TeacherId TEXT NOT NULL,
+    Nendo INTEGER NOT NULL,
+    GyoujiNm TEXT NOT NULL DEFAULT '行事',
+    GyoujiFlg INTEGER NOT NULL DEFAULT 1,
+    AsaKatudouNm TEXT NOT NULL DEFAULT '朝の時間',
+    AsaKatudouFlg INTEGER NOT NULL DEFAULT 1,
+    Memo TEXT NOT NULL DEFAULT 'メモ',
+    PRIMARY KEY (TeacherId, Nendo)
+);
+CREATE TABLE M_YOTEI (
+    TeacherId TEXT NOT NULL,
+    Nendo INTEGER NOT NULL,
+    ClassId TEXT NOT NULL DEFAULT '',
+    YmdDate TEXT NOT NULL,
+    Yotei TEXT NOT NULL DEFAULT '',
+    KyujitsuFlg INTEGER NOT NULL DEFAULT 0,
+    PRIMARY KEY (TeacherId, Nendo, YmdDate)
+);
+CREATE TABLE M_TANGEN (
+    TeacherId TEXT NOT NULL,
+    Nendo INTEGER NOT NULL,
+    Gaki INTEGER NOT NULL DEFAULT 1,
+    TangenKbn INTEGER NOT NULL DEFAULT 0,
+    SubjectCd INTEGER NOT NULL,
+    TangenCd TEXT NOT NULL,
+    TangenNm TEXT NOT NULL DEFAULT '',
+    JisakuFlg INTEGER NOT NULL DEFAULT 0,
+    Nen INTEGER NOT NULL,
+    PRIMARY KEY (TeacherId, Nendo, TangenCd)
+);
+CREATE TABLE M_DOTOKU_TANGEN (
+    TeacherId TEXT NOT NULL,
+    Nendo INTEGER NOT NULL,
+    Gaki INTEGER NOT NULL DEFAULT 1,
+    KyozaiCd TEXT NOT NULL,
+    KyozaiNm TEXT NOT NULL DEFAULT '',
+    NaiyoNm TEXT NOT NULL DEFAULT '',
+    HoryuFlg INTEGER NOT NULL DEFAULT 0,
+    PRIMARY KEY (TeacherId, Nendo, KyozaiCd)
 );

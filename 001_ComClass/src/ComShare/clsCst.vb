@@ -26,6 +26,21 @@ Namespace Global.ComShare.CS
             時間割用 = 1
             ''' <summary>学級を持たない先生 (専科)</summary>
             一般教員 = 2
+            ''' <summary>専科 (科目の学年で単元を引く)</summary>
+            Teacher = 2
+            ''' <summary>校長・教頭など: 週案の作成で学校のどの学級の週案も見る (全校)</summary>
+            管理職 = 3
+            事務職員 = 4
+            ''' <summary>学年の先生 (学級のコンボを出さない)</summary>
+            レベル = 5
+        End Enum
+
+        ''' <summary>教科コード (固定マスタ SY_SUBJECT) のうち、コードで分けて扱うもの</summary>
+        Public Enum 教科コード
+            理科 = 4
+            道徳 = 11
+            江陵高校家庭科 = 90
+            進路教科 = 91
         End Enum
 
         ''' <summary>学期制 (M_PERIOD.Gakisei、固定マスタ SY_GAKI の学期の名前の組)</summary>
@@ -35,6 +50,9 @@ Namespace Global.ComShare.CS
             二学期 = 2
             三学期3学期 = 3
         End Enum
+
+        ''' <summary>強調するタイトルの背景 (週案の作成の予定の見出し)</summary>
+        Public Shared ReadOnly Color_強調タイトルベース As System.Drawing.Color = System.Drawing.Color.FromArgb(255, 236, 204)
 
         ''' <summary>標準1時数 (1コマ) の分数に選べる範囲 (5分刻み)</summary>
         Public Const 最小授業時間 As Integer = 30

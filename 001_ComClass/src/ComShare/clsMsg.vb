@@ -20,6 +20,8 @@ Namespace Global.ComShare.MS
             学期の期間が正しくありません
             科目の初期設定_Q
             対象がありません
+            情報_クラス週案読込み
+            情報_クラス週案読込みエラー
         End Enum
 
         Private Shared ReadOnly _Text As New Dictionary(Of メッセージID, String) From {
@@ -36,10 +38,12 @@ Namespace Global.ComShare.MS
             {メッセージID.開始週以降の週を指定してください, "終了週には開始週以降の週を指定してください。"},
             {メッセージID.学期の期間が正しくありません, "学期の期間が正しくありません。各学期は初日を最終日より前にし、前の学期の後に続けてください。"},
             {メッセージID.科目の初期設定_Q, "科目が登録されていません。標準の教科を科目として登録します。よろしいですか。"},
-            {メッセージID.対象がありません, "{0}がありません。"}}
+            {メッセージID.対象がありません, "{0}がありません。"},
+            {メッセージID.情報_クラス週案読込み, "クラス全体の週案を、入力の無いコマに読み込みます。よろしいですか。"},
+            {メッセージID.情報_クラス週案読込みエラー, "クラス全体の週案に入力がありません。"}}
 
         ''' <summary>問い合わせのメッセージ (はい/いいえ で答える)</summary>
-        Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q, メッセージID.科目の初期設定_Q}
+        Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q, メッセージID.科目の初期設定_Q, メッセージID.情報_クラス週案読込み}
 
         Public Shared Function ShowMessage(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, Optional ByVal prmArg As String = "") As DialogResult
             If _Question.Contains(prmID) Then

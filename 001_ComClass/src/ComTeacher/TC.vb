@@ -22,6 +22,8 @@ Namespace Global.ComTeacher
         Public Property L_TC_PRINT_DEFAULT As LIST_TC_PRINT_DEFAULT
         ''' <summary>専科として受け持つ教科</summary>
         Public Property L_TC_SENKA As LIST_TC_SENKA
+        ''' <summary>日ごとの行事予定と休日</summary>
+        Public Property L_TC_YOTEI As LIST_TC_YOTEI
 
         ''' <summary>全校の設定をする管理アカウントか</summary>
         Public ReadOnly Property 全校管理アカウント As Boolean
@@ -42,6 +44,7 @@ Namespace Global.ComTeacher
             L_TC_PERIOD = New LIST_TC_PERIOD(prmDB, prmTeacherId)
             L_TC_PRINT_DEFAULT = New LIST_TC_PRINT_DEFAULT(prmDB, prmTeacherId)
             L_TC_SENKA = New LIST_TC_SENKA(prmDB, prmTeacherId)
+            L_TC_YOTEI = New LIST_TC_YOTEI(prmDB, prmTeacherId)
             D_TC_INFO.Gakisei = L_TC_PERIOD.LIST(0).Gakisei
         End Sub
     End Class

@@ -8,6 +8,8 @@ Namespace Global.ComTeacher
         Public Property TeacherId As String = String.Empty
         Public Property Nen As Integer = -1
         Public Property Kumi As String = String.Empty
+        ''' <summary>児童の学級 (児童週案) のときの児童、学級全体なら Nothing</summary>
+        Public Property JD_BASE As ComClass.JD_BASE
 
         Public Overrides Function ToString() As String
             Return Nen.ToString() & "年" & Kumi & "組"

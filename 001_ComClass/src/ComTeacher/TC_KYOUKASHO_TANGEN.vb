@@ -8,6 +8,10 @@ Namespace Global.ComTeacher
         Public Property TangenNm As String = String.Empty
         Public Property Jisuu As Decimal
         Public Property Gaki As Integer = 1
+        ''' <summary>教科名、単元のコード (先生の単元は単元番号、固定マスタの単元はそのコード)、1:自作の単元</summary>
+        Public Property SubjectNm As String = String.Empty
+        Public Property KyoukashoTangenCd As String = String.Empty
+        Public Property JisakuFlg As Integer = 0
     End Class
 
     ''' <summary>
@@ -21,6 +25,33 @@ Namespace Global.ComTeacher
         Public Sub Reload(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String, ByVal prmClassId As String)
             LIST = Read(prmDB, prmTeacherId)
         End Sub
+
+        ''' <summary>
+        ''' 先生の単元を読み、学期・教科書の設定で選んだ教科書 (M_SYUUAN_JUNKYO) のうち先生の単元が無い学年・教科は、
+        ''' その教科書の単元 (学期は固定マスタのもの) を固定マスタ (GL.Path.P_FixPass) から足す。
+        ''' </summary>
+        Public Sub LoadKyokasho(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
+            LIST = Read(prmDB, prmTeacherId)
+            Dim fix As New ComLib.DB.clsDB
+            fix.Connect(ComShare.GL.Path.P_FixPass, False)
+            Try
+                For Each j As DataRow In prmDB.Fill("SELECT * FROM M_SYUUAN_JUNKYO WHERE TeacherId = ? AND Nendo = ?", prmTeacherId, ComShare.GL.G_Nendo).Rows
+                    If LIST.Exists(Function(t) t.Nen = CInt(j("Nen")) AndAlso t.SubjectCd = CInt(j("SubjectCd"))) Then Continue For
+                    For Each dr As DataRow In fix.Fill("SELECT t.*, s.SubjectNm FROM FX_KYOKASHO_TANGEN t JOIN SY_SUBJECT s ON s.SubjectCd = t.SubjectCd" &
+                                                       " WHERE t.Nen = ? AND t.SubjectCd = ? AND t.JunkyoCd = ? ORDER BY t.TangenCd", j("Nen"), j("SubjectCd"), j("JunkyoCd")).Rows
+                        LIST.Add(New TC_KYOUKASHO_TANGEN With {.Nen = CInt(dr("Nen")), .SubjectCd = CInt(dr("SubjectCd")), .SubjectNm = CStr(dr("SubjectNm")),
+                                                               .KyoukashoTangenCd = CStr(dr("TangenCd")), .TangenNm = CStr(dr("TangenNm")), .Jisuu = CDec(dr("Jisuu")), .Gaki = CInt(dr("Gaki"))})
+                    Next
+                Next
+            Finally
+                fix.DisConnect(True)
+            End Try
+        End Sub
+
+        ''' <summary>学年 prmNen (-1 は全学年) の学期 prmGaki の単元。</summary>
+        Public Function FindList(ByVal prmNen As Integer, ByVal prmGaki As Integer) As List(Of TC_KYOUKASHO_TANGEN)
+            Return LIST.FindAll(Function(t) (prmNen = -1 OrElse t.Nen = prmNen) AndAlso t.Gaki = prmGaki)
+        End Function
 
         ''' <summary>学級担任 (G_TeacherId) の単元を学期に振り分ける。</summary>
         Public Sub 学期振り分け学担(ByVal prmTCN As TCN, ByVal prmCL As ComClass.CL)
@@ -62,6 +93,7 @@ Namespace Global.ComTeacher
             For Each dr As DataRow In prmDB.Fill("SELECT * FROM M_KYOUKASHO_TANGEN WHERE TeacherId = ? AND Nendo = ? ORDER BY Nen, SubjectCd, TangenNo",
                                                  prmTeacherId, ComShare.GL.G_Nendo).Rows
                 ls.Add(New TC_KYOUKASHO_TANGEN With {.Nen = CInt(dr("Nen")), .SubjectCd = CInt(dr("SubjectCd")), .TangenNo = CInt(dr("TangenNo")),
+                                                     .KyoukashoTangenCd = CStr(dr("TangenNo")), .SubjectNm = ComSys.SY_Find.FindData(ComDB.DBGlobal.G_SY.L_SY_SUBJECT, CInt(dr("SubjectCd"))).SubjectNm,
                                                      .TangenNm = CStr(dr("TangenNm")), .Jisuu = CDec(dr("Jisuu")), .Gaki = CInt(dr("Gaki"))})
             Next
             Return ls

@@ -111,6 +111,15 @@ Namespace Global.ComTeacher
             Next
         End Sub
 
+        ''' <summary>
+        ''' 学期 prmGaki (-1 は全学期) の週で、prmFrom から prmTo (yyyyMMdd) までの日を含むもの。無ければ Week が -1 の新しい週
+        ''' (prmWeek, prmWeekF, prmWeekT は使わない)。
+        ''' </summary>
+        Public Function FindData(ByVal prmGaki As Integer, ByVal prmWeek As Integer, ByVal prmWeekF As String, ByVal prmWeekT As String,
+                                 ByVal prmFrom As String, ByVal prmTo As String) As TC_PERIOD_WEEK
+            Return If(LIST.Find(Function(w) (prmGaki = -1 OrElse w.Gaki = prmGaki) AndAlso w.WeekF <= prmTo AndAlso prmFrom <= w.WeekT), New TC_PERIOD_WEEK)
+        End Function
+
         ''' <summary>prmTeacherId の今年度の週を G_DB (接続済み) に書き直す。</summary>
         Public Sub updateM_PERIOD_WEEK(ByVal prmTeacherId As String)
             ComDB.DBGlobal.G_DB.Execute("DELETE FROM M_PERIOD_WEEK WHERE TeacherId = ? AND Nendo = ?", False, prmTeacherId, ComShare.GL.G_Nendo)

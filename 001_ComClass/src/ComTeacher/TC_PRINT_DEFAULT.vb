@@ -115,6 +115,11 @@ Namespace Global.ComTeacher
             Return Registered("週案印刷情報その他")
         End Function
 
+        ''' <summary>週案の単元の一覧の元 (S01 "1": 教科書の単元、それ以外: 先生が設定した単元) (無ければ作って一覧に入れる)</summary>
+        Public Function 週案参照単元() As TC_PRINT_DEFAULT
+            Return Registered("週案参照単元")
+        End Function
+
         Private Function Registered(ByVal prmTitle As String) As TC_PRINT_DEFAULT
             Dim p As TC_PRINT_DEFAULT = LIST.Find(Function(x) x.Title = prmTitle)
             If p Is Nothing Then

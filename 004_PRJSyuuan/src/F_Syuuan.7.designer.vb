@@ -1,4 +1,0 @@
-Partial Public Class F_Syuuan
-    Inherits PRJ_Syuuan.F_SyuuanMain
-
-End Class
