@@ -20,6 +20,10 @@ Partial Public Class F_Syuuan
 #Region "初期化"
     Private Sub F_Syuuan_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         _LoadFlg = True
+        ' 学期は、開く日 (ExecDate) の週の学期
+        Dim ymd As String = _ExecDate.ToString("yyyyMMdd")
+        Dim week As ComTeacher.TC_PERIOD_WEEK = C_TCN.L_TC_PERIOD_WEEK.FindData(-1, -1, "", "", ymd, ymd)
+        If week.Week > -1 Then cmbGaki.SelectedValue = week.Gaki
         ProcInit()
         G_DB.Connect()
         Try
