@@ -33,6 +33,13 @@ Public Class JD_MSUBJECT
         Return c
     End Function
 
+    ''' <summary>専科の学年 (科目の学年)</summary>
+    Public ReadOnly Property SenkaNen As Integer
+        Get
+            Return Nen
+        End Get
+    End Property
+
     Public Function GetSubKamokuCount() As Integer
         Return SubKamoku.Count
     End Function
