@@ -18,6 +18,11 @@ Public Class CL
     Public Property L_JD_JIKANWARI_KOMA As LIST_JD_JIKANWARI_KOMA
     Public Property C_JD_JIKANWARI_KOMA As LIST_JD_JIKANWARI_KOMA
     Public Property Z_JD_JIKANWARI_KOMA As LIST_JD_JIKANWARI_KOMA
+    ''' <summary>時間割の見出し: 学級の (C_: L_ と同じ)、全校の (Z_)</summary>
+    Public Property C_JD_JIKANWARI_NAME As LIST_JD_JIKANWARI_NAME
+    Public Property Z_JD_JIKANWARI_NAME As LIST_JD_JIKANWARI_NAME
+    ''' <summary>全校週案の設定の公開</summary>
+    Public Property Z_JD_SYUUAN_OPEN As LIST_JD_SYUUAN_OPEN
     ''' <summary>読み込む全校の標準時数 (CLS_Syuuan.ReadZenko が読む)</summary>
     Public Property Z_JD_JISUU As LIST_JD_JISUU
     ''' <summary>週案の週ごとの時限の授業時間</summary>
@@ -41,6 +46,9 @@ Public Class CL
         L_JD_JIKANWARI_KOMA = New LIST_JD_JIKANWARI_KOMA(db, prmTeacherId)
         C_JD_JIKANWARI_KOMA = L_JD_JIKANWARI_KOMA
         Z_JD_JIKANWARI_KOMA = New LIST_JD_JIKANWARI_KOMA(db, "ZENKO")
+        C_JD_JIKANWARI_NAME = L_JD_JIKANWARI_NAME
+        Z_JD_JIKANWARI_NAME = New LIST_JD_JIKANWARI_NAME(db, "ZENKO", LIST_JD_SYUUAN.Enum週案種別.クラス週案)
+        Z_JD_SYUUAN_OPEN = New LIST_JD_SYUUAN_OPEN(db)
         L_JD_SYUUAN_KOMA = New LIST_JD_SYUUAN_KOMA(db, prmTeacherId, kind, prmClassId)
     End Sub
 

@@ -27,6 +27,11 @@ Public Class LIST_JD_JIKANWARI_KOMA
         Next
     End Sub
 
+    ''' <summary>番号 prmRenNo の時間割の時限 (時限の順)。</summary>
+    Public Function FindList(ByVal prmRenNo As Integer) As List(Of JD_JIKANWARI_KOMA)
+        Return LIST.FindAll(Function(x) x.RenNo = prmRenNo).OrderBy(Function(x) x.Time).ToList()
+    End Function
+
     ''' <summary>学年 prmNen の番号 prmRenNo の時間割の時限 prmTime。無ければ Nothing。</summary>
     Public Function FindData(ByVal prmNen As Integer, ByVal prmRenNo As Integer, ByVal prmTime As Integer) As JD_JIKANWARI_KOMA
         Return LIST.Find(Function(x) x.Nen = prmNen AndAlso x.RenNo = prmRenNo AndAlso x.Time = prmTime)

@@ -13,6 +13,16 @@ Public Class JD_JIKANWARI_NAME
     Public Property RangeT As String = String.Empty
     ''' <summary>0:クラス週案の時間割 1:児童週案の時間割</summary>
     Public Property SyuuanType As Integer = 0
+    ''' <summary>一覧で選べない見出しの行 (児童週案で学級の時間割を並べるとき)</summary>
+    Public Property Header As Boolean
+    ''' <summary>児童週案の児童の名前 (一覧に添える)</summary>
+    Public Property JidoNm As String = String.Empty
+    ''' <summary>学級の時間割なら学級 (児童週案で読むとき)</summary>
+    Public Property ClassId As String = String.Empty
+
+    Public Overrides Function ToString() As String
+        Return If(JidoNm = String.Empty, "", JidoNm & ": ") & Name
+    End Function
 End Class
 
 ''' <summary>
@@ -24,6 +34,13 @@ Public Class LIST_JD_JIKANWARI_NAME
     Public Property LIST As New List(Of JD_JIKANWARI_NAME)
     ''' <summary>この一覧の週案種別 (0:クラス週案 1:児童週案)</summary>
     Public _SyuuanType As Integer = 0
+
+    ''' <summary>時間割の種別 (教科: 一覧の先頭の既定の行)</summary>
+    Public Enum Enum週案種別
+        クラス週案 = 0
+        児童週案 = 1
+        教科 = 2
+    End Enum
     ''' <summary>番号の初め: 全校管理アカウント ("ZENKO") は 1、先生は 26 (どちらも 25 件まで)</summary>
     Private ReadOnly _FirstRenNo As Integer
 
@@ -40,6 +57,18 @@ Public Class LIST_JD_JIKANWARI_NAME
     Public Function FindData(ByVal prmNen As Integer, ByVal prmRenNo As Integer) As JD_JIKANWARI_NAME
         Return LIST.Find(Function(x) x.Nen = prmNen AndAlso x.RenNo = prmRenNo)
     End Function
+
+    ''' <summary>学年 prmNen (0 以下はどの学年も) の、日 prmDate を使用期間に含む最初の時間割。無ければ Nothing。</summary>
+    Public Function FindData(ByVal prmNen As Integer, ByVal prmDate As Date) As JD_JIKANWARI_NAME
+        Dim ymd As String = prmDate.ToString("yyyyMMdd")
+        Return LIST.Find(Function(x) (prmNen <= 0 OrElse x.Nen = prmNen) AndAlso x.RangeF <= ymd AndAlso (x.RangeT = String.Empty OrElse ymd <= x.RangeT))
+    End Function
+
+    Public ReadOnly Property Count As Integer
+        Get
+            Return LIST.Count
+        End Get
+    End Property
 
     ''' <summary>学年 prmNen の空いている最初の番号に時間割を足して返す。25 件あれば Nothing。</summary>
     Public Function AddNew(ByVal prmName As String, ByVal prmNen As Integer, ByVal prmRangeF As String, ByVal prmRangeT As String) As JD_JIKANWARI_NAME

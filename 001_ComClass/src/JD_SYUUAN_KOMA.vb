@@ -23,6 +23,12 @@ Public Class LIST_JD_SYUUAN_KOMA
         Next
     End Sub
 
+    ''' <summary>月曜日 prmMonday の週の予定/実施 prmYJ の時限の授業時間を、時間割の時限 prmKoma のものにする。</summary>
+    Public Sub Copy(ByVal prmMonday As String, ByVal prmYJ As Integer, ByVal prmKoma As List(Of JD_JIKANWARI_KOMA))
+        LIST.RemoveAll(Function(x) x.Monday = prmMonday AndAlso x.YojitsuKbn = prmYJ)
+        LIST.AddRange(prmKoma.Select(Function(k) New JD_SYUUAN_KOMA With {.Monday = prmMonday, .YojitsuKbn = prmYJ, .Time = k.Time, .Minutes = k.Minutes}))
+    End Sub
+
     ''' <summary>月曜日 prmMonday の週の予定/実施 prmYJ の時限 prmTime。無ければ Nothing。</summary>
     Public Function FindData(ByVal prmMonday As String, ByVal prmYJ As Integer, ByVal prmTime As Integer) As JD_SYUUAN_KOMA
         Return LIST.Find(Function(x) x.Monday = prmMonday AndAlso x.YojitsuKbn = prmYJ AndAlso x.Time = prmTime)

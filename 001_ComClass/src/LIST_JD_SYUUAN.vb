@@ -45,6 +45,30 @@ Public Class LIST_JD_SYUUAN
         LIST.Add(prmData)
     End Sub
 
+    ''' <summary>月曜日 prmMonday (yyyyMMdd) の週 (日曜まで) の予定/実施 prmYJ のコマを除く。</summary>
+    Public Sub Clear(ByVal prmMonday As String, ByVal prmYJ As Integer)
+        Dim sunday As String = ComShare.clsUtil.StringToDate(prmMonday, "yyyyMMdd").AddDays(6).ToString("yyyyMMdd")
+        LIST.RemoveAll(Function(x) x.YojitsuKbn = prmYJ AndAlso prmMonday <= x.datDate AndAlso x.datDate <= sunday)
+    End Sub
+
+    ''' <summary>
+    ''' 時間割 prmName (学年・番号) の曜日・時限の科目を、月曜日 prmMonday の週の予定/実施 prmYJ のコマにする。
+    ''' 分数は時間割のその時限の授業時間 (無ければ標準1時数の分数)。
+    ''' </summary>
+    Public Sub PasteJikanwari(ByVal prmTCN As ComTeacher.TCN, ByVal prmCL As CL, ByVal prmName As JD_JIKANWARI_NAME, ByVal prmMonday As String, ByVal prmYJ As Integer)
+        Dim monday As Date = ComShare.clsUtil.StringToDate(prmMonday, "yyyyMMdd")
+        Dim standard As Integer = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.週案時数表().標準１時数の分数
+        For Each j As JD_JIKANWARI In prmCL.L_JD_JIKANWARI.FindList(prmName.RenNo, -1, -1).Where(Function(x) x.Nen = prmName.Nen)
+            Dim subj As JD_MSUBJECT = prmCL.L_JD_MSUBJECT.FindData(j.SubjectSeqNo)
+            Dim koma As JD_JIKANWARI_KOMA = prmCL.L_JD_JIKANWARI_KOMA.FindData(prmName.Nen, prmName.RenNo, j.Time)
+            Dim syu As New JD_SYUUAN With {.TeacherId = _TeacherId, .ClassId = _ClassId, .JidoId = _JidoId, .Nendo = ComShare.GL.G_Nendo,
+                                           .datDate = monday.AddDays(CInt(j.Weekday) - 1).ToString("yyyyMMdd"), .intTime = j.Time, .YojitsuKbn = prmYJ}
+            syu.Modules.Add(New JD_MODULE With {.SubjectCd = If(subj Is Nothing, j.SubjectSeqNo, subj.SubjectCd), .SubjectSeqNo = j.SubjectSeqNo,
+                                                .Minutes = If(koma Is Nothing, standard, koma.Minutes)})
+            SetData(syu)
+        Next
+    End Sub
+
     ''' <summary>
     ''' この一覧の先生・学級・児童の今年度の週案を G_DB (接続済み) に書き直す。科目の無いコマは SubjectSeqNo -1 の一行で文だけを持つ。
     ''' </summary>

@@ -26,6 +26,36 @@ Public Class ComEdit
     Public Property TextVAlign As AlignVertical
     Public Property TextMargins As Margins
     Public Property WrapMode As WrapMode
+    Public Property ScrollBarMode As ScrollBarMode
+    Public Property DisabledForeColor As Color
+
+    ''' <summary>折り返す (TextBox の WordWrap)</summary>
+    Public Property WordWrapEx As Boolean
+        Get
+            Return Me.WordWrap
+        End Get
+        Set(value As Boolean)
+            Me.WordWrap = value
+        End Set
+    End Property
+
+    ''' <summary>右クリックのメニューの「前週から転写」を選んだ</summary>
+    Public Event PasteFromLastWeek(ByVal sender As Object, ByVal e As PasteFromLastWeekEventArgs)
+
+    ''' <summary>右クリックで「前週から転写」のメニューを出す (ShowContextMenu によらない)</summary>
+    Public Property EnableFromLastWeek As Boolean
+        Get
+            Return Me.ContextMenuStrip IsNot Nothing
+        End Get
+        Set(value As Boolean)
+            If Not value Then
+                Me.ContextMenuStrip = Nothing
+            ElseIf Me.ContextMenuStrip Is Nothing Then
+                Me.ContextMenuStrip = New ContextMenuStrip
+                Me.ContextMenuStrip.Items.Add("前週から転写", Nothing, Sub() RaiseEvent PasteFromLastWeek(Me, New PasteFromLastWeekEventArgs))
+            End If
+        End Set
+    End Property
 
     ' 画面設計の初期化の前後に呼ばれる (InputMan の入力欄と同じく)。ここでは何もしない。
     Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
@@ -57,4 +87,9 @@ Public Class ComEdit
         If Not NoChangeBackColor AndAlso Not ActiveBackColor.IsEmpty Then Me.BackColor = _BackColor
     End Sub
 
+End Class
+
+''' <summary>ComEdit.PasteFromLastWeek の引数</summary>
+Public Class PasteFromLastWeekEventArgs
+    Inherits EventArgs
 End Class

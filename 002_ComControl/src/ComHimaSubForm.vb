@@ -9,6 +9,7 @@ Public Class ComHimaSubForm
         Gray
         緑
         水色
+        Blue
     End Enum
 
     Protected Friend WithEvents pnlTitle As Panel
@@ -64,6 +65,7 @@ Public Class ComHimaSubForm
                 Case タイトルカラー.Gray : pnlTitle.BackColor = Color.DimGray
                 Case タイトルカラー.緑 : pnlTitle.BackColor = Color.FromArgb(76, 153, 76)
                 Case タイトルカラー.水色 : pnlTitle.BackColor = Color.FromArgb(70, 160, 210)
+                Case タイトルカラー.Blue : pnlTitle.BackColor = Color.FromArgb(51, 102, 204)
                 Case Else : pnlTitle.BackColor = Color.FromArgb(255, 153, 51)
             End Select
         End Set

@@ -93,6 +93,15 @@ Public Class F_SyuuanMemo
 
         ' OK edits the record that OnShown read.
         md_syuuan_save = Me.P_CL.L_JD_SYUUAN_SAVE.FindData(P_MONDAY)
+        If String.IsNullOrEmpty(md_syuuan_save.TeacherId) Then
+            md_syuuan_save.TeacherId = ComShare.GL.G_TeacherId
+            md_syuuan_save.ClassId = ComShare.GL.G_ClassId
+            md_syuuan_save.JidoId = ComShare.GL.G_JidoId
+            md_syuuan_save.Nendo = ComShare.GL.G_Nendo
+            md_syuuan_save.Monday = P_MONDAY
+            md_syuuan_save.YojitsuKbn = 0
+            Me.P_CL.L_JD_SYUUAN_SAVE.SetData(md_syuuan_save)
+        End If
 
         'メモ
         md_syuuan_save.YMemo = txtMemoYotei.Text

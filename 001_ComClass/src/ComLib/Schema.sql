@@ -230,3 +230,10 @@ CREATE TABLE M_DOTOKU_TANGEN (
     HoryuFlg INTEGER NOT NULL DEFAULT 0,
     PRIMARY KEY (TeacherId, Nendo, KyozaiCd)
 );
+-- 学年ごとの全校週案の設定・年間指導計画の公開
+CREATE TABLE D_SYUUAN_OPEN (
+    Nendo INTEGER NOT NULL,
+    Nen INTEGER NOT NULL,
+    OpenFlg INTEGER NOT NULL DEFAULT 0,
+    PRIMARY KEY (Nendo, Nen)
+);

@@ -31,6 +31,7 @@ Namespace Global.ComShare.CS
             ''' <summary>校長・教頭など: 週案の作成で学校のどの学級の週案も見る (全校)</summary>
             管理職 = 3
             事務職員 = 4
+            事務 = 4
             ''' <summary>学年の先生 (学級のコンボを出さない)</summary>
             レベル = 5
         End Enum

@@ -22,6 +22,8 @@ Namespace Global.ComShare.MS
             対象がありません
             エラーメッセージ
             利用可能時間制_保存メッセージ
+            未保存エラー
+            _020クリア
             情報_クラス週案読込み
             情報_クラス週案読込みエラー
         End Enum
@@ -42,12 +44,14 @@ Namespace Global.ComShare.MS
             {メッセージID.科目の初期設定_Q, "科目が登録されていません。標準の教科を科目として登録します。よろしいですか。"},
             {メッセージID.対象がありません, "{0}がありません。"},
             {メッセージID.エラーメッセージ, "{0}が重複しています。"},
+            {メッセージID.未保存エラー, "{0}を時間割で置き換えます。よろしいですか。"},
+            {メッセージID._020クリア, "{0}をクリアします。よろしいですか。"},
             {メッセージID.利用可能時間制_保存メッセージ, "読み込む科目のカテゴリーが設定されていません。保存してよろしいですか。"},
             {メッセージID.情報_クラス週案読込み, "クラス全体の週案を、入力の無いコマに読み込みます。よろしいですか。"},
             {メッセージID.情報_クラス週案読込みエラー, "クラス全体の週案に入力がありません。"}}
 
         ''' <summary>問い合わせのメッセージ (はい/いいえ で答える)</summary>
-        Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q, メッセージID.科目の初期設定_Q, メッセージID.利用可能時間制_保存メッセージ, メッセージID.情報_クラス週案読込み}
+        Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q, メッセージID.科目の初期設定_Q, メッセージID.利用可能時間制_保存メッセージ, メッセージID.情報_クラス週案読込み, メッセージID.未保存エラー, メッセージID._020クリア}
 
         Public Shared Function ShowMessage(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, Optional ByVal prmArg As String = "") As DialogResult
             If _Question.Contains(prmID) Then

@@ -16,6 +16,11 @@ Namespace Global.ComShare
             Return prmSubjectSeqNo
         End Function
 
+        ''' <summary>prmDate の週の月曜日 (日曜日は前の月曜日)</summary>
+        Public Function GetMonday(ByVal prmDate As Date) As Date
+            Return prmDate.Date.AddDays(-((CInt(prmDate.DayOfWeek) + 6) Mod 7))
+        End Function
+
         Public Function StringToDate(ByVal prmValue As String, ByVal prmFormat As String) As Date
             Return Date.ParseExact(prmValue, prmFormat, Globalization.CultureInfo.InvariantCulture)
         End Function
