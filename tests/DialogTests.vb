@@ -48,4 +48,162 @@ Public Class DialogTests
         End Using
     End Sub
 
+    ''' <summary>Opens the weekly plan editor for T001 on Wednesday 2026/5/13 (as EditorTests does), runs prmAct once it is shown, then メニューに戻る. It runs as the start runs it (Application.Run), so that hiding it for a settings screen does not end it.</summary>
+    Private Shared Sub Editor(db As TestDb, prmAct As Action(Of F_Syuuan))
+        db.Fix()
+        ComShare.GL.G_TeacherId = "T001"
+        ComShare.GL.G_ClassId = "C0101"
+        ComShare.GL.G_Nen = 1
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T001")
+        ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
+        Using f As New F_Syuuan With {.SyuuanMode = F_Syuuan.起動モード.通常, .ExecDate = #5/13/2026#}
+            f.C_TCN = New ComTeacher.TCN(f.MenuNo, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, "T001", 1, False, True)
+            f.C_CL = New ComClass.CL
+            f.C_CL.LoadData("T001", "C0101", f.MenuNo)
+            ComDB.DBGlobal.G_DB.DisConnect(True)
+            AddHandler f.Shown, Sub() f.BeginInvoke(Sub()
+                                                        prmAct(f)
+                                                        If f.Visible Then Ui.Click(Ui.Find(Of Control)(f, "btnClose"))
+                                                    End Sub)
+            Application.Run(f)
+        End Using
+        ComDB.DBGlobal.G_DB.Connect()
+    End Sub
+
+    ''' <summary>Enters prmText into a box of a form and leaves it, as the user does.</summary>
+    Private Shared Sub Enter(f As Form, name As String, text As String)
+        Dim c = Ui.Find(Of Control)(f, name)
+        c.Text = text
+        GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Clicks prmButton of the editor; the dialog it opens gets prmAct, then its OK.</summary>
+    Private Shared Sub Dialog(f As Form, prmButton As String, prmAct As Action(Of Form))
+        Ui.OnNextForm(Sub(d)
+                          prmAct(d)
+                          Ui.Click(Ui.Find(Of Control)(d, "btnOK"))
+                      End Sub)
+        Ui.Click(Ui.Find(Of Control)(f, prmButton))
+    End Sub
+
+    Private Shared Function Text(f As Form, ParamArray names As String()) As String
+        Return String.Join(" ", names.Select(Function(n) Ui.Find(Of Control)(f, n).Text))
+    End Function
+
+    Private Shared Function Rows(sql As String) As String
+        Return String.Join(" ", ComDB.DBGlobal.G_DB.Fill(sql).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+    End Function
+
+    <Fact>
+    Public Sub ClearEmptiesTheChosenDaysOnly()
+        Using db As New TestDb
+            Editor(db, Sub(f)
+                           Enter(f, "cmbGetuT1_1", "国語")
+                           Enter(f, "cmbKaT1_1", "算数")
+                           Dialog(f, "btnSyuuanClear", Sub(d)
+                                                           For Each c In {"chkKa", "chkSui", "chkMoku", "chkKin", "chkDo", "chkNiti"}
+                                                               Ui.Find(Of CheckBox)(d, c).Checked = False
+                                                           Next
+                                                           Ui.Find(Of CheckBox)(d, "chkGetu").Checked = True
+                                                           Ui.AnswerMessage(DialogResult.Yes)
+                                                       End Sub)
+                           Assert.Equal(" 算数", Text(f, "cmbGetuT1_1", "cmbKaT1_1"))
+                       End Sub)
+            Assert.Equal("20260512", Rows("SELECT YmdDate FROM D_SYUUAN"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MemoOfANewWeekIsShownAndSaved()
+        Using db As New TestDb
+            Editor(db, Sub(f)
+                           Dialog(f, "btnMemo", Sub(d) Ui.Find(Of Control)(d, "txtMemoYotei").Text = "持ち物")
+                           Assert.Equal("持ち物", Text(f, "txtMemo"))
+                       End Sub)
+            Assert.Equal("持ち物", Rows("SELECT YMemo FROM M_SYUUAN_SAVE WHERE Monday = '20260511'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TimetableIsLoadedIntoTheShownWeek()
+        Using db As New TestDb
+            db.Exec("INSERT INTO M_JIKANWARI_NAME (TeacherId, Nendo, Nen, RenNo, Name) VALUES ('T001', 2026, 1, 26, '前期')")
+            db.Exec("INSERT INTO M_JIKANWARI (TeacherId, Nendo, Nen, RenNo, Weekday, Time, SubjectSeqNo) VALUES ('T001', 2026, 1, 26, 1, 1, 1), ('T001', 2026, 1, 26, 2, 3, 3)")
+            Editor(db, Sub(f)
+                           Dialog(f, "btnJikanwariSet", Sub(d) Ui.AnswerMessage(DialogResult.Yes))
+                           Assert.Equal("国語 算数", Text(f, "cmbGetuT1_1", "cmbKaT3_1"))
+                       End Sub)
+            Assert.Equal("20260511 20260512", Rows("SELECT YmdDate FROM D_SYUUAN ORDER BY YmdDate"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PlanOfTheChosenDaysIsPastedIntoTheActual()
+        Using db As New TestDb
+            Editor(db, Sub(f)
+                           Enter(f, "cmbGetuT1_1", "国語")
+                           Enter(f, "txtGetuT1", "ひらがな")
+                           Ui.Find(Of RadioButton)(f, "rdbResult").Checked = True
+                           Assert.True(Ui.Find(Of Control)(f, "btnPlanPaste").Visible)
+                           Dialog(f, "btnPlanPaste", Sub(d) Ui.Find(Of CheckBox)(d, "chkGetu").Checked = True)
+                           Assert.Equal("国語 ひらがな", Text(f, "cmbGetuT1_1", "txtGetuT1"))
+                       End Sub)
+            Assert.Equal("0 1", Rows("SELECT YojitsuKbn FROM D_SYUUAN ORDER BY YojitsuKbn"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PreviousWeekAndHoursWindowsFollowTheEditor()
+        Using db As New TestDb
+            Editor(db, Sub(f)
+                           Enter(f, "cmbGetuT1_1", "国語")
+                           Ui.Click(Ui.Find(Of Control)(f, "btnCallJisuu"))
+                           Dim jisu = Application.OpenForms.OfType(Of F_SyuuanJisu).Single()
+                           Enter(f, "cmbKaT2_1", "国語")
+                           Dim row As Func(Of String) = Function() String.Join(" ", Ui.Find(Of DataGridView)(jisu, "grdJisu").Rows(0).Cells.Cast(Of DataGridViewCell).Take(4).Select(Function(c) c.Value))
+                           Assert.Equal("国語 2 2 2", row())
+                           Ui.Click(Ui.Find(Of Control)(f, "btnNextWeek"))
+                           Ui.Click(Ui.Find(Of Control)(f, "btnBeforeRefer"))
+                           Dim history = Application.OpenForms.OfType(Of F_SyuuanHistory).Single()
+                           Dim grid = Ui.Find(Of DataGridView)(history, "grdHistory")
+                           Assert.Equal("5/11 (月) 国語", grid.Columns(2).HeaderText & " " & grid.Rows(2).Cells(2).Value.ToString())
+                           Assert.Equal("国語 0 2 2", row())
+                       End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EventsWrittenInTheEventsFormShowInTheEventsRow()
+        Using db As New TestDb
+            Editor(db, Sub(f)
+                           Ui.OnNextForm(Sub(d)
+                                             Dim grid = Ui.Find(Of DataGridView)(d, "grdYotei")
+                                             grid.Rows(0).Cells(1).Value = "遠足"
+                                             grid.Rows(2).Cells(2).Value = True
+                                             Ui.Find(Of Button)(d, "btnOK").PerformClick()
+                                         End Sub)
+                           Ui.Click(Ui.Find(Of Control)(f, "btnEventPlan"))
+                           Assert.Equal("遠足 True", Text(f, "txtGetuE") & " " & Ui.Find(Of CheckBox)(f, "chkSui").Checked.ToString())
+                       End Sub)
+            Assert.Equal("遠足", Rows("SELECT Yotei FROM M_YOTEI WHERE YmdDate = '20260511'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TermSettingsOpenFromTheEditorAndTheWeeksAreReadAgain()
+        Using db As New TestDb
+            Dim mode As String = Nothing
+            Editor(db, Sub(f)
+                           Ui.OnNextForm(Sub(d)
+                                             mode = DirectCast(d, F_Gakki).起動モード.ToString()
+                                             Ui.Click(Ui.Find(Of Control)(d, "btnClose"))
+                                         End Sub)
+                           Ui.Click(Ui.Find(Of Control)(f, "btnGakkiSet"))
+                           Assert.True(f.Visible)
+                           Assert.Equal("第6週 5/11～5/17", Ui.Find(Of ComboBox)(f, "cmbWeek").Text)
+                       End Sub)
+            Assert.Equal("週案から", mode)
+        End Using
+    End Sub
+
 End Class

@@ -155,9 +155,10 @@ Partial Public Class F_Syuuan
         End If
         Me.Show()
         Dim week As Integer = If(ShownWeek() Is Nothing, -1, ShownWeek().Week)
+        Dim gaki As Object = cmbGaki.SelectedValue
         _LoadFlg = True
         cmbGaki.Initialize(G_TC, False, False, False, False, C_TCN.L_TC_PERIOD)
-        cmbGaki.SelectedValue = G_Gaki
+        cmbGaki.SelectedValue = gaki
         If cmbGaki.SelectedIndex < 0 Then cmbGaki.SelectedIndex = 0
         subSetComboBox()
         cmbWeek.SelectedValue = week
