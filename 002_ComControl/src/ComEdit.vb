@@ -20,7 +20,16 @@ Public Class ComEdit
     Public Property Ellipsis As EllipsisMode
     Public Property GridLine As Line
     Public Property ScrollBarControl As Boolean = False
-    Public Property ShowContextMenu As Boolean = True
+    ''' <summary>False なら右クリックで入力欄の既定のメニューを出さない</summary>
+    Public Property ShowContextMenu As Boolean
+        Get
+            Return Me.ContextMenu IsNot Nothing
+        End Get
+        Set(value As Boolean)
+            Me.ContextMenu = If(value, If(_DefaultMenu, Me.ContextMenu), Nothing)
+        End Set
+    End Property
+    Private ReadOnly _DefaultMenu As ContextMenu = Me.ContextMenu
     Public Property TagSave As Boolean = False
     Public Property LengthAsByte As Boolean = False
     Public Property TextVAlign As AlignVertical

@@ -102,6 +102,7 @@ Public Class ComHimaClassCombo
     Public Sub Initialize(ByVal prmTC As ComTeacher.TC, ByVal prmFirstBlank As Boolean, ByVal prmSubject As ComHimaCombobox,
                           ByVal prmKind As ComHimaFormB.学級種類, ByVal prmDB As ComLib.DB.clsDB)
         Me.ValueMember = "ClassId"
+        Me.FormattingEnabled = True
         Me.DataSource = If(prmKind = ComHimaFormB.学級種類.全て, New ComTeacher.LIST_TC_CLASS(prmDB, "ZENKO"), prmTC.L_TC_CLASS).LIST
     End Sub
 

@@ -24,6 +24,7 @@ Partial Public Class F_Syuuan
         Dim ymd As String = _ExecDate.ToString("yyyyMMdd")
         Dim week As ComTeacher.TC_PERIOD_WEEK = C_TCN.L_TC_PERIOD_WEEK.FindData(-1, -1, "", "", ymd, ymd)
         If week.Week > -1 Then cmbGaki.SelectedValue = week.Gaki
+        G_Gaki = CInt(cmbGaki.SelectedValue)
         ProcInit()
         G_DB.Connect()
         Try
@@ -40,10 +41,10 @@ Partial Public Class F_Syuuan
         subFormSizeChg()
     End Sub
 
-    ''' <summary>学期 (cmbGaki) の週を cmbWeek に並べる。SelectedValue は週の番号。</summary>
+    ''' <summary>学期 (G_Gaki) の週を cmbWeek に並べる。SelectedValue は週の番号。</summary>
     Private Sub subSetComboBox()
         cmbWeek.ValueMember = "Week"
-        cmbWeek.DataSource = C_TCN.L_TC_PERIOD_WEEK.LIST.FindAll(Function(w) w.Gaki = CInt(cmbGaki.SelectedValue))
+        cmbWeek.DataSource = C_TCN.L_TC_PERIOD_WEEK.LIST.FindAll(Function(w) w.Gaki = G_Gaki)
     End Sub
 
     ''' <summary>週の一覧は 第n週 M/d～M/d と出す。</summary>
@@ -221,6 +222,9 @@ Partial Public Class F_Syuuan
             G_TC = New ComTeacher.TC(G_DB, G_SY, G_TeacherId)
             C_TCN = New ComTeacher.TCN(Me.MenuNo, G_DB, G_SY, G_TC, G_TeacherId, G_Nen, False, True)
             _LoadFlg = True
+            Dim wk As Object = cmbWeek.SelectedValue
+            subSetComboBox()
+            cmbWeek.SelectedValue = wk
             ProcSubInit()
             _LoadFlg = False
         Finally
@@ -385,15 +389,17 @@ Partial Public Class F_Syuuan
         If _RowTop Is Nothing Then
             _RowTop = PnlSyuuan.Controls.Cast(Of Control).Concat(pnlTime.Controls.Cast(Of Control)).ToDictionary(Function(c) c, Function(c) c.Top)
         End If
+        Dim eventH As Integer = _RowTop(lblMorning) - _RowTop(lblEvent)
+        Dim morningH As Integer = _RowTop(lbl1) - _RowTop(lblMorning)
         For Each kv In _RowTop
             Dim c As Control = kv.Key
             If c Is lblEvent OrElse c.Name Like "txt*E" Then
                 c.Visible = prmEvent
             ElseIf c Is lblMorning OrElse c.Name Like "txt*M" OrElse c.Name Like "cmb*M_#" Then
                 c.Visible = prmMorning
-                c.Top = kv.Value - If(prmEvent, 0, 34)
-            ElseIf kv.Value >= 94 Then
-                c.Top = kv.Value - If(prmEvent, 0, 34) - If(prmMorning, 0, 62)
+                c.Top = kv.Value - If(prmEvent, 0, eventH)
+            ElseIf kv.Value >= _RowTop(lbl1) - 1 Then
+                c.Top = kv.Value - If(prmEvent, 0, eventH) - If(prmMorning, 0, morningH)
             End If
         Next
         PnlSyuuan.Height = txtMemo.Bottom + 1

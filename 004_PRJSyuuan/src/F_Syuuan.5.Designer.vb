@@ -21,6 +21,7 @@ Partial Class F_Syuuan
                         If TypeOf c Is ComControl.ComEdit Then
                             With DirectCast(c, ComControl.ComEdit)
                                 .Multiline = True
+                                .ShowContextMenu = False
                                 .ImeMode = System.Windows.Forms.ImeMode.On
                                 .ActiveBackColor = System.Drawing.Color.FromArgb(255, 255, 128)
                             End With
