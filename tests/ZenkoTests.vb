@@ -26,4 +26,31 @@ Public Class ZenkoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub StartRunsTheSetupStepsForwardAndBackUntilTheHoursAreSaved()
+        Using db As New TestDb
+            Dim fx = db.Fix()
+            ComShare.GL.G_TeacherId = "ZENKO"
+            ComShare.GL.G_ClassId = ""
+            ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "ZENKO")
+            ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
+            Dim tcn As New ComTeacher.TCN(ComDB.DBGlobal.G_DB, "ZENKO")
+            Dim cl As New ComClass.CL
+            cl.LoadData("ZENKO", "", ComShare.CS.clsCst.メニューNO.全校学習活動)
+            Dim clicks As String() = {"btnNext", "btnBack", "btnNext", "btnNext", "btnNext"}
+            Dim steps As New List(Of String)
+            Dim act As Action(Of Form) = Nothing
+            act = Sub(f)
+                      steps.Add(f.GetType().Name)
+                      If steps.Count < clicks.Length Then Ui.OnNextForm(act)
+                      Ui.Click(Ui.Find(Of Control)(f, clicks(steps.Count - 1)))
+                  End Sub
+            Ui.OnNextForm(act)
+            Assert.True(Program.RunZenkoSetup(tcn, cl))
+            Assert.Equal({"F_Gakki", "F_WeekPlan", "F_Gakki", "F_WeekPlan", "F_TukiJisu"}, steps)
+            ComDB.DBGlobal.G_DB.Connect()
+            Assert.Equal(1L, ComDB.DBGlobal.G_DB.Fill("SELECT KanryoFlg FROM M_PERIOD WHERE TeacherId = 'ZENKO'").Rows(0)(0))
+        End Using
+    End Sub
+
 End Class

@@ -12,6 +12,7 @@ Public Class F_Gakki
         週案から
         全校
         全校メニューから
+        全校初期設定
     End Enum
 
     Public Property 起動モード As Enum起動モード
@@ -56,6 +57,7 @@ Public Class F_Gakki
         cmbNen.SelectedValue = _Nen
         ShowKyokasho()
         ShowGakisei()
+        If 起動モード = Enum起動モード.全校初期設定 Then ShowSetupStep(My.Resources.G_週案STEP_1, False, AddressOf SaveGakki)
         _LoadFlag = False
     End Sub
 #End Region
@@ -131,8 +133,17 @@ Public Class F_Gakki
 #End Region
 
 #Region "保存"
-    ''' <summary>閉じるときに、学期と週、教科書を保存する。学期の日付が正しくなければ閉じない。</summary>
+    ''' <summary>閉じるときに保存する。全校の初期設定では保存せずに閉じる (メニューに戻る)。</summary>
     Protected Overrides Function OnCloseButton() As Boolean
+        If 起動モード = Enum起動モード.全校初期設定 Then
+            Me.DialogResult = DialogResult.Cancel
+            Return True
+        End If
+        Return SaveGakki()
+    End Function
+
+    ''' <summary>学期と週、教科書を保存する。学期の日付が正しくなければ保存しない (False)。</summary>
+    Private Function SaveGakki() As Boolean
         If Not CheckPeriod() Then
             ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.学期の期間が正しくありません)
             Return False

@@ -20,4 +20,27 @@ Public Class F_SyuuanMain
         pnlStep.BringToFront()
     End Sub
 
+    ''' <summary>
+    ''' 全校週案の初期設定の手順として開いたとき (F_TukiJisu の全校初期設定にそろえる): 見出しと手順の絵、
+    ''' 閉じるボタンは「メニューに戻る」。「次へ」は prmNext が保存できたら OK、「前へ」は Retry (前の手順へ) で閉じる。
+    ''' </summary>
+    Protected Sub ShowSetupStep(ByVal prmStep As Image, ByVal prmBack As Boolean, ByVal prmNext As Func(Of Boolean))
+        Me.Title = "全校週案の初期設定"
+        pnlStep.BackgroundImage = prmStep
+        pnlStep.Visible = True
+        btnClose.ImageName = "メニューに戻る"
+        Dim btnNext As New ComControl.ComHimaButton With {.Name = "btnNext", .ImageName = "B_orange_play", .Caption = "次へ", .ForeColor = Color.White,
+                                                         .Location = New Point(910, 7), .Size = New Size(86, 34)}
+        AddHandler btnNext.Click, Sub() If prmNext() Then Me.DialogResult = DialogResult.OK
+        pnlBase.Controls.Add(btnNext)
+        btnNext.BringToFront()
+        If prmBack Then
+            Dim btnBack As New ComControl.ComHimaButton With {.Name = "btnBack", .ImageName = "B_orange_play", .Caption = "前へ", .ForeColor = Color.White,
+                                                             .Location = New Point(818, 7), .Size = New Size(86, 34)}
+            AddHandler btnBack.Click, Sub() Me.DialogResult = DialogResult.Retry
+            pnlBase.Controls.Add(btnBack)
+            btnBack.BringToFront()
+        End If
+    End Sub
+
 End Class

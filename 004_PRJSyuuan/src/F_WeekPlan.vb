@@ -14,6 +14,7 @@ Public Class F_WeekPlan
         週案から
         全校
         全校メニューから
+        全校初期設定
     End Enum
 
     Public Property 起動モード As Enum起動モード
@@ -29,7 +30,7 @@ Public Class F_WeekPlan
 
     Private ReadOnly Property Is全校 As Boolean
         Get
-            Return 起動モード = Enum起動モード.全校 OrElse 起動モード = Enum起動モード.全校メニューから
+            Return 起動モード = Enum起動モード.全校 OrElse 起動モード = Enum起動モード.全校メニューから OrElse 起動モード = Enum起動モード.全校初期設定
         End Get
     End Property
 
@@ -64,6 +65,7 @@ Public Class F_WeekPlan
         Next
         cmbNen.SelectedValue = If(Is全校, 1, G_Nen)
         cmbNen.Enabled = Is全校
+        If 起動モード = Enum起動モード.全校初期設定 Then ShowSetupStep(My.Resources.G_週案STEP_2, True, AddressOf SaveJikanwari)
         _LoadFlag = False
         SetList(Nothing)
     End Sub
@@ -113,7 +115,7 @@ Public Class F_WeekPlan
 #Region "作成・編集・コピー・削除・名称"
     ''' <summary>時間割 prmName を F_KomaEdit で開く (Nothing なら新規作成、prmCopy なら写して新規作成)。</summary>
     Private Sub EditJikanwari(ByVal prmName As ComClass.JD_JIKANWARI_NAME, ByVal prmCopy As Boolean)
-        Using frm As New F_KomaEdit With {.起動モード = 起動モード, .P_NEN = P_NEN, .P_TCN = C_TCN, .P_CL = C_CL, .P_NAME = prmName,
+        Using frm As New F_KomaEdit With {.起動モード = If(起動モード = Enum起動モード.全校初期設定, Enum起動モード.全校メニューから, 起動モード), .P_NEN = P_NEN, .P_TCN = C_TCN, .P_CL = C_CL, .P_NAME = prmName,
                                           .P_COPY = prmCopy, .P_ZENKO = False, .P_JIDOID = G_JidoId}
             If frm.ShowDialog(Me) <> DialogResult.OK Then Return
             SetList(If(frm.結果 = F_KomaEdit.Enum結果.削除, Nothing, frm.P_NAME))
@@ -206,8 +208,17 @@ Public Class F_WeekPlan
 #End Region
 
 #Region "保存"
-    ''' <summary>閉じるときに、科目と時間割 (見出し・科目・授業時間・朝の時間) を保存する。</summary>
+    ''' <summary>閉じるときに保存する。全校の初期設定では保存せずに閉じる (メニューに戻る)。</summary>
     Protected Overrides Function OnCloseButton() As Boolean
+        If 起動モード = Enum起動モード.全校初期設定 Then
+            Me.DialogResult = DialogResult.Cancel
+            Return True
+        End If
+        Return SaveJikanwari()
+    End Function
+
+    ''' <summary>科目と時間割 (見出し・科目・授業時間・朝の時間) を保存する。</summary>
+    Private Function SaveJikanwari() As Boolean
         G_DB.Connect()
         Try
             G_DB.BeginTransaction()

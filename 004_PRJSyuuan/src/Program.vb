@@ -3,7 +3,7 @@ Imports ComShare.GL
 
 ''' <summary>
 ''' 起動: PRJ_Syuuan.exe 先生ID [年度]
-''' 全校管理アカウントは全校週案の設定 (F_ZenkoSyuuan) を開く。
+''' 全校管理アカウントは全校週案の設定 (F_ZenkoSyuuan) を開く。初期設定が済んでいなければその手順を先に開く。
 ''' </summary>
 Module Program
 
@@ -45,7 +45,40 @@ Module Program
         frm.C_CL = New ComClass.CL
         frm.C_CL.LoadData(clsGlobal.G_TeacherId, clsGlobal.G_ClassId, ComShare.CS.clsCst.メニューNO.全校学習活動)
         G_DB.DisConnect(True)
+        ' 学期制の設定が済んでいなければ (新しいデータ)、先に全校週案の初期設定の手順を踏む
+        If frm.C_TCN.L_TC_PERIOD.LIST(0).KanryoFlg = 0 AndAlso Not RunZenkoSetup(frm.C_TCN, frm.C_CL) Then Return
         Application.Run(frm)
     End Sub
+
+    ''' <summary>
+    ''' 全校週案の初期設定: 学期 (F_Gakki) → 時間割 (F_WeekPlan) → 標準時数 (F_TukiJisu、次へで完了を保存)。
+    ''' 次へ (OK) は次の手順へ、前へ (Retry) は前の手順へ。メニューに戻る (Cancel) は False (終了)。
+    ''' </summary>
+    Function RunZenkoSetup(ByVal prmTCN As ComTeacher.TCN, ByVal prmCL As ComClass.CL) As Boolean
+        Dim db As New ComLib.DB.clsDB
+        db.Connect(Path.P_FixPass, False)
+        Dim fx As New ComTangen.FX(db, ComShare.CS.clsCst.メニューNO.週案)
+        db.DisConnect(True)
+        Dim stepNo As Integer = 0
+        Do While stepNo < 3
+            Dim frm As F_SyuuanMain
+            Select Case stepNo
+                Case 0 : frm = New F_Gakki With {.起動モード = F_Gakki.Enum起動モード.全校初期設定, .P_FX = fx}
+                Case 1 : frm = New F_WeekPlan With {.起動モード = F_WeekPlan.Enum起動モード.全校初期設定, .P_FX = fx}
+                Case Else : frm = New F_TukiJisu With {.起動モード = F_TukiJisu.Enum起動モード.全校初期設定, .P_FX = fx}
+            End Select
+            frm.C_TCN = prmTCN
+            frm.C_CL = prmCL
+            frm.MenuNo = ComShare.CS.clsCst.メニューNO.勤務校設定
+            Using frm
+                Select Case frm.ShowDialog()
+                    Case DialogResult.OK : stepNo += 1
+                    Case DialogResult.Retry : stepNo = Math.Max(0, stepNo - 1)
+                    Case Else : Return False
+                End Select
+            End Using
+        Loop
+        Return True
+    End Function
 
 End Module
