@@ -310,7 +310,7 @@ Partial Public Class F_Syuuan
         GetSlot(ymd, t).Comment = DirectCast(sender, Control).Text
     End Sub
 
-    ''' <summary>コマの科目: 三つのコンボの科目を、標準1時数の分数を科目の数で分けてコマに持つ。</summary>
+    ''' <summary>コマの科目: 三つのコンボの科目を、その週の時限の分数 (無ければ標準1時数の分数) を科目の数で分けてコマに持つ。</summary>
     Private Sub cmb_Validated(sender As Object, e As EventArgs)
         If _SyuuanMode = 起動モード.全校 Then Return
         Dim ymd As String = Nothing
@@ -318,10 +318,11 @@ Partial Public Class F_Syuuan
         Dim t As Integer = SlotOf(name, ymd)
         Dim subjects As List(Of ComClass.JD_MSUBJECT) = Enumerable.Range(1, 3).Select(Function(k) PnlSyuuan.Controls(name.Remove(name.Length - 1) & k).Text).
             Where(Function(s) s <> "").Select(Function(s) C_CL.L_JD_MSUBJECT.FindData2(s)).ToList()
-        Dim minutes As Integer = G_TC.L_TC_PRINT_DEFAULT.週案時数表().標準１時数の分数
+        Dim koma As ComClass.JD_SYUUAN_KOMA = C_CL.L_JD_SYUUAN_KOMA.FindData(GetDay(1), _YJKbn, t)
+        Dim minutes As Decimal = If(koma Is Nothing, G_TC.L_TC_PRINT_DEFAULT.週案時数表().標準１時数の分数, koma.Minutes)
         Dim syu As ComClass.JD_SYUUAN = GetSlot(ymd, t)
         syu.Modules.Clear()
-        syu.Modules.AddRange(subjects.Select(Function(s) New ComClass.JD_MODULE With {.SubjectCd = s.SubjectCd, .SubjectSeqNo = s.SubjectSeqNo, .Minutes = CDec(minutes) / subjects.Count}))
+        syu.Modules.AddRange(subjects.Select(Function(s) New ComClass.JD_MODULE With {.SubjectCd = s.SubjectCd, .SubjectSeqNo = s.SubjectSeqNo, .Minutes = minutes / subjects.Count}))
         ChgF_SyuuanJisu(SJisuExecKbn.CalcOnly)
     End Sub
 
