@@ -99,7 +99,6 @@ Public Class EditorTests
                         a.Text = "たしざん"
                         Raise(a, "OnGotFocus", EventArgs.Empty)
                         a.SelectAll()
-                        Ui.Find(Of Control)(f, "PnlSyuuan").Focus()
                         DirectCast(GetType(F_Syuuan).GetProperty("tsmCat", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()
                         Raise(b, "OnGotFocus", EventArgs.Empty)
                         DirectCast(GetType(F_Syuuan).GetProperty("tsmPaste", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()

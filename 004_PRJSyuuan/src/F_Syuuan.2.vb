@@ -51,10 +51,9 @@ Partial Public Class F_Syuuan
     Private HBkColorHold As Color = Color.FromArgb(246, 233, 224)
 
     ''' <summary>
-    ''' It starts at 0, which is neither 1 nor 2, so no planned/actual view is selected until it is
-    ''' assigned.
+    ''' It starts at 0, the planned (予定) view.
     ''' </summary>
-    Private _YJKbn As Integer = 0                        '予実表示切替(1:予定 2:実績)
+    Private _YJKbn As Integer = 0                        '予実表示切替(0:予定 1:実績)
 
 
     '1行目の時限数

@@ -49,7 +49,6 @@ Partial Public Class F_Syuuan
 
     ''　週案の背景色
 
-    '' 予定入力Flg=trueのときYJKbn=1、実績入力のときYJKbn=0
 
     Private dtTangenSubjct As DataTable
 
