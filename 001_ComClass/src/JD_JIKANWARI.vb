@@ -51,6 +51,11 @@ Public Class LIST_JD_JIKANWARI
                    .OrderBy(Function(x) x.Weekday).ThenBy(Function(x) x.Time).ToList()
     End Function
 
+    ''' <summary>科目連番 prmSeqNo の科目が入ったコマ</summary>
+    Public Function FindListSubjectSeqNo(ByVal prmSeqNo As Integer) As List(Of JD_JIKANWARI)
+        Return LIST.FindAll(Function(x) x.SubjectSeqNo = prmSeqNo)
+    End Function
+
     ''' <summary>prmTeacherId の今年度の時間割のコマを G_DB (接続済み) に書き直す。</summary>
     Public Sub Save(ByVal prmTeacherId As String)
         ComDB.DBGlobal.G_DB.Execute("DELETE FROM M_JIKANWARI WHERE TeacherId = ? AND Nendo = ?", False, prmTeacherId, ComShare.GL.G_Nendo)

@@ -41,6 +41,11 @@ Public Class LIST_JD_JIKANWARI_NAME
         Return LIST.Find(Function(x) x.Nen = prmNen AndAlso x.RenNo = prmRenNo)
     End Function
 
+    ''' <summary>番号 prmRenNo の時間割 (学年を問わず最初のもの)</summary>
+    Public Function FindData(ByVal prmRenNo As Integer) As JD_JIKANWARI_NAME
+        Return LIST.Find(Function(x) x.RenNo = prmRenNo)
+    End Function
+
     ''' <summary>学年 prmNen の空いている最初の番号に時間割を足して返す。25 件あれば Nothing。</summary>
     Public Function AddNew(ByVal prmName As String, ByVal prmNen As Integer, ByVal prmRangeF As String, ByVal prmRangeT As String) As JD_JIKANWARI_NAME
         For no As Integer = _FirstRenNo To _FirstRenNo + 24

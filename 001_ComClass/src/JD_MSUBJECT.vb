@@ -23,6 +23,25 @@ Public Class JD_MSUBJECT
     ''' <summary>子科目</summary>
     Public Property SubKamoku As New List(Of JD_MSUBJECT)
 
+    ''' <summary>専科の科目の学年 (Nen と同じ)</summary>
+    Public Property SenkaNen As Integer
+        Get
+            Return Nen
+        End Get
+        Set(value As Integer)
+            Nen = value
+        End Set
+    End Property
+    ''' <summary>専科の科目の組 (画面の中だけで持つ)</summary>
+    Public Property Kumi As String = String.Empty
+
+    ''' <summary>prmData の値をこの科目に写す</summary>
+    Public Sub CopyProperty(ByVal prmData As JD_MSUBJECT)
+        For Each p As Reflection.PropertyInfo In GetType(JD_MSUBJECT).GetProperties()
+            If p.CanWrite Then p.SetValue(Me, p.GetValue(prmData))
+        Next
+    End Sub
+
     Public Function GetSubKamokuCount() As Integer
         Return SubKamoku.Count
     End Function

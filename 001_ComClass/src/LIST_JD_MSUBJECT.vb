@@ -40,6 +40,11 @@ Public Class LIST_JD_MSUBJECT
             Select(Function(y) New JD_MSUBJECT With {.Nen = nen, .SubjectCd = y.SubjectCd, .SubjectSeqNo = y.SubjectCd, .SubjectNm = y.SubjectNm, .BaseFlg = 1}).ToList()
     End Function
 
+    ''' <summary>学年 prmNen の科目の数 (子科目も数える)</summary>
+    Public Function GetKamokuCount(ByVal prmNen As Integer) As Integer
+        Return LIST.Where(Function(s) s.Nen = prmNen).Sum(Function(s) 1 + s.SubKamoku.Count)
+    End Function
+
     ''' <summary>科目連番 prmSeqNo の科目 (子科目も探す)。無ければ Nothing。</summary>
     Public Function FindData(ByVal prmSeqNo As Integer) As JD_MSUBJECT
         Return LIST.Concat(LIST.SelectMany(Function(p) p.SubKamoku)).FirstOrDefault(Function(s) s.SubjectSeqNo = prmSeqNo)

@@ -11,6 +11,8 @@ Public Class ComEdit
     Public Enum 遷移タイプ
         標準
         名前指定
+        Tab_Enter_矢印
+        Enter
     End Enum
 
     Public Property ActiveBackColor As Color = Color.Empty

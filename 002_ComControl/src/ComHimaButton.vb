@@ -5,6 +5,13 @@
 Public Class ComHimaButton
     Inherits UserControl
 
+    ''' <summary>画面の設計で選ぶ移り方 (この部品では保持するだけ)</summary>
+    Public Enum 遷移タイプ
+        標準
+        再問合せ
+    End Enum
+    Public Property MoveType As 遷移タイプ
+
     Public Enum CaptionPositionOption
         中央
         下

@@ -8,6 +8,9 @@ Public Class ComHimaSubForm
         [Default]
         Gray
         緑
+        渋紙色
+        黄色
+        朱色
     End Enum
 
     Protected Friend WithEvents pnlTitle As Panel
@@ -62,6 +65,9 @@ Public Class ComHimaSubForm
             Select Case value
                 Case タイトルカラー.Gray : pnlTitle.BackColor = Color.DimGray
                 Case タイトルカラー.緑 : pnlTitle.BackColor = Color.FromArgb(76, 153, 76)
+                Case タイトルカラー.渋紙色 : pnlTitle.BackColor = Color.FromArgb(148, 98, 58)
+                Case タイトルカラー.黄色 : pnlTitle.BackColor = Color.FromArgb(230, 180, 0)
+                Case タイトルカラー.朱色 : pnlTitle.BackColor = Color.FromArgb(235, 97, 1)
                 Case Else : pnlTitle.BackColor = Color.FromArgb(255, 153, 51)
             End Select
         End Set

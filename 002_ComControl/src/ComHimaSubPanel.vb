@@ -4,6 +4,9 @@
 Public Class ComHimaSubPanel
     Inherits Panel
 
+    ''' <summary>画面の設計で決める並べ方の値 (この部品では保持するだけ)</summary>
+    Public Property ArrangeValue As Integer
+
     Private _Title As String = String.Empty
     Public Property Title As String
         Get

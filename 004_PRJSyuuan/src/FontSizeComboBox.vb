@@ -2,6 +2,8 @@ Public Class FontSizeComboBox
     Inherits SyuuanComboBox
 
     Protected LoadFlag As Boolean = False
+    <System.ComponentModel.DefaultValue("")>
+    Public Property 格納場所 As String = String.Empty
 
     Public Sub New()
         MyBase.New()

@@ -54,7 +54,7 @@ Public Class SenkaKamokuSpread
         Me.CustomCellSetLineOnly(0, 0, Me.ActiveSheet.RowCount - 1, Me.ActiveSheet.ColumnCount - 1, Color.Black, 1, True, True, True, True)
 
 
-        Me.ActiveSheet.Cells(0, 0, 0, Me.ActiveSheet.ColumnCount - 1).BackColor = Color_ヘッダ
+        Me.ActiveSheet.Cells(0, 0, 0, Me.ActiveSheet.ColumnCount - 1).BackColor = CLR_ヘッダ
 
         Me.ActiveSheet.Cells(0, 0).Text = "学年"
 
@@ -561,7 +561,7 @@ Public Class SenkaKamokuSpread
 
             If CBool(Me.ActiveSheet.Cells(intRow, 4).Value) Then
                 If String.IsNullOrEmpty(Me.ActiveSheet.Cells(intRow, 3).Text()) Then
-                    ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.未入力エラー, "科目名")
+                    ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.未入力エラー, "科目名")
 
                     CustomSetActiveCell(intRow, 3, True)
                     Me.Focus()
@@ -572,7 +572,7 @@ Public Class SenkaKamokuSpread
                 ' across the whole grid.
                 If lstKamoku.Contains(Me.ActiveSheet.Cells(intRow, 3).Text()) Then
                     '科目名前行処理済み
-                    ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.科目名重複)
+                    ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.科目名重複)
 
                     CustomSetActiveCell(intRow, 3, True)
                     Me.Focus()
@@ -581,7 +581,7 @@ Public Class SenkaKamokuSpread
 
                 If Me.ActiveSheet.Cells(intRow, 3).Text() = "-" Then
 
-                    ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.入力文字エラー)
+                    ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.入力文字エラー)
 
                     CustomSetActiveCell(intRow, 3, True)
                     Me.Focus()
@@ -604,7 +604,7 @@ Public Class SenkaKamokuSpread
 
                     If ls.Count > 0 Then
                         Dim w As ComClass.JD_JIKANWARI_NAME = P_CL.L_JD_JIKANWARI_NAME.FindData(ls(0).RenNo)
-                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.利用されているためデータ削除不可, "時間割：" & w.Name)
+                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.利用されているためデータ削除不可, "時間割：" & w.Name)
 
                         CustomSetActiveCell(intRow, 4, True)
                         Me.Focus()
@@ -620,7 +620,7 @@ Public Class SenkaKamokuSpread
 
                     If lstKamoku.Contains(Me.ActiveSheet.Cells(intRow, 3).Text()) Then
                         '科目名前行処理済み
-                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.科目名重複)
+                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.科目名重複)
 
                         CustomSetActiveCell(intRow, 3, True)
                         Me.Focus()
@@ -629,7 +629,7 @@ Public Class SenkaKamokuSpread
 
                     If Me.ActiveSheet.Cells(intRow, 3).Text() = "-" Then
 
-                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.入力文字エラー)
+                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.入力文字エラー)
 
                         CustomSetActiveCell(intRow, 3, True)
                         Me.Focus()
@@ -642,7 +642,7 @@ Public Class SenkaKamokuSpread
                     lstKamoku.Add(Me.ActiveSheet.Cells(intRow, 3).Text())
 
                     If Me.ActiveSheet.Cells(intRow, 0).Value Is Nothing OrElse String.IsNullOrEmpty(CStr(Me.ActiveSheet.Cells(intRow, 0).Value)) Then
-                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.必須項目エラー, "学年")
+                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.必須項目エラー, "学年")
 
                         CustomSetActiveCell(intRow, 0, True)
                         Me.Focus()
@@ -650,7 +650,7 @@ Public Class SenkaKamokuSpread
                     End If
 
                     If Me.ActiveSheet.Cells(intRow, 1).Value Is Nothing Then
-                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.必須項目エラー, "組")
+                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.必須項目エラー, "組")
 
                         CustomSetActiveCell(intRow, 1, True)
                         Me.Focus()
@@ -659,7 +659,7 @@ Public Class SenkaKamokuSpread
 
                     If Me.ActiveSheet.Cells(intRow, 2).Value Is Nothing OrElse String.IsNullOrEmpty(CStr(Me.ActiveSheet.Cells(intRow, 2).Value)) OrElse _
                             String.IsNullOrEmpty(Me.ActiveSheet.Cells(intRow, 2).Text()) Then
-                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.必須項目エラー, "教科")
+                        ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.必須項目エラー, "教科")
 
                         CustomSetActiveCell(intRow, 2, True)
                         Me.Focus()
@@ -673,7 +673,7 @@ Public Class SenkaKamokuSpread
                                                      & "_" & Me.ActiveSheet.Cells(intRow, 2).Value.ToString
 
                         If lstKBN.Contains(wKey) Then
-                            ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.重複エラー, "学年・組・教科")
+                            ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.重複エラー, "学年・組・教科")
 
                             CustomSetActiveCell(intRow, 0, True)
                             Me.Focus()
@@ -695,7 +695,7 @@ Public Class SenkaKamokuSpread
                             SaveToCalss(intRow, wM)
 
                             If MSB.SubjectCd <> wM.SubjectCd AndAlso (MSB.SubjectCd = 99 OrElse wM.SubjectCd = 99) Then
-                                MS.clsMsg.ShowMessage(Me.FindForm(), MS.clsMsg.メッセージID.データ削除不可)
+                                ComShare.MS.clsMsg.ShowMessage(Me.FindForm(), ComShare.MS.clsMsg.メッセージID.データ削除不可)
 
                                 CustomSetActiveCell(intRow, 2, True)
                                 Me.Focus()

@@ -21,6 +21,8 @@ Namespace FarPoint.Win.Spread
             Public Property RowCount As Integer = 1
             Public Property ColumnCount As Integer = 1
             Public Property Size As Integer
+            ' Designer setting (header columns resizable by the user); kept, changes nothing here.
+            Public ReadOnly Property Columns As New HeaderColumns
 
             ''' <summary>Height of the column header or width of the row header; 0 when hidden.</summary>
             Public ReadOnly Property Extent As Integer
@@ -34,6 +36,14 @@ Namespace FarPoint.Win.Spread
                 RowCount = 1
                 ColumnCount = 1
             End Sub
+        End Class
+
+        Public Class HeaderColumns
+            Public ReadOnly Property [Default] As New HeaderColumn
+        End Class
+
+        Public Class HeaderColumn
+            Public Property Resizable As Boolean = True
         End Class
 
         Friend Class CellData

@@ -57,7 +57,11 @@ Namespace FarPoint.Win.Spread
         Public Property EditModeReplace As Boolean
 
         ' Designer settings that are kept but change nothing here.
+        Public Property AllowColumnMove As Boolean
         Public Property AllowColumnMoveMultiple As Boolean
+        Public Property AllowDragDrop As Boolean
+        Public Property AllowDragFill As Boolean
+        Public Property AllowRowMove As Boolean
         Public Property AllowRowMoveMultiple As Boolean
         Public Property AllowUserToTouchZoom As Boolean
         Public Property AllowUserZoom As Boolean

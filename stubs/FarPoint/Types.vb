@@ -178,12 +178,17 @@ Namespace FarPoint.Win.Spread
         Public Sub New(ByVal keyCode As Keys, ByVal modifiers As Keys)
             KeyData = keyCode Or modifiers
         End Sub
+        Public Sub New(ByVal keyChar As Char)
+            KeyData = CType(AscW(Char.ToUpperInvariant(keyChar)), Keys)
+        End Sub
         Public ReadOnly Property KeyData As Keys
     End Class
 
     ''' <summary>Keys bound to actions: a SpreadActions name, or a name the derived grid knows.</summary>
     Public Class InputMap
         Private ReadOnly _map As New Dictionary(Of Keys, Object)
+        ''' <summary>The default map the designer copies; kept, since the grid handles those keys itself.</summary>
+        Public Property Parent As InputMap
         Public Sub Put(ByVal keystroke As Keystroke, ByVal action As Object)
             _map(keystroke.KeyData) = action
         End Sub
@@ -196,6 +201,18 @@ Namespace FarPoint.Win.Spread
 
     Public NotInheritable Class SpreadActions
         Public Const ClipboardCopyAsStringSkipHidden As String = "ClipboardCopyAsStringSkipHidden"
+        ' The grid's default keys (an input map's Parent): the grid handles these keys itself.
+        Public Const CancelEditing As String = "CancelEditing", ClearCell As String = "ClearCell", ClipboardCopy As String = "ClipboardCopy", ClipboardCut As String = "ClipboardCut"
+        Public Const ClipboardPasteAll As String = "ClipboardPasteAll", ComboShowList As String = "ComboShowList", DateTimeNow As String = "DateTimeNow", ExtendToFirstCell As String = "ExtendToFirstCell"
+        Public Const ExtendToFirstColumn As String = "ExtendToFirstColumn", ExtendToLastCell As String = "ExtendToLastCell", ExtendToLastColumn As String = "ExtendToLastColumn", ExtendToNextColumnVisual As String = "ExtendToNextColumnVisual"
+        Public Const ExtendToNextPageOfColumns As String = "ExtendToNextPageOfColumns", ExtendToNextPageOfRows As String = "ExtendToNextPageOfRows", ExtendToNextRow As String = "ExtendToNextRow", ExtendToPreviousColumnVisual As String = "ExtendToPreviousColumnVisual"
+        Public Const ExtendToPreviousPageOfColumns As String = "ExtendToPreviousPageOfColumns", ExtendToPreviousPageOfRows As String = "ExtendToPreviousPageOfRows", ExtendToPreviousRow As String = "ExtendToPreviousRow", MoveToFirstCell As String = "MoveToFirstCell"
+        Public Const MoveToFirstColumn As String = "MoveToFirstColumn", MoveToLastCell As String = "MoveToLastCell", MoveToLastColumn As String = "MoveToLastColumn", MoveToNextColumnVisual As String = "MoveToNextColumnVisual"
+        Public Const MoveToNextColumnWrap As String = "MoveToNextColumnWrap", MoveToNextPageOfColumns As String = "MoveToNextPageOfColumns", MoveToNextPageOfRows As String = "MoveToNextPageOfRows", MoveToNextRow As String = "MoveToNextRow"
+        Public Const MoveToPreviousColumnVisual As String = "MoveToPreviousColumnVisual", MoveToPreviousColumnWrap As String = "MoveToPreviousColumnWrap", MoveToPreviousPageOfColumns As String = "MoveToPreviousPageOfColumns", MoveToPreviousPageOfRows As String = "MoveToPreviousPageOfRows"
+        Public Const MoveToPreviousRow As String = "MoveToPreviousRow", Redo As String = "Redo", SelectColumn As String = "SelectColumn", SelectRow As String = "SelectRow"
+        Public Const SelectSheet As String = "SelectSheet", ShowSubEditor As String = "ShowSubEditor", StartEditing As String = "StartEditing", StartEditingFormula As String = "StartEditingFormula"
+        Public Const StopEditing As String = "StopEditing", Undo As String = "Undo"
     End Class
 
     Public MustInherit Class SpreadCellEventArgs

@@ -187,3 +187,28 @@ CREATE TABLE D_SYUUAN_KOMA (
     Minutes NUMERIC NOT NULL DEFAULT 0,
     PRIMARY KEY (TeacherId, Nendo, ClassId, JidoId, Monday, YojitsuKbn, Time)
 );
+-- 学年のカテゴリー (1-10) と、教科書の単元との結び付き
+CREATE TABLE M_BUNRUI_KOMOKU (
+    TeacherId TEXT NOT NULL,
+    Nendo INTEGER NOT NULL,
+    Nen INTEGER NOT NULL,
+    ID INTEGER NOT NULL,
+    NAME TEXT NOT NULL DEFAULT '',
+    PRIMARY KEY (TeacherId, Nendo, Nen, ID)
+);
+CREATE TABLE M_KYOKASHO_BUNRUI_KOMOKU (
+    TeacherId TEXT NOT NULL,
+    Nendo INTEGER NOT NULL,
+    Nen INTEGER NOT NULL,
+    TangenCd INTEGER NOT NULL,
+    BunkatuNo INTEGER NOT NULL,
+    BunruiId INTEGER NOT NULL,
+    PRIMARY KEY (TeacherId, Nendo, Nen, TangenCd, BunkatuNo, BunruiId)
+);
+-- 学年ごとの全校週案の設定・年間指導計画の公開
+CREATE TABLE D_SYUUAN_OPEN (
+    Nendo INTEGER NOT NULL,
+    Nen INTEGER NOT NULL,
+    OpenFlg INTEGER NOT NULL DEFAULT 0,
+    PRIMARY KEY (Nendo, Nen)
+);

@@ -36,6 +36,19 @@ Namespace Global.ComShare.CS
             三学期3学期 = 3
         End Enum
 
+        ''' <summary>教科コードの特別な値 (固定マスタ SY_SUBJECT)</summary>
+        Public Enum 教科コード
+            ''' <summary>教科の無い時間 (総合的な学習の時間 13 を含む)</summary>
+            教科コード_無し = 0
+            特活教科コード = 14
+        End Enum
+
+        ''' <summary>学級の区分 (1:通常の学級、2:教科の学級)</summary>
+        Public Enum クラス区分
+            クラス1 = 1
+            クラス2 = 2
+        End Enum
+
         ''' <summary>標準1時数 (1コマ) の分数に選べる範囲 (5分刻み)</summary>
         Public Const 最小授業時間 As Integer = 30
         Public Const 最大授業時間 As Integer = 60

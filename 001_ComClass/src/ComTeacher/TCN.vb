@@ -8,10 +8,15 @@ Namespace Global.ComTeacher
         Public Property L_TC_PERIOD_WEEK As LIST_TC_PERIOD_WEEK
         ''' <summary>教科書の単元の学期 (Reload で読む)</summary>
         Public Property L_TC_KYOUKASHO_TANGEN As New LIST_TC_KYOUKASHO_TANGEN
+        ''' <summary>学年のカテゴリーと、その教科書の単元との結び付き</summary>
+        Public Property L_TC_BUNRUI_KOMOKU As LIST_TC_BUNRUI_KOMOKU
+        Public Property L_TC_KYOKASHO_BUNRUI_KOMOKU As LIST_TC_KYOKASHO_BUNRUI_KOMOKU
 
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             L_TC_PERIOD = New LIST_TC_PERIOD(prmDB, prmTeacherId)
             L_TC_PERIOD_WEEK = New LIST_TC_PERIOD_WEEK(prmDB, prmTeacherId, L_TC_PERIOD.LIST(0))
+            L_TC_BUNRUI_KOMOKU = New LIST_TC_BUNRUI_KOMOKU(prmDB, prmTeacherId)
+            L_TC_KYOKASHO_BUNRUI_KOMOKU = New LIST_TC_KYOKASHO_BUNRUI_KOMOKU(prmDB, prmTeacherId)
         End Sub
     End Class
 

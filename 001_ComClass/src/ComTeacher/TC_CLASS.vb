@@ -8,6 +8,10 @@ Namespace Global.ComTeacher
         Public Property TeacherId As String = String.Empty
         Public Property Nen As Integer = -1
         Public Property Kumi As String = String.Empty
+        ''' <summary>clsCst.クラス区分 (1:通常の学級、2:教科の学級。M_CLASS には無く、通常の学級)</summary>
+        Public Property ClassKbn As Integer = 1
+        ''' <summary>教科の学級 (クラス2) の教科コード</summary>
+        Public Property SubjectCd As Integer = -1
 
         Public Overrides Function ToString() As String
             Return Nen.ToString() & "年" & Kumi & "組"
@@ -37,6 +41,11 @@ Namespace Global.ComTeacher
                 Return LIST.FindAll(Function(c) c.Nen = prmNen)
             End If
             Return New List(Of TC_CLASS)(LIST)
+        End Function
+
+        ''' <summary>学級のある学年 (昇順)</summary>
+        Public Function GetGakunen() As List(Of Integer)
+            Return LIST.Select(Function(c) c.Nen).Distinct().OrderBy(Function(n) n).ToList()
         End Function
 
         ''' <summary>先生 prmTeacherId の学級 prmClassId (無ければ Nothing)。</summary>

@@ -115,6 +115,11 @@ Namespace Global.ComTeacher
             Return Registered("週案印刷情報その他")
         End Function
 
+        ''' <summary>単元・めあての自動挿入の設定 (S01 0:単元だけ 1:単元とめあて。無ければ作って一覧に入れる)</summary>
+        Public Function 週案貼付け情報() As TC_PRINT_DEFAULT
+            Return Registered("週案貼付け情報")
+        End Function
+
         Private Function Registered(ByVal prmTitle As String) As TC_PRINT_DEFAULT
             Dim p As TC_PRINT_DEFAULT = LIST.Find(Function(x) x.Title = prmTitle)
             If p Is Nothing Then

@@ -1,5 +1,11 @@
 Namespace Global.ComTeacher
 
+    ''' <summary>専科の先生が受け持つ学年と教科の一つ。</summary>
+    Public Class TC_SENKA
+        Public Property Nen As Integer
+        Public Property SubjectCd As Integer
+    End Class
+
     ''' <summary>
     ''' 専科の先生が受け持つ学年と教科。先生の今年度の科目 (M_SUBJECT) のうち基本科目から読む。
     ''' </summary>
@@ -18,6 +24,11 @@ Namespace Global.ComTeacher
         ''' <summary>学年 prmNen (-1 は全学年) で受け持つ教科のコード (教科コード順)。</summary>
         Public Function TantoSubject(ByVal prmNen As Integer) As List(Of Integer)
             Return _List.Where(Function(x) prmNen = -1 OrElse x.Key = prmNen).Select(Function(x) x.Value).Distinct().ToList()
+        End Function
+
+        ''' <summary>学年 prmNen で受け持つ教科 (prmSubjectCd が -1 ならすべて)。</summary>
+        Public Function FindList(ByVal prmNen As Integer, ByVal prmSubjectCd As Integer) As List(Of TC_SENKA)
+            Return _List.Where(Function(x) x.Key = prmNen AndAlso (prmSubjectCd = -1 OrElse x.Value = prmSubjectCd)).Select(Function(x) New TC_SENKA With {.Nen = x.Key, .SubjectCd = x.Value}).ToList()
         End Function
 
         ''' <summary>学年 prmNen で教科 prmSubjectCd を受け持つか。</summary>
