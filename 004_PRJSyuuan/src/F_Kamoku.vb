@@ -3,7 +3,7 @@
 ''' OK で科目を P_CL.L_JD_MSUBJECT に入れる (データベースへの保存は呼び出し元)。
 ''' </summary>
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Class F_Kamoku
+Partial Public Class F_Kamoku
 
     Private components As System.ComponentModel.IContainer
 
