@@ -126,4 +126,52 @@ Public Class ScreensTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub JisuViewerPreviewsTheHoursAndExportsThemToExcel()
+        Using db As New TestDb
+            Dim cl = Subjects(db)
+            ComShare.GL.G_Nen = 1
+            Dim path As String = IO.Path.ChangeExtension(db.Path, ".xlsx")
+            ' the hours grids of 標準時数の設定: 国語 with 10 hours in the first term and in April, 算数 with 5
+            Dim gj As New ComSpread.ComSpread, mj As New ComSpread.ComSpread
+            gj.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.RowCount = 2, .ColumnCount = 6})
+            mj.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.RowCount = 2, .ColumnCount = 16})
+            For r As Integer = 0 To 1
+                gj.ActiveSheet.Cells(r, 0).Value = cl.L_JD_MSUBJECT.LIST(r).SubjectNm
+                gj.ActiveSheet.Cells(r, 0).Tag = cl.L_JD_MSUBJECT.LIST(r)
+                For c As Integer = 2 To 15
+                    If c <= 5 Then gj.ActiveSheet.Cells(r, c).Text = If(c = 3 OrElse c = 4, "0", (10 \ (r + 1)).ToString())
+                    mj.ActiveSheet.Cells(r, c).Text = If(c = 2, (10 \ (r + 1)).ToString(), "0")
+                Next
+            Next
+            Dim labels = Function(n As Integer) Enumerable.Range(0, n).Select(Function(i) New Label With {.Text = "0"}).ToArray()
+            Using f As New F_JisuViewer With {.strTitle = "1年1組", .intNen = 1, .P_GJisuu = gj, .P_MJisuu = mj, .P_GTotal = labels(4), .P_MTotal = labels(13),
+                                              .C_SY_DEFAULT_JISUU = New ComSys.LIST_SY_DEFAULT_JISUU(ComDB.DBGlobal.G_SY), .C_SY_SUBJECT = New ComSys.LIST_SY_SUBJECT(ComDB.DBGlobal.G_SY),
+                                              .C_TC_SENKA = ComDB.DBGlobal.G_TC.L_TC_SENKA, .C_JD_MSUBJECT = cl.L_JD_MSUBJECT, .C_CL = cl}
+                Dim pages As Integer
+                AddHandler f.Shown, Sub()
+                                        pages = Ui.Find(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(f, "rvwJisuu").Document.Pages.Count
+                                        Ui.OnNextForm(Sub(fd)
+                                                          Ui.AnswerMessage(DialogResult.OK)
+                                                          Ui.AnswerFileDialog(fd, path)
+                                                      End Sub)
+                                        f.subExcelExport()
+                                        f.Close()
+                                    End Sub
+                f.ShowDialog()
+                Assert.Equal(1, pages)
+            End Using
+            Try
+                Using p As New OfficeOpenXml.ExcelPackage(New IO.FileInfo(path))
+                    Dim ws = p.Workbook.Worksheets(1)
+                    Assert.Equal("1年1組 / 国語 10 10 / 算数 5 5", String.Join(" / ", {"E1", "B3 D3 G3", "B4 D4 G4"}.Select(Function(a) String.Join(" ", a.Split(" "c).Select(Function(c) ws.Cells(c).Text)))))
+                    ' 初期値: 固定マスタの 1年 国語 306 時間
+                    Assert.Equal("国語 306", p.Workbook.Worksheets(2).Cells("B3").Text & " " & p.Workbook.Worksheets(2).Cells("R3").Text)
+                End Using
+            Finally
+                IO.File.Delete(path)
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -40,6 +40,11 @@ Public Class LIST_JD_MSUBJECT
             Select(Function(y) New JD_MSUBJECT With {.Nen = nen, .SubjectCd = y.SubjectCd, .SubjectSeqNo = y.SubjectCd, .SubjectNm = y.SubjectNm, .BaseFlg = 1}).ToList()
     End Function
 
+    ''' <summary>教科 prmSubjectCd の親科目 (prmKumi が空でなければその組のもの)</summary>
+    Public Function FindList(ByVal prmSubjectCd As Integer, ByVal prmKumi As String) As List(Of JD_MSUBJECT)
+        Return LIST.FindAll(Function(s) s.SubjectCd = prmSubjectCd AndAlso (String.IsNullOrEmpty(prmKumi) OrElse s.Kumi = prmKumi))
+    End Function
+
     ''' <summary>学年 prmNen の科目の数 (子科目も数える)</summary>
     Public Function GetKamokuCount(ByVal prmNen As Integer) As Integer
         Return LIST.Where(Function(s) s.Nen = prmNen).Sum(Function(s) 1 + s.SubKamoku.Count)

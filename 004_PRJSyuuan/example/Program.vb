@@ -2,7 +2,7 @@ Imports ComDB.DBGlobal
 Imports ComShare.GL
 
 ''' <summary>
-''' 週案の設定のダイアログを一つ開く例: SyuuanExample.exe F_Kamoku|F_Kamoku2Edit|F_BunruiKomoku|F_SetteiOpen|F_AutoInsert|F_InsertTabgen
+''' 週案の設定のダイアログを一つ開く例: SyuuanExample.exe F_Kamoku|F_Kamoku2Edit|F_BunruiKomoku|F_SetteiOpen|F_AutoInsert|F_InsertTabgen|F_JisuViewer
 ''' データは example.db (無ければスキーマと初期データから作り、先生 T001 の 1年の科目三つ・国語の子科目・カテゴリー二つと、
 ''' 全校の設定の完了を入れる) と fix.db (固定マスタ)。OK の後、画面が入れたものを表示する。
 ''' </summary>
@@ -84,9 +84,40 @@ Module Program
                 Using f As New PRJ_Syuuan.F_InsertTabgen
                     If f.ShowDialog() = DialogResult.OK Then Console.WriteLine("単元 {0} 個、時数 {1}", f.P_TangenCount, f.P_Jisuu)
                 End Using
+            Case "F_JisuViewer"
+                ShowJisuViewer(cl)
             Case Else
-                Console.WriteLine("usage: SyuuanExample.exe F_Kamoku|F_Kamoku2Edit|F_BunruiKomoku|F_SetteiOpen|F_AutoInsert|F_InsertTabgen")
+                Console.WriteLine("usage: SyuuanExample.exe F_Kamoku|F_Kamoku2Edit|F_BunruiKomoku|F_SetteiOpen|F_AutoInsert|F_InsertTabgen|F_JisuViewer")
         End Select
+    End Sub
+
+    ''' <summary>1年の標準時数 (固定マスタ) を、標準時数の設定の画面と同じ列の表にして見せる。</summary>
+    Private Sub ShowJisuViewer(ByVal cl As ComClass.CL)
+        Dim ls = cl.L_JD_MSUBJECT.FindListByNen(1)
+        Dim gj As New ComSpread.ComSpread, mj As New ComSpread.ComSpread
+        gj.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.RowCount = ls.Count, .ColumnCount = 6})
+        mj.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.RowCount = ls.Count, .ColumnCount = 16})
+        Dim gt = Enumerable.Range(0, 4).Select(Function(i) New Label).ToArray(), mt = Enumerable.Range(0, 13).Select(Function(i) New Label).ToArray()
+        Dim total(16) As Decimal
+        For r As Integer = 0 To ls.Count - 1
+            Dim j = G_SY.L_SY_JISUU.FindList(1, 1).Find(Function(x) x.SubjectCd = ls(r).SubjectCd)
+            gj.ActiveSheet.Cells(r, 0).Value = ls(r).SubjectNm
+            gj.ActiveSheet.Cells(r, 0).Tag = ls(r)
+            For i As Integer = 0 To 15
+                Dim v As Decimal = If(j Is Nothing, 0D, j.Values(i))
+                If i <= 3 Then gj.ActiveSheet.Cells(r, 2 + i).Text = v.ToString() Else mj.ActiveSheet.Cells(r, i - 2).Text = v.ToString()
+                total(i) += v
+            Next
+            mj.ActiveSheet.Cells(r, 15).Value = 0
+        Next
+        For i As Integer = 0 To 3 : gt(i).Text = total(i).ToString() : Next
+        For i As Integer = 0 To 11 : mt(i).Text = total(i + 4).ToString() : Next
+        mt(12).Text = "0"
+        Using f As New PRJ_Syuuan.F_JisuViewer With {.strTitle = "1年1組", .intNen = 1, .P_GJisuu = gj, .P_MJisuu = mj, .P_GTotal = gt, .P_MTotal = mt,
+                                                     .C_SY_DEFAULT_JISUU = New ComSys.LIST_SY_DEFAULT_JISUU(G_SY), .C_SY_SUBJECT = New ComSys.LIST_SY_SUBJECT(G_SY),
+                                                     .C_TC_SENKA = G_TC.L_TC_SENKA, .C_JD_MSUBJECT = cl.L_JD_MSUBJECT, .C_CL = cl}
+            f.ShowDialog()
+        End Using
     End Sub
 
 End Module

@@ -67,7 +67,7 @@ Public Class F_JisuViewer
     Public Property C_SY_SUBJECT As LIST_SY_SUBJECT = Nothing
     Public Property C_TC_SENKA As LIST_TC_SENKA = Nothing
     Public Property C_JD_MSUBJECT As LIST_JD_MSUBJECT = Nothing
-    Public Property C_JD_SUBJECT_JISUU As LIST_JD_SUBJECT_JISUU = Nothing
+    Public Property C_JD_SUBJECT_JISUU As LIST_JD_JISUU = Nothing
 
     Public Property strTitle As String = String.Empty
     Public Property intNen As Integer = 0
@@ -1036,7 +1036,7 @@ Public Class F_JisuViewer
                 Throw New ApplicationException("ExcelCreatorエラー/ " + String.Join(vbCrLf, mlstXlsCreateError.ToArray()))
             End If
 
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.メッセージ16)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.メッセージ16)
         Catch ex As Exception
             Throw ex
         End Try

@@ -4,6 +4,7 @@ Imports GrapeCity.ActiveReports.Document.Section
 ''' <summary>
 ''' 標準時数の帳票 (A4 横)。DataSource (F_TukiJisu.CreatePrintTable: Nen 学年 (-1 は担任の科目すべて)・Kumi・OutDay)
 ''' の一行ごとにページを改め、その学年の科目の学期・年間・月の時数を P_CL から書く (最後の行は総時数)。
+''' F_JisuViewer は書く行そのもの (strSubject・Gakki1-3・NenJisuu・Tuki1-12 …) を渡す。
 ''' </summary>
 Public Class R_TukiJisuu
     Inherits GrapeCity.ActiveReports.SectionReport
@@ -61,15 +62,29 @@ Public Class R_TukiJisuu
 
     ''' <summary>DataSource の学年の行を、時数表の行 (科目ごと、V-1 は教科、V0-V15 は GetJisuuList の並び) にする。</summary>
     Private Sub MakeLines(ByVal sender As Object, ByVal e As EventArgs)
+        Dim lines As New DataTable
+        For Each c As String In {"Nen", "Kumi", "OutDay"}.Concat(Enumerable.Range(-1, 17).Select(Function(i) "V" & i.ToString()))
+            lines.Columns.Add(c)
+        Next
+        lblTitle.Text = If(P_ZENKO, "標準時数（全校）", "標準時数")
+        Dim src As DataTable = CType(DataSource, DataTable)
+        If src.Columns.Contains("strSubject") Then
+            ' F_JisuViewer の表: 行はでき上がっている (学期の名前・組・出力日は一行目、V0-V15 は学期1-3・年間・4月-3月)
+            Dim cols As String() = {"Gakki1", "Gakki2", "Gakki3", "NenJisuu"}.Concat(Enumerable.Range(1, 12).Select(Function(m) "Tuki" & m.ToString())).ToArray()
+            For i As Integer = 0 To 2
+                CType(grp.Controls(i + 2), AR.TextBox).Text = src.Rows(0)("Nmgakki" & (i + 1).ToString()).ToString()
+            Next
+            For Each dr As DataRow In src.Rows
+                Dim kamoku As String = dr("strSubKamoku").ToString()
+                lines.Rows.Add({1, src.Rows(0)("Kumi"), src.Rows(0)("OutDay"), dr("strSubject").ToString() & If(kamoku = "", "", "・" & kamoku)}.Concat(cols.Select(Function(c) dr(c))).ToArray())
+            Next
+            DataSource = lines
+            Return
+        End If
         Dim three As Boolean = P_TCN.L_TC_PERIOD.LIST(0).Gakisei = 1
         Dim terms As String() = If(three, {"1学期", "2学期", "3学期"}, {"前期", "後期", ""})
         For i As Integer = 0 To 2
             CType(grp.Controls(i + 2), AR.TextBox).Text = terms(i)  ' 0 は組、1 は教科の見出し
-        Next
-        lblTitle.Text = If(P_ZENKO, "標準時数（全校）", "標準時数")
-        Dim lines As New DataTable
-        For Each c As String In {"Nen", "Kumi", "OutDay"}.Concat(Enumerable.Range(-1, 17).Select(Function(i) "V" & i.ToString()))
-            lines.Columns.Add(c)
         Next
         For Each dr As DataRow In CType(DataSource, DataTable).Rows
             Dim dic As Dictionary(Of Integer, ComClass.JD_JISUU) = P_CL.L_JD_JISUU.標準時数表作成(P_CL, CInt(dr("Nen")))

@@ -211,6 +211,15 @@ Namespace AdvanceSoftware.ExcelCreator.Xls
             End Set
         End Property
 
+        Public Property WrapText As Boolean
+            Get
+                Return _range.Style.WrapText
+            End Get
+            Set(value As Boolean)
+                _range.Style.WrapText = value
+            End Set
+        End Property
+
         Public Property Orientation As Orientation
             Get
                 Return CType(_range.Style.TextRotation, Orientation)

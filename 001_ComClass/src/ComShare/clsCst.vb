@@ -26,6 +26,7 @@ Namespace Global.ComShare.CS
             時間割用 = 1
             ''' <summary>学級を持たない先生 (専科)</summary>
             一般教員 = 2
+            科目担任 = 2
         End Enum
 
         ''' <summary>学期制 (M_PERIOD.Gakisei、固定マスタ SY_GAKI の学期の名前の組)</summary>

@@ -30,6 +30,7 @@ Namespace Global.ComShare.MS
             メッセージ番号500
             _590
             エラー554
+            メッセージ16
         End Enum
 
         Private Shared ReadOnly _Text As New Dictionary(Of メッセージID, String) From {
@@ -56,7 +57,8 @@ Namespace Global.ComShare.MS
             {メッセージID.利用されているためデータ削除不可, "{0} で使われているため、集計行にできません。"},
             {メッセージID.メッセージ番号500, "一つの学年に登録できる科目は 40 までです。"},
             {メッセージID._590, "名前の無いカテゴリーに教科書の単元が結び付いています。結び付きを外してよろしいですか。"},
-            {メッセージID.エラー554, "全校の週案の設定が完了していません。"}}
+            {メッセージID.エラー554, "全校の週案の設定が完了していません。"},
+            {メッセージID.メッセージ16, "Excel に出力しました。"}}
 
         ''' <summary>問い合わせのメッセージ (はい/いいえ で答える)</summary>
         Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q, メッセージID.科目の初期設定_Q, メッセージID._590}

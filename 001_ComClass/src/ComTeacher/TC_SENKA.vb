@@ -14,6 +14,13 @@ Namespace Global.ComTeacher
         ''' <summary>(学年, 教科コード) の組</summary>
         Private ReadOnly _List As New List(Of KeyValuePair(Of Integer, Integer))
 
+        ''' <summary>受け持つ学年と教科すべて (教科コード順)</summary>
+        Public ReadOnly Property LIST As List(Of TC_SENKA)
+            Get
+                Return _List.Select(Function(x) New TC_SENKA With {.Nen = x.Key, .SubjectCd = x.Value}).ToList()
+            End Get
+        End Property
+
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             ' 主キー (科目連番まで) を選ぶ: 一部の列だけでは、読み込みが主キーの一部 (学年) の同じ行を一つにまとめてしまう
             For Each dr As DataRow In prmDB.Fill("SELECT Nen, SubjectCd, SubjectSeqNo FROM M_SUBJECT WHERE TeacherId = ? AND Nendo = ? AND BaseFlg = 1 ORDER BY SubjectCd, Nen",
