@@ -77,7 +77,7 @@ Public Class ScreensTests
                                  End Sub)
                 Assert.Equal(DialogResult.OK, res)
             End Using
-            Assert.Equal("1読む 2書く 3話す", String.Join(" ", tcn.L_TC_BUNRUI_KOMOKU.LIST.Where(Function(b) b.NAME <> "").Select(Function(b) b.ID & b.NAME)))
+            Assert.Equal("1読む 2書く 3話す", String.Join(" ", tcn.L_TC_BUNRUI_KOMOKU.Where(Function(b) b.NAME <> "").Select(Function(b) b.ID & b.NAME)))
         End Using
     End Sub
 

@@ -61,7 +61,7 @@ Module Program
             Case "F_BunruiKomoku"
                 Using f As New PRJ_Syuuan.F_BunruiKomoku With {.P_TCN = tcn, .P_Nen = 1}
                     If f.ShowDialog() = DialogResult.OK Then
-                        For Each b In tcn.L_TC_BUNRUI_KOMOKU.LIST.Where(Function(x) x.NEN = 1 AndAlso x.NAME <> "")
+                        For Each b In tcn.L_TC_BUNRUI_KOMOKU.Where(Function(x) x.NEN = 1 AndAlso x.NAME <> "")
                             Console.WriteLine("カテゴリー {0} {1}", b.ID, b.NAME)
                         Next
                     End If

@@ -9,25 +9,21 @@ Namespace Global.ComTeacher
 
     ''' <summary>先生の今年度のカテゴリー。</summary>
     Public Class LIST_TC_BUNRUI_KOMOKU
-        Public Property LIST As New List(Of TC_BUNRUI_KOMOKU)
+        Inherits List(Of TC_BUNRUI_KOMOKU)
 
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             For Each dr As DataRow In prmDB.Fill("SELECT * FROM M_BUNRUI_KOMOKU WHERE TeacherId = ? AND Nendo = ? ORDER BY Nen, ID", prmTeacherId, ComShare.GL.G_Nendo).Rows
-                LIST.Add(New TC_BUNRUI_KOMOKU With {.ID = CInt(dr("ID")), .NAME = CStr(dr("NAME")), .NEN = CInt(dr("Nen"))})
+                Add(New TC_BUNRUI_KOMOKU With {.ID = CInt(dr("ID")), .NAME = CStr(dr("NAME")), .NEN = CInt(dr("Nen"))})
             Next
         End Sub
 
         ''' <summary>学年 prmNen のカテゴリー prmID (無ければ Nothing)</summary>
         Public Function Pickup(ByVal prmNen As Integer, ByVal prmID As Integer) As TC_BUNRUI_KOMOKU
-            Return LIST.Find(Function(x) x.NEN = prmNen AndAlso x.ID = prmID)
+            Return Find(Function(x) x.NEN = prmNen AndAlso x.ID = prmID)
         End Function
 
         Public Sub ClearByNen(ByVal prmNen As Integer)
-            LIST.RemoveAll(Function(x) x.NEN = prmNen)
-        End Sub
-
-        Public Sub Add(ByVal prmData As TC_BUNRUI_KOMOKU)
-            LIST.Add(prmData)
+            RemoveAll(Function(x) x.NEN = prmNen)
         End Sub
     End Class
 
