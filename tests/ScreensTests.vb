@@ -8,7 +8,7 @@ Public Class ScreensTests
     Private Shared Function Subjects(db As TestDb) As ComClass.CL
         db.Fix()
         For Each s In {({1, 1, "国語", 0}), ({2, 3, "算数", 0}), ({3, 5, "生活", 0}), ({4, 1, "書写", 1})}
-            db.Exec("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, ParentSeqNo, Sort) VALUES ('T001', 2026, 1, ?, ?, ?, ?, 1, ?, ?)",
+            db.Exec("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, ParentSeqNo, Sort, Kumi) VALUES ('T001', 2026, 1, ?, ?, ?, ?, 1, ?, ?, '1')",
                     s(0), s(1), s(2), s(2), s(3), s(0))
         Next
         ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T001")
@@ -31,14 +31,14 @@ Public Class ScreensTests
                 Dim shown As String = Nothing
                 Dim res = Run(f, Sub()
                                      Dim spr = Ui.Find(Of SenkaKamokuSpread)(f, "sprKamoku")
-                                     shown = String.Join(",", Enumerable.Range(1, 3).Select(Function(r) spr.ActiveSheet.Cells(r, 0).Text & spr.ActiveSheet.Cells(r, 2).Text & spr.ActiveSheet.Cells(r, 3).Text))
+                                     shown = String.Join(",", Enumerable.Range(1, 3).Select(Function(r) spr.ActiveSheet.Cells(r, 0).Text & spr.ActiveSheet.Cells(r, 1).Text & spr.ActiveSheet.Cells(r, 2).Text & spr.ActiveSheet.Cells(r, 3).Text))
                                      spr.ActiveSheet.SetActiveCell(2, 3)
                                      Ui.Click(Ui.Find(Of Control)(f, "btnDown"))
                                      Ui.Click(Ui.Find(Of Control)(f, "btnDown"))
                                      Ui.Click(Ui.Find(Of Control)(f, "btnUp"))
                                      Ui.Click(Ui.Find(Of Control)(f, "btnOk"))
                                  End Sub)
-                Assert.Equal("1年国語国語,1年算数算数,1年生活生活", shown)
+                Assert.Equal("1年1国語国語,1年1算数算数,1年1生活生活", shown)
                 Assert.Equal(DialogResult.OK, res)
             End Using
             Assert.Equal("1:国語 2:生活 3:算数", String.Join(" ", cl.L_JD_MSUBJECT.LIST.Select(Function(s) s.Sort & ":" & s.SubjectNm)))

@@ -32,7 +32,7 @@ Public Class JD_MSUBJECT
             Nen = value
         End Set
     End Property
-    ''' <summary>専科の科目の組 (画面の中だけで持つ)</summary>
+    ''' <summary>専科の科目の組</summary>
     Public Property Kumi As String = String.Empty
 
     ''' <summary>prmData の値をこの科目に写す</summary>

@@ -15,7 +15,7 @@ Public Class LIST_JD_MSUBJECT
                     .SubjectSeqNo = CInt(dr("SubjectSeqNo")), .SubjectCd = CInt(dr("SubjectCd")),
                     .SubjectNm = CStr(dr("SubjectNm")), .PrintSubNm = CStr(dr("PrintSubNm")),
                     .BaseFlg = CInt(dr("BaseFlg")), .KeiHyojiFlg = CInt(dr("KeiHyojiFlg")),
-                    .ParentSeqNo = CInt(dr("ParentSeqNo")), .Sort = CInt(dr("Sort"))})
+                    .ParentSeqNo = CInt(dr("ParentSeqNo")), .Sort = CInt(dr("Sort")), .Kumi = CStr(dr("Kumi"))})
             Next
         End Using
         For Each s As JD_MSUBJECT In all
@@ -59,9 +59,9 @@ Public Class LIST_JD_MSUBJECT
     Public Sub Save(ByVal prmTeacherId As String)
         ComDB.DBGlobal.G_DB.Execute("DELETE FROM M_SUBJECT WHERE TeacherId = ? AND Nendo = ?", False, prmTeacherId, ComShare.GL.G_Nendo)
         For Each s As JD_MSUBJECT In LIST.Concat(LIST.SelectMany(Function(p) p.SubKamoku))
-            ComDB.DBGlobal.G_DB.Execute("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, KeiHyojiFlg, ParentSeqNo, Sort)" &
-                                        " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", False, prmTeacherId, ComShare.GL.G_Nendo, s.Nen, s.SubjectSeqNo, s.SubjectCd,
-                                        s.SubjectNm, s.PrintSubNm, s.BaseFlg, s.KeiHyojiFlg, s.ParentSeqNo, s.Sort)
+            ComDB.DBGlobal.G_DB.Execute("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, KeiHyojiFlg, ParentSeqNo, Sort, Kumi)" &
+                                        " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", False, prmTeacherId, ComShare.GL.G_Nendo, s.Nen, s.SubjectSeqNo, s.SubjectCd,
+                                        s.SubjectNm, s.PrintSubNm, s.BaseFlg, s.KeiHyojiFlg, s.ParentSeqNo, s.Sort, If(s.Kumi, ""))
         Next
     End Sub
 

@@ -27,7 +27,7 @@ Module Program
         G_DB.Connect()
         If isNew Then
             For Each s In {({1, 1, "国語", 0}), ({2, 3, "算数", 0}), ({3, 5, "生活", 0}), ({4, 1, "書写", 1})}
-                G_DB.Execute("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, ParentSeqNo, Sort) VALUES ('T001', ?, 1, ?, ?, ?, ?, 1, ?, ?)",
+                G_DB.Execute("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, ParentSeqNo, Sort, Kumi) VALUES ('T001', ?, 1, ?, ?, ?, ?, 1, ?, ?, '1')",
                              False, clsGlobal.G_Nendo, s(0), s(1), s(2), s(2), s(3), s(0))
             Next
             G_DB.Execute("INSERT INTO M_BUNRUI_KOMOKU (TeacherId, Nendo, Nen, ID, NAME) VALUES ('T001', ?, 1, 1, '読む'), ('T001', ?, 1, 2, '書く')", False, clsGlobal.G_Nendo, clsGlobal.G_Nendo)
