@@ -100,7 +100,8 @@ Module Program
         Dim gt = Enumerable.Range(0, 4).Select(Function(i) New Label).ToArray(), mt = Enumerable.Range(0, 13).Select(Function(i) New Label).ToArray()
         Dim total(16) As Decimal
         For r As Integer = 0 To ls.Count - 1
-            Dim j = G_SY.L_SY_JISUU.FindList(1, 1).Find(Function(x) x.SubjectCd = ls(r).SubjectCd)
+            Dim cd As Integer = ls(r).SubjectCd
+            Dim j = G_SY.L_SY_JISUU.FindList(1, 1).Find(Function(x) x.SubjectCd = cd)
             gj.ActiveSheet.Cells(r, 0).Value = ls(r).SubjectNm
             gj.ActiveSheet.Cells(r, 0).Tag = ls(r)
             For i As Integer = 0 To 15
