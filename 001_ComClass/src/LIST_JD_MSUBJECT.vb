@@ -15,7 +15,7 @@ Public Class LIST_JD_MSUBJECT
                     .SubjectSeqNo = CInt(dr("SubjectSeqNo")), .SubjectCd = CInt(dr("SubjectCd")),
                     .SubjectNm = CStr(dr("SubjectNm")), .PrintSubNm = CStr(dr("PrintSubNm")),
                     .BaseFlg = CInt(dr("BaseFlg")), .KeiHyojiFlg = CInt(dr("KeiHyojiFlg")),
-                    .ParentSeqNo = CInt(dr("ParentSeqNo")), .Sort = CInt(dr("Sort"))})
+                    .ParentSeqNo = CInt(dr("ParentSeqNo")), .Sort = CInt(dr("Sort")), .Kumi = CStr(dr("Kumi"))})
             Next
         End Using
         For Each s As JD_MSUBJECT In all
@@ -45,6 +45,16 @@ Public Class LIST_JD_MSUBJECT
         Return If(FindListByNen(-1).Find(Function(s) s.SubjectNm = prmName), New JD_MSUBJECT)
     End Function
 
+    ''' <summary>教科 prmSubjectCd の親科目 (prmKumi が空でなければその組のもの)</summary>
+    Public Function FindList(ByVal prmSubjectCd As Integer, ByVal prmKumi As String) As List(Of JD_MSUBJECT)
+        Return LIST.FindAll(Function(s) s.SubjectCd = prmSubjectCd AndAlso (String.IsNullOrEmpty(prmKumi) OrElse s.Kumi = prmKumi))
+    End Function
+
+    ''' <summary>学年 prmNen の科目の数 (子科目も数える)</summary>
+    Public Function GetKamokuCount(ByVal prmNen As Integer) As Integer
+        Return LIST.Where(Function(s) s.Nen = prmNen).Sum(Function(s) 1 + s.SubKamoku.Count)
+    End Function
+
     ''' <summary>科目連番 prmSeqNo の科目 (子科目も探す)。無ければ Nothing。</summary>
     Public Function FindData(ByVal prmSeqNo As Integer) As JD_MSUBJECT
         Return LIST.Concat(LIST.SelectMany(Function(p) p.SubKamoku)).FirstOrDefault(Function(s) s.SubjectSeqNo = prmSeqNo)
@@ -54,9 +64,9 @@ Public Class LIST_JD_MSUBJECT
     Public Sub Save(ByVal prmTeacherId As String)
         ComDB.DBGlobal.G_DB.Execute("DELETE FROM M_SUBJECT WHERE TeacherId = ? AND Nendo = ?", False, prmTeacherId, ComShare.GL.G_Nendo)
         For Each s As JD_MSUBJECT In LIST.Concat(LIST.SelectMany(Function(p) p.SubKamoku))
-            ComDB.DBGlobal.G_DB.Execute("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, KeiHyojiFlg, ParentSeqNo, Sort)" &
-                                        " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", False, prmTeacherId, ComShare.GL.G_Nendo, s.Nen, s.SubjectSeqNo, s.SubjectCd,
-                                        s.SubjectNm, s.PrintSubNm, s.BaseFlg, s.KeiHyojiFlg, s.ParentSeqNo, s.Sort)
+            ComDB.DBGlobal.G_DB.Execute("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, KeiHyojiFlg, ParentSeqNo, Sort, Kumi)" &
+                                        " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", False, prmTeacherId, ComShare.GL.G_Nendo, s.Nen, s.SubjectSeqNo, s.SubjectCd,
+                                        s.SubjectNm, s.PrintSubNm, s.BaseFlg, s.KeiHyojiFlg, s.ParentSeqNo, s.Sort, If(s.Kumi, ""))
         Next
     End Sub
 
