@@ -10,6 +10,9 @@ Public Class ComHimaSubForm
         緑
         水色
         Blue
+        渋紙色
+        黄色
+        朱色
     End Enum
 
     Protected Friend WithEvents pnlTitle As Panel
@@ -66,6 +69,9 @@ Public Class ComHimaSubForm
                 Case タイトルカラー.緑 : pnlTitle.BackColor = Color.FromArgb(76, 153, 76)
                 Case タイトルカラー.水色 : pnlTitle.BackColor = Color.FromArgb(70, 160, 210)
                 Case タイトルカラー.Blue : pnlTitle.BackColor = Color.FromArgb(51, 102, 204)
+                Case タイトルカラー.渋紙色 : pnlTitle.BackColor = Color.FromArgb(148, 98, 58)
+                Case タイトルカラー.黄色 : pnlTitle.BackColor = Color.FromArgb(230, 180, 0)
+                Case タイトルカラー.朱色 : pnlTitle.BackColor = Color.FromArgb(235, 97, 1)
                 Case Else : pnlTitle.BackColor = Color.FromArgb(255, 153, 51)
             End Select
         End Set

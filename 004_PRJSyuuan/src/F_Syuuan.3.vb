@@ -24,6 +24,7 @@ Partial Public Class F_Syuuan
         Dim ymd As String = _ExecDate.ToString("yyyyMMdd")
         Dim week As ComTeacher.TC_PERIOD_WEEK = C_TCN.L_TC_PERIOD_WEEK.FindData(-1, -1, "", "", ymd, ymd)
         If week.Week > -1 Then cmbGaki.SelectedValue = week.Gaki
+        G_Gaki = CInt(cmbGaki.SelectedValue)
         ProcInit()
         G_DB.Connect()
         Try
@@ -40,10 +41,10 @@ Partial Public Class F_Syuuan
         subFormSizeChg()
     End Sub
 
-    ''' <summary>学期 (cmbGaki) の週を cmbWeek に並べる。SelectedValue は週の番号。</summary>
+    ''' <summary>学期 (G_Gaki) の週を cmbWeek に並べる。SelectedValue は週の番号。</summary>
     Private Sub subSetComboBox()
         cmbWeek.ValueMember = "Week"
-        cmbWeek.DataSource = C_TCN.L_TC_PERIOD_WEEK.LIST.FindAll(Function(w) w.Gaki = CInt(cmbGaki.SelectedValue))
+        cmbWeek.DataSource = C_TCN.L_TC_PERIOD_WEEK.LIST.FindAll(Function(w) w.Gaki = G_Gaki)
     End Sub
 
     ''' <summary>週の一覧は 第n週 M/d～M/d と出す。</summary>
@@ -221,6 +222,9 @@ Partial Public Class F_Syuuan
             G_TC = New ComTeacher.TC(G_DB, G_SY, G_TeacherId)
             C_TCN = New ComTeacher.TCN(Me.MenuNo, G_DB, G_SY, G_TC, G_TeacherId, G_Nen, False, True)
             _LoadFlg = True
+            Dim wk As Object = cmbWeek.SelectedValue
+            subSetComboBox()
+            cmbWeek.SelectedValue = wk
             ProcSubInit()
             _LoadFlg = False
         Finally
@@ -306,7 +310,7 @@ Partial Public Class F_Syuuan
         GetSlot(ymd, t).Comment = DirectCast(sender, Control).Text
     End Sub
 
-    ''' <summary>コマの科目: 三つのコンボの科目を、標準1時数の分数を科目の数で分けてコマに持つ。</summary>
+    ''' <summary>コマの科目: 三つのコンボの科目を、その週の時限の分数 (無ければ標準1時数の分数) を科目の数で分けてコマに持つ。</summary>
     Private Sub cmb_Validated(sender As Object, e As EventArgs)
         If _SyuuanMode = 起動モード.全校 Then Return
         Dim ymd As String = Nothing
@@ -314,10 +318,11 @@ Partial Public Class F_Syuuan
         Dim t As Integer = SlotOf(name, ymd)
         Dim subjects As List(Of ComClass.JD_MSUBJECT) = Enumerable.Range(1, 3).Select(Function(k) PnlSyuuan.Controls(name.Remove(name.Length - 1) & k).Text).
             Where(Function(s) s <> "").Select(Function(s) C_CL.L_JD_MSUBJECT.FindData2(s)).ToList()
-        Dim minutes As Integer = G_TC.L_TC_PRINT_DEFAULT.週案時数表().標準１時数の分数
+        Dim koma As ComClass.JD_SYUUAN_KOMA = C_CL.L_JD_SYUUAN_KOMA.FindData(GetDay(1), _YJKbn, t)
+        Dim minutes As Decimal = If(koma Is Nothing, G_TC.L_TC_PRINT_DEFAULT.週案時数表().標準１時数の分数, koma.Minutes)
         Dim syu As ComClass.JD_SYUUAN = GetSlot(ymd, t)
         syu.Modules.Clear()
-        syu.Modules.AddRange(subjects.Select(Function(s) New ComClass.JD_MODULE With {.SubjectCd = s.SubjectCd, .SubjectSeqNo = s.SubjectSeqNo, .Minutes = CDec(minutes) / subjects.Count}))
+        syu.Modules.AddRange(subjects.Select(Function(s) New ComClass.JD_MODULE With {.SubjectCd = s.SubjectCd, .SubjectSeqNo = s.SubjectSeqNo, .Minutes = minutes / subjects.Count}))
         ChgF_SyuuanJisu(SJisuExecKbn.CalcOnly)
     End Sub
 
@@ -385,15 +390,17 @@ Partial Public Class F_Syuuan
         If _RowTop Is Nothing Then
             _RowTop = PnlSyuuan.Controls.Cast(Of Control).Concat(pnlTime.Controls.Cast(Of Control)).ToDictionary(Function(c) c, Function(c) c.Top)
         End If
+        Dim eventH As Integer = _RowTop(lblMorning) - _RowTop(lblEvent)
+        Dim morningH As Integer = _RowTop(lbl1) - _RowTop(lblMorning)
         For Each kv In _RowTop
             Dim c As Control = kv.Key
             If c Is lblEvent OrElse c.Name Like "txt*E" Then
                 c.Visible = prmEvent
             ElseIf c Is lblMorning OrElse c.Name Like "txt*M" OrElse c.Name Like "cmb*M_#" Then
                 c.Visible = prmMorning
-                c.Top = kv.Value - If(prmEvent, 0, 34)
-            ElseIf kv.Value >= 94 Then
-                c.Top = kv.Value - If(prmEvent, 0, 34) - If(prmMorning, 0, 62)
+                c.Top = kv.Value - If(prmEvent, 0, eventH)
+            ElseIf kv.Value >= _RowTop(lbl1) - 1 Then
+                c.Top = kv.Value - If(prmEvent, 0, eventH) - If(prmMorning, 0, morningH)
             End If
         Next
         PnlSyuuan.Height = txtMemo.Bottom + 1

@@ -34,14 +34,7 @@ Namespace Global.ComShare.CS
             事務 = 4
             ''' <summary>学年の先生 (学級のコンボを出さない)</summary>
             レベル = 5
-        End Enum
-
-        ''' <summary>教科コード (固定マスタ SY_SUBJECT) のうち、コードで分けて扱うもの</summary>
-        Public Enum 教科コード
-            理科 = 4
-            道徳 = 11
-            江陵高校家庭科 = 90
-            進路教科 = 91
+            科目担任 = 2
         End Enum
 
         ''' <summary>学期制 (M_PERIOD.Gakisei、固定マスタ SY_GAKI の学期の名前の組)</summary>
@@ -54,6 +47,23 @@ Namespace Global.ComShare.CS
 
         ''' <summary>強調するタイトルの背景 (週案の作成の予定の見出し)</summary>
         Public Shared ReadOnly Color_強調タイトルベース As System.Drawing.Color = System.Drawing.Color.FromArgb(255, 236, 204)
+
+        ''' <summary>教科コードの特別な値 (固定マスタ SY_SUBJECT)</summary>
+        Public Enum 教科コード
+            ''' <summary>教科の無い時間 (総合的な学習の時間 13 を含む)</summary>
+            教科コード_無し = 0
+            特活教科コード = 14
+            理科 = 4
+            道徳 = 11
+            江陵高校家庭科 = 90
+            進路教科 = 91
+        End Enum
+
+        ''' <summary>学級の区分 (1:通常の学級、2:教科の学級)</summary>
+        Public Enum クラス区分
+            クラス1 = 1
+            クラス2 = 2
+        End Enum
 
         ''' <summary>標準1時数 (1コマ) の分数に選べる範囲 (5分刻み)</summary>
         Public Const 最小授業時間 As Integer = 30

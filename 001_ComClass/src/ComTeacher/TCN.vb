@@ -11,9 +11,9 @@ Namespace Global.ComTeacher
         ''' <summary>週案の行の設定、道徳の教材 (週案の作成が開くときに読む)</summary>
         Public Property L_TC_PLANS As LIST_TC_PLANS
         Public Property L_TC_DOTOKU_TANGEN As LIST_TC_DOTOKU_TANGEN
-
-        ''' <summary>科目のカテゴリー (分類項目)</summary>
-        Public Property L_TC_BUNRUI_KOMOKU As New List(Of TC_BUNRUI_KOMOKU)
+        ''' <summary>学年のカテゴリーと、その教科書の単元との結び付き</summary>
+        Public Property L_TC_BUNRUI_KOMOKU As LIST_TC_BUNRUI_KOMOKU
+        Public Property L_TC_KYOKASHO_BUNRUI_KOMOKU As LIST_TC_KYOKASHO_BUNRUI_KOMOKU
 
         ''' <summary>prmKomoku (読み込む設定のカテゴリー) に科目 prmSubject の学年のものがあれば、この先生にもその学年のカテゴリーがあるか。</summary>
         Public Function CheckCategorySetting(ByVal prmKomoku As List(Of TC_BUNRUI_KOMOKU), ByVal prmSubject As ComClass.JD_MSUBJECT) As Boolean
@@ -23,6 +23,8 @@ Namespace Global.ComTeacher
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             L_TC_PERIOD = New LIST_TC_PERIOD(prmDB, prmTeacherId)
             L_TC_PERIOD_WEEK = New LIST_TC_PERIOD_WEEK(prmDB, prmTeacherId, L_TC_PERIOD.LIST(0))
+            L_TC_BUNRUI_KOMOKU = New LIST_TC_BUNRUI_KOMOKU(prmDB, prmTeacherId)
+            L_TC_KYOKASHO_BUNRUI_KOMOKU = New LIST_TC_KYOKASHO_BUNRUI_KOMOKU(prmDB, prmTeacherId)
         End Sub
 
         ''' <summary>週案の作成の分: 学期と週に加えて、週案の行の設定、道徳の教材、選んだ教科書の単元を読む (prmDB は接続済み)。</summary>
@@ -33,13 +35,6 @@ Namespace Global.ComTeacher
             L_TC_DOTOKU_TANGEN = New LIST_TC_DOTOKU_TANGEN(prmDB, prmTeacherId)
             L_TC_KYOUKASHO_TANGEN.LoadKyokasho(prmDB, prmTeacherId)
         End Sub
-    End Class
-
-    ''' <summary>科目のカテゴリー (分類項目) の一つ</summary>
-    Public Class TC_BUNRUI_KOMOKU
-        Public Property ID As Integer
-        Public Property NAME As String = String.Empty
-        Public Property NEN As Integer
     End Class
 
 End Namespace
