@@ -166,7 +166,7 @@ Public Class DialogTests
                            Ui.Click(Ui.Find(Of Control)(f, "btnBeforeRefer"))
                            Dim history = Application.OpenForms.OfType(Of F_SyuuanHistory).Single()
                            Dim grid = Ui.Find(Of DataGridView)(history, "grdHistory")
-                           Assert.Equal("5/11 (月) 国語", grid.Columns(2).HeaderText & " " & grid.Rows(2).Cells(2).Value.ToString())
+                           Assert.Equal("5/11 (月) 国語", grid.Columns(1).HeaderText & " " & grid.Rows(2).Cells(1).Value.ToString())
                            Assert.Equal("国語 0 2 2", row())
                        End Sub)
         End Using

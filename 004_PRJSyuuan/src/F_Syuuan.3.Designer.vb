@@ -527,7 +527,7 @@ Partial Public Class F_Syuuan
         '
         'btnSyuuanClear
         '
-        Me.btnSyuuanClear.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnSyuuanClear.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnSyuuanClear.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
         Me.btnSyuuanClear.BackColor = System.Drawing.Color.Transparent
         Me.btnSyuuanClear.ImageName = "クリア"

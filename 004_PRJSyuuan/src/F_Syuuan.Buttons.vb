@@ -48,6 +48,11 @@ Partial Public Class F_Syuuan
     ''' <summary>時間割の読込: 時間割の一つを、表示中の週の今の予定/実施に読み込む。</summary>
     Private Sub btnJikanwariSet_Click(sender As Object, e As EventArgs) Handles btnJikanwariSet.Click
         Me.Validate()
+        ' F_ReadWeekPlan は時間割が一つも無いと開けない
+        If C_CL.L_JD_JIKANWARI_NAME.Count = 0 Then
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.対象がありません, "時間割")
+            Return
+        End If
         Using f As New F_ReadWeekPlan With {.P_TCN = C_TCN, .P_CL = C_CL, .P_WEEK = ShownWeek(), .P_YJ = _YJKbn, .P_JIDOID = G_JidoId}
             If f.ShowDialog(Me) <> DialogResult.OK Then Return
         End Using

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 前週の参照: 週案の作成の横に、前の週 (月曜 P_MONDAY の週、日曜から土曜) の予定か実施 (P_YJ) の週案を、読むだけで出す窓。
+''' 前週の参照: 週案の作成の横に、前の週 (月曜 P_MONDAY の週、月曜から日曜) の予定か実施 (P_YJ) の週案を、読むだけで出す窓。
 ''' 行事の行 (行事予定)、朝の時間と 1～7 時限 (コマの科目と文)、メモ (週のメモ)。ShowWeek で出し直す。
 ''' </summary>
 Public Class F_SyuuanHistory
@@ -34,7 +34,7 @@ Public Class F_SyuuanHistory
         Dim monday As String = P_MONDAY.ToString("yyyyMMdd")
         Me.TitleString = "前週の参照 (" & P_MONDAY.ToString("M/d") & "の週の" & If(P_YJ = 0, "予定", "実施") & ")"
         Me.Text = Me.TitleString
-        Dim days As Date() = Enumerable.Range(-1, 7).Select(Function(i) P_MONDAY.AddDays(i)).ToArray()
+        Dim days As Date() = Enumerable.Range(0, 7).Select(Function(i) P_MONDAY.AddDays(i)).ToArray()
         For i As Integer = 0 To 6
             grdHistory.Columns(i + 1).HeaderText = days(i).ToString("M/d (ddd)", New Globalization.CultureInfo("ja-JP"))
         Next
