@@ -49,17 +49,18 @@ Public Class DialogTests
     End Sub
 
     ''' <summary>Opens the weekly plan editor for T001 on Wednesday 2026/5/13 (as EditorTests does), runs prmAct once it is shown, then メニューに戻る. It runs as the start runs it (Application.Run), so that hiding it for a settings screen does not end it.</summary>
-    Private Shared Sub Editor(db As TestDb, prmAct As Action(Of F_Syuuan))
+    Private Shared Sub Editor(db As TestDb, prmAct As Action(Of F_Syuuan), Optional teacher As String = "T001", Optional nen As Integer = 1)
         db.Fix()
-        ComShare.GL.G_TeacherId = "T001"
-        ComShare.GL.G_ClassId = "C0101"
-        ComShare.GL.G_Nen = 1
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T001")
+        ComShare.GL.G_TeacherId = teacher
+        ComShare.GL.G_ClassId = "C0" & nen & "01"
+        ComShare.GL.G_Nen = nen
+        ComShare.GL.G_JidoId = String.Empty
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, teacher)
         ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
         Using f As New F_Syuuan With {.SyuuanMode = F_Syuuan.起動モード.通常, .ExecDate = #5/13/2026#}
-            f.C_TCN = New ComTeacher.TCN(f.MenuNo, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, "T001", 1, False, True)
+            f.C_TCN = New ComTeacher.TCN(f.MenuNo, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, teacher, nen, False, True)
             f.C_CL = New ComClass.CL
-            f.C_CL.LoadData("T001", "C0101", f.MenuNo)
+            f.C_CL.LoadData(teacher, ComShare.GL.G_ClassId, f.MenuNo)
             ComDB.DBGlobal.G_DB.DisConnect(True)
             AddHandler f.Shown, Sub() f.BeginInvoke(Sub()
                                                         prmAct(f)
@@ -203,6 +204,21 @@ Public Class DialogTests
                            Assert.Equal("第6週 5/11～5/17", Ui.Find(Of ComboBox)(f, "cmbWeek").Text)
                        End Sub)
             Assert.Equal("週案から", mode)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClassPlanIsLoadedIntoAPupilsEmptyPeriods()
+        Using db As New TestDb
+            db.Exec("INSERT INTO D_SYUUAN (TeacherId, Nendo, ClassId, JidoId, YmdDate, Time, YojitsuKbn, ModuleNo, SubjectCd, SubjectSeqNo, Minutes, Comment) VALUES " &
+                    "('T002', 2026, 'C0201', '', '20260511', 1, 0, 0, 3, 3, 45, 'たし算')")
+            Editor(db, Sub(f)
+                           Ui.Find(Of ComboBox)(f, "cmbJido").SelectedIndex = 1
+                           Ui.AnswerMessage(DialogResult.Yes)
+                           Ui.Click(Ui.Find(Of Control)(f, "btnLoadClass"))
+                           Assert.Equal("算数 たし算", Text(f, "cmbGetuT1_1", "txtGetuT1"))
+                       End Sub, "T002", 2)
+            Assert.Equal("J001", Rows("SELECT JidoId FROM D_SYUUAN WHERE JidoId <> ''"))
         End Using
     End Sub
 

@@ -428,6 +428,8 @@ Partial Public Class F_Syuuan
                         jd_shu.Nendo = ComShare.GL.clsGlobal.G_Nendo
                         jd_shu.datDate = strDate
                         jd_shu.intTime = j
+                        jd_shu.Comment = jd_cl_shu.Comment
+                        jd_shu.Modules.AddRange(jd_cl_shu.Modules)
 
                         C_CL.L_JD_SYUUAN.SetData(jd_shu)
                     End If
