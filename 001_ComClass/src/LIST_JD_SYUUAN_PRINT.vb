@@ -61,7 +61,7 @@ Public Class LIST_JD_SYUUAN_PRINT
                 For Each itm As JD_MSUBJECT In subject.SubKamoku
                     Call Me.GetJisuu(prmCL, itm, prmYJ, prmWeekF, prmWeekT, prmPERIOD, prmGaki, prmShowMinus, prmHyojunMunutes)
                 Next
-                Call Me.AddKyokaGokei(subject.SubjectSeqNo, prmShowMinus)
+                Call Me.AddKyokaGokei(subject, prmShowMinus)
             End If
             
         Next
@@ -97,7 +97,7 @@ Public Class LIST_JD_SYUUAN_PRINT
                 For Each itm As JD_MSUBJECT In subject.SubKamoku
                     Call Me.GetJisuu(prmCL, itm, prmDate, prmShowMinus)
                 Next
-                Call Me.AddKyokaGokei(subject.SubjectSeqNo, prmShowMinus)
+                Call Me.AddKyokaGokei(subject, prmShowMinus)
             End If
 
         Next
@@ -133,7 +133,7 @@ Public Class LIST_JD_SYUUAN_PRINT
                 For Each itm As JD_MSUBJECT In subject.SubKamoku
                     Call Me.GetJisuu(prmCL, itm, intMonth, prmShowMinus, prmHyojunMunutes)
                 Next
-                Call Me.AddKyokaGokei(subject.SubjectSeqNo, prmShowMinus)
+                Call Me.AddKyokaGokei(subject, prmShowMinus)
             End If
 
         Next
@@ -170,7 +170,7 @@ Public Class LIST_JD_SYUUAN_PRINT
                 For Each itm As JD_MSUBJECT In subject.SubKamoku
                     Call Me.GetJisuu(prmCL, itm, intMonth1, intMonth2, prmShowMinus, prmHyojunMunutes)
                 Next
-                Call Me.AddKyokaGokei(subject.SubjectSeqNo, prmShowMinus)
+                Call Me.AddKyokaGokei(subject, prmShowMinus)
             End If
         Next
 
@@ -200,7 +200,7 @@ Public Class LIST_JD_SYUUAN_PRINT
                 For Each itm As JD_MSUBJECT In subject.SubKamoku
                     Call Me.GetJisuu(prmTCN, prmCL, itm, intGaki, prmShowMinus, prmHyojunMunutes)
                 Next
-                Call Me.AddKyokaGokei(subject.SubjectSeqNo, prmShowMinus)
+                Call Me.AddKyokaGokei(subject, prmShowMinus)
             End If
         Next
 
@@ -233,7 +233,7 @@ Public Class LIST_JD_SYUUAN_PRINT
                 For Each itm As JD_MSUBJECT In subject.SubKamoku
                     Call Me.GetJisuu(prmCL, itm, prmWeek, prmShowMinus)
                 Next
-                Call Me.AddKyokaGokei(subject.SubjectSeqNo, prmShowMinus)
+                Call Me.AddKyokaGokei(subject, prmShowMinus)
             End If
 
         Next
@@ -268,7 +268,7 @@ Public Class LIST_JD_SYUUAN_PRINT
                 For Each itm As JD_MSUBJECT In subject.SubKamoku
                     Call Me.GetJisuu(prmCL, itm, prmWeek1, prmWeek2, prmShowMinus)
                 Next
-                Call Me.AddKyokaGokei(subject.SubjectSeqNo, prmShowMinus)
+                Call Me.AddKyokaGokei(subject, prmShowMinus)
             End If
 
         Next
@@ -297,9 +297,7 @@ Public Class LIST_JD_SYUUAN_PRINT
         Dim udtJISUU As New JD_SYUUAN_PRINT
 
         Dim subSeqNo As Integer
-        ' Subject rows store the number converted by 科目連番変換, and every lookup below uses it.
-        ' Summary and subject-total rows keep the unconverted SubjectSeqNo, so FindData matches a
-        ' different numbering from FindSyukei and FindKyokaGokei.
+        ' Subject, summary and subject-total rows store the number converted by 科目連番変換.
         subSeqNo = ComShare.clsUtil.科目連番変換(prmDAT.SubjectCd, prmDAT.SubjectSeqNo, prmDAT.BaseFlg)
 
         udtJISUU.MinusMode = prmShowMinus
@@ -491,8 +489,8 @@ Public Class LIST_JD_SYUUAN_PRINT
             If udtJISUU.MZansu < 0 Then udtJISUU.MZansu = 0
         End If
 
-        ' The year actual here covers only the selected month, the same range as MRuikei.
-        udtJISUU.NRuikei = prmCL.L_JD_SYUUAN.GetJisuu(prmCL, 1, udtJISUU.SubjectSeqNo, m_Start, m_End)
+        ' The year actual runs from the start of the school year to the end of the month.
+        udtJISUU.NRuikei = prmCL.L_JD_SYUUAN.GetJisuu(prmCL, 1, udtJISUU.SubjectSeqNo, ComShare.GL.clsGlobal.G_Nendo.ToString & "0401", m_End)
         udtJISUU.NHyojun = prmCL.L_JD_JISUU.GetNenkanJisuu(prmDAT.Nen, udtJISUU.SubjectSeqNo) * prmHyojunMunutes
         udtJISUU.NZansu = udtJISUU.NHyojun - udtJISUU.NRuikei
         If prmShowMinus = False Then
@@ -567,8 +565,10 @@ Public Class LIST_JD_SYUUAN_PRINT
         End If
 
         udtJISUU.NHyojun = prmCL.L_JD_JISUU.GetNenkanJisuu(prmDAT.Nen, udtJISUU.SubjectSeqNo) * prmHyojunMunutes
-        ' The year remainder uses the actuals summed over the chosen months, MRuikei.
-        udtJISUU.NZansu = udtJISUU.NHyojun - udtJISUU.MRuikei
+        ' The year actual runs from the start of the school year to the end of the last chosen month.
+        udtJISUU.NRuikei = prmCL.L_JD_SYUUAN.GetJisuu(prmCL, 1, udtJISUU.SubjectSeqNo, ComShare.GL.clsGlobal.G_Nendo.ToString & "0401",
+                                                      (ComShare.GL.clsGlobal.G_Nendo + If(intMonth2 <= 3, 1, 0)).ToString & intMonth2.ToString("00") & "31")
+        udtJISUU.NZansu = udtJISUU.NHyojun - udtJISUU.NRuikei
         If prmShowMinus = False Then
             If udtJISUU.NZansu < 0 Then udtJISUU.NZansu = 0
         End If
@@ -698,8 +698,7 @@ Public Class LIST_JD_SYUUAN_PRINT
 
         udtJISUU.MinusMode = prmShowMinus
 
-        ' Stored unconverted, unlike subject rows. FindSyukei relies on this.
-        udtJISUU.SubjectSeqNo = prmDAT.SubjectSeqNo
+        udtJISUU.SubjectSeqNo = ComShare.clsUtil.科目連番変換(prmDAT.SubjectCd, prmDAT.SubjectSeqNo, prmDAT.BaseFlg)
 
         udtJISUU.SubjectNm = prmDAT.PrintSubNm
 
@@ -756,16 +755,17 @@ Public Class LIST_JD_SYUUAN_PRINT
     ''' <summary>
     ''' 教科合計を追加する
     ''' </summary>
-    ''' <param name="prmParentSeqNo"></param>
+    ''' <param name="prmParent"></param>
     ''' <param name="prmShowMinus"></param>
     ''' <remarks></remarks>
-    Private Sub AddKyokaGokei(prmParentSeqNo As Integer, prmShowMinus As Boolean)
+    Private Sub AddKyokaGokei(prmParent As JD_MSUBJECT, prmShowMinus As Boolean)
 
         Dim udtJISUU As New JD_SYUUAN_PRINT
+        Dim prmParentSeqNo As Integer = prmParent.SubjectSeqNo
 
         udtJISUU.MinusMode = prmShowMinus
 
-        udtJISUU.SubjectSeqNo = prmParentSeqNo
+        udtJISUU.SubjectSeqNo = ComShare.clsUtil.科目連番変換(prmParent.SubjectCd, prmParent.SubjectSeqNo, prmParent.BaseFlg)
         udtJISUU.SubjectNm = "合計"
 
         udtJISUU.行種別 = JD_SYUUAN_PRINT.Enum行種別.教科合計
@@ -914,7 +914,7 @@ Public Class LIST_JD_SYUUAN_PRINT
     End Function
 
     ''' <summary>
-    ''' Matches the unconverted SubjectSeqNo of the parent subject that was passed to AddKyokaGokei.
+    ''' Matches the converted SubjectSeqNo of the parent subject that was passed to AddKyokaGokei.
     ''' </summary>
     Public Function FindKyokaGokei(ByVal prmSubjectSeqNo As Integer) As JD_SYUUAN_PRINT
 
@@ -943,7 +943,7 @@ Public Class LIST_JD_SYUUAN_PRINT
     End Function
 
     ''' <summary>
-    ''' Matches the master SubjectSeqNo stored by AddSyukeiGyo.
+    ''' Matches the converted SubjectSeqNo stored by AddSyukeiGyo.
     ''' </summary>
     Public Function FindSyukei(ByVal prmSubjectSeqNo As Integer) As JD_SYUUAN_PRINT
 

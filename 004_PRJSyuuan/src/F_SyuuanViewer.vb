@@ -143,15 +143,6 @@ Public Class F_SyuuanViewer
                                     'データセット
                                     r1.Run()
 
-                                    If Not r_Syuuan Is Nothing Then
-                                        r_Syuuan.Dispose()
-                                        r_Syuuan = Nothing
-                                    End If
-
-                                    If Not r Is Nothing Then
-                                        r.Dispose()
-                                        r = Nothing
-                                    End If
                                 End If
 
                             Case PrintNum.Two
@@ -214,10 +205,17 @@ Public Class F_SyuuanViewer
 
                     Case ReportKbn.KagetuKeikaku
 
-                    Case ReportKbn.JisuuTukibetu
-                        Dim r As New R_JisuuTukibetu
-                        r.C_CL = C_CL
-                        r1 = r
+                    Case ReportKbn.JisuuTukibetu, ReportKbn.Jisuugetudo, ReportKbn.JisuuTukisitei
+                        Select Case m_intReportKbn
+                            Case ReportKbn.Jisuugetudo
+                                r1 = New R_JisuuGetudo With {.C_CL = C_CL}
+                            Case ReportKbn.JisuuTukisitei
+                                r1 = New R_JisuuTukisitei With {.C_CL = C_CL}
+                            Case Else
+                                Dim r As New R_JisuuTukibetu
+                                r.C_CL = C_CL
+                                r1 = r
+                        End Select
 
                         Select Case m_intPaperSize
                             Case PaperSize.A4
@@ -342,14 +340,6 @@ Public Class F_SyuuanViewer
 
             Me.rvwSyuuan.Visible = True
 
-            If Not r1 Is Nothing Then
-                r1.Dispose()
-                r1 = Nothing
-            End If
-            If Not r2 Is Nothing Then
-                r2.Dispose()
-                r2 = Nothing
-            End If
             ' The tables are disposed after a single preview, so this form can build its report
             ' only once.
             If Not _dt1 Is Nothing Then
@@ -360,15 +350,6 @@ Public Class F_SyuuanViewer
                 _dt2.Dispose()
                 _dt2 = Nothing
             End If
-            If Not item2 Is Nothing Then
-                item2.Dispose()
-                item2 = Nothing
-            End If
-            If Not r3 Is Nothing Then
-                r3.Dispose()
-                r3 = Nothing
-            End If
-
         Catch ex As Exception
             Throw ex
 

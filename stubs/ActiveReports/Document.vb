@@ -100,6 +100,8 @@ Namespace GrapeCity.ActiveReports.Document
 
     Public Class SectionDocument
         Public ReadOnly Property Pages As New PagesCollection
+        ''' <summary>The printer settings the document is printed with.</summary>
+        Public ReadOnly Property Printer As New System.Drawing.Printing.PrintDocument
     End Class
 
     ' Pens and text layout shared by the report controls; sizes are turned into pixels at dpi.

@@ -41,6 +41,11 @@ Namespace GrapeCity.ActiveReports
         End Property
     End Class
 
+    ''' <summary>An error raised while a report is laid out.</summary>
+    Public Class ReportException
+        Inherits Exception
+    End Class
+
     Public Class SectionReport
         Inherits Component
 

@@ -208,4 +208,30 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         End Function
     End Class
 
+    ''' <summary>
+    ''' Another report shown inside this one: its page PageIndex (after its own Run), scaled to fit
+    ''' the box and kept in proportion.
+    ''' </summary>
+    Public Class SubReport
+        Inherits ARControl
+
+        Public Property Report As SectionReport
+        Public Property PageIndex As Integer
+
+        Friend Overrides Function Snapshot(x As Single, y As Single) As Action(Of Graphics, Single)
+            Dim r As New RectangleF(x + Left, y + Top, Width, Height)
+            Dim p As Page = Nothing
+            If Report IsNot Nothing AndAlso PageIndex < Report.Document.Pages.Count Then p = Report.Document.Pages(PageIndex)
+            Return Sub(g, dpi)
+                       If p Is Nothing Then Return
+                       Dim scale As Single = Math.Min(r.Width / p.Width, r.Height / p.Height)
+                       Dim state As GraphicsState = g.Save()
+                       g.TranslateTransform(r.X * dpi, r.Y * dpi)
+                       g.ScaleTransform(scale, scale)
+                       p.Draw(g, dpi)
+                       g.Restore(state)
+                   End Sub
+        End Function
+    End Class
+
 End Namespace

@@ -10,6 +10,7 @@ Namespace GrapeCity.Viewer.Common.Model
     Public Enum TouchModeButtonVisibility
         Auto
         Hidden
+        Never
     End Enum
 
 End Namespace
@@ -32,6 +33,10 @@ Namespace GrapeCity.ActiveReports.Viewer.Win
         Friend Sub New(owner As Viewer)
             _owner = owner
         End Sub
+
+        ''' <summary>Pages side by side (kept; the stand-in shows one page at a time).</summary>
+        Public Property MultiplePageCols As Integer = 1
+        Public Property MultiplePageRows As Integer = 1
 
         Public Property Zoom As Single
             Get

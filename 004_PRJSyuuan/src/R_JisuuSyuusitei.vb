@@ -1,0 +1,13 @@
+''' <summary>
+''' 時数表 (週指定)。枠は JisuuHyoLayout、データは F_SyuuanPrint の時数表テーブル。
+''' </summary>
+Public Class R_JisuuSyuusitei
+    Inherits GrapeCity.ActiveReports.SectionReport
+
+    Public Property C_CL As ComClass.CL = Nothing
+
+    Public Sub New()
+        JisuuHyoLayout.Build(Me)
+    End Sub
+
+End Class
