@@ -20,6 +20,9 @@ Public Class CL
     Public Property Z_JD_JIKANWARI_KOMA As LIST_JD_JIKANWARI_KOMA
     ''' <summary>週案の週ごとの時限の授業時間</summary>
     Public Property L_JD_SYUUAN_KOMA As LIST_JD_SYUUAN_KOMA
+    ''' <summary>学級の印刷の組名 (週案の印刷)</summary>
+    Public Property D_CL_INFO As CL_INFO
+    Public Property L_CL_INFO As New LIST_CL_INFO
 
     ''' <summary>
     ''' 先生 prmTeacherId、学級 prmClassId の今年度 (G_Nendo) のデータを読む。G_JidoId があれば児童週案。
@@ -40,6 +43,7 @@ Public Class CL
         C_JD_JIKANWARI_KOMA = L_JD_JIKANWARI_KOMA
         Z_JD_JIKANWARI_KOMA = New LIST_JD_JIKANWARI_KOMA(db, "ZENKO")
         L_JD_SYUUAN_KOMA = New LIST_JD_SYUUAN_KOMA(db, prmTeacherId, kind, prmClassId)
+        D_CL_INFO = LIST_CL_INFO.Load(db, prmClassId)
     End Sub
 
 #Region "時間割"

@@ -16,4 +16,9 @@ Public Class ComClassicComboBox
         End Set
     End Property
 
+    ''' <summary>prmTable の行を一覧にする (ValueMember と DisplayMember は呼び出し側が決める)。</summary>
+    Public Sub CreateList(ByVal prmTable As DataTable)
+        Me.DataSource = prmTable
+    End Sub
+
 End Class

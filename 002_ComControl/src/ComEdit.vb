@@ -21,6 +21,7 @@ Public Class ComEdit
     Public Property ScrollBarControl As Boolean = False
     Public Property ShowContextMenu As Boolean = True
     Public Property TagSave As Boolean = False
+    Public Property LengthAsByte As Boolean = False
     Public Property TextVAlign As AlignVertical
     Public Property TextMargins As Margins
     Public Property WrapMode As WrapMode

@@ -1,25 +1,10 @@
 Option Strict Off
 Option Explicit On
 
-Imports CL_JD_MSUBJECT = ComClass.CL_JD_MSUBJECT
 Imports ComTeacher
 Imports ComClass
 Partial Public Class F_SyuuanPrint
     Inherits ComControl.ComHimaSubForm
-
-    Public Property C_CL As CL
-    Public Property C_TC_PERIOD As LIST_TC_PERIOD
-    Public Property C_TC_PERIOD_WEEK As LIST_TC_PERIOD_WEEK
-    Public Property C_TC_PLANS As LIST_TC_PLANS
-    Public Property C_TC_YOTEI As LIST_TC_YOTEI
-    Public Property C_TC_PRINT_DEFAULT As LIST_TC_PRINT_DEFAULT
-    Public Property C_JD_MSUBJECT As LIST_JD_MSUBJECT
-    Public Property C_JD_SYUUAN As LIST_JD_SYUUAN
-    Public Property C_JD_SYUUAN_SAVE As LIST_JD_SYUUAN_SAVE
-    Public Property P_JidoId As String
-    Public Property _dtcmbWeek As DataTable
-    Public Property _TcGakiSei As Integer
-    Public Property Z_TeacherId As String
 
     ''' <summary>
     ''' Write-only, so a caller can set the start mode but cannot read it back from the dialog.

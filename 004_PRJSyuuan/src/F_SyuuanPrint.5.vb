@@ -26,7 +26,6 @@ Partial Public Class F_SyuuanPrint
 #End Region
 
 #Region " Private Property "
-    Public Property _dtcmbWeek As DataTable
 #End Region
 
 #Region " Private Method "

@@ -36,7 +36,7 @@ Public Module JisuuHyoLayout
     Private Sub FormatLine(ByVal prmDetail As AR.Detail, ByVal prmWidth As Single)
         Dim n As Integer = Math.Max(1, CInt(Val(CType(prmDetail.Controls("N"), AR.TextBox).Text)))
         Dim kind As String = CType(prmDetail.Controls("Kind"), AR.TextBox).Text
-        prmDetail.Height = If(kind = "H", 0.5F, 0.2F)
+        prmDetail.Height = If(kind = "H", 0.45F, 0.17F)
         Dim cw As Single = (prmWidth - LABEL_W - SUB_W) / n
         For Each c As AR.TextBox In prmDetail.Controls.OfType(Of AR.TextBox)
             If c.Name.StartsWith("V") Then

@@ -30,7 +30,7 @@ Public Class R_SyuuanJisuu2
                                                                      c.Visible = Not lesson
                                                                  End If
                                                              Next
-                                                             s.Height = If(lesson, 0.5F, 0.2F)
+                                                             s.Height = If(lesson, 0.55F, 0.22F)
                                                          End Sub
                                     Sections.Add(s)
                                     Sections.Add(SyuuanReportLayout.MemoFooter(PrintWidth))

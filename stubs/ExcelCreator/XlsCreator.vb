@@ -27,6 +27,14 @@ Namespace AdvanceSoftware.ExcelCreator
         Down = 180
     End Enum
 
+    ''' <summary>Colours by name (the program keeps a line colour of this type).</summary>
+    Public Enum xlColor
+        Black
+        White
+        Silver
+        Red
+    End Enum
+
 End Namespace
 
 Namespace AdvanceSoftware.ExcelCreator.Xls
@@ -54,6 +62,7 @@ Namespace AdvanceSoftware.ExcelCreator.Xls
         Public Property ChangeRefSheetAddressMode As Boolean
         Public Property DoubleMode As Boolean
         Public Property TemporaryPath As String = ""
+        Public Property AppParams As Object
 
         Public Sub OpenBook(fileName As String, overlayFileName As String)
             CloseBook(False)

@@ -20,6 +20,12 @@ Namespace Global.ComShare.MS
             学期の期間が正しくありません
             科目の初期設定_Q
             対象がありません
+            M231
+            M232
+            必須入力
+            項目不当
+            文字列同一
+            出力範囲不正
         End Enum
 
         Private Shared ReadOnly _Text As New Dictionary(Of メッセージID, String) From {
@@ -36,7 +42,13 @@ Namespace Global.ComShare.MS
             {メッセージID.開始週以降の週を指定してください, "終了週には開始週以降の週を指定してください。"},
             {メッセージID.学期の期間が正しくありません, "学期の期間が正しくありません。各学期は初日を最終日より前にし、前の学期の後に続けてください。"},
             {メッセージID.科目の初期設定_Q, "科目が登録されていません。標準の教科を科目として登録します。よろしいですか。"},
-            {メッセージID.対象がありません, "{0}がありません。"}}
+            {メッセージID.対象がありません, "{0}がありません。"},
+            {メッセージID.M231, "{0}科目の登録数が20を上回っている為、{1}できません。"},
+            {メッセージID.M232, "出力する週の範囲が正しくありません。"},
+            {メッセージID.必須入力, "{0}の名前を入力してください。"},
+            {メッセージID.項目不当, "{0}の名前が長すぎるか、使えない文字 (: \ / ? * [ ]) が入っています。"},
+            {メッセージID.文字列同一, "【週案】と【時数】に同じ名前は付けられません。"},
+            {メッセージID.出力範囲不正, "{0}が正しくありません。"}}
 
         ''' <summary>問い合わせのメッセージ (はい/いいえ で答える)</summary>
         Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q, メッセージID.科目の初期設定_Q}
@@ -46,6 +58,11 @@ Namespace Global.ComShare.MS
                 Return ShowMessageEx(prmOwner, prmID, MessageBoxButtons.YesNo, MessageBoxIcon.Question, prmArg)
             End If
             Return ShowMessageEx(prmOwner, prmID, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, prmArg)
+        End Function
+
+        ''' <summary>{0} と {1} の二つを入れるメッセージ</summary>
+        Public Shared Function ShowMessage(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, ByVal prmArg As String, ByVal prmArg2 As String) As DialogResult
+            Return MessageBox.Show(prmOwner, String.Format(_Text(prmID), prmArg, prmArg2), "週案", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Function
 
         Public Shared Function ShowMessageEx(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, ByVal prmButtons As MessageBoxButtons,

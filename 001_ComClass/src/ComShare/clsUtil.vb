@@ -16,6 +16,23 @@ Namespace Global.ComShare
             Return prmSubjectSeqNo
         End Function
 
+        ''' <summary>Shift_JIS のバイトで数えた prmStart (1 から) からの prmLength バイト。</summary>
+        Public Function MidB(ByVal prmValue As String, ByVal prmStart As Integer, ByVal prmLength As Integer) As String
+            Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            Dim b As Byte() = sjis.GetBytes(prmValue)
+            Dim start As Integer = Math.Min(prmStart - 1, b.Length)
+            Return sjis.GetString(b, start, Math.Min(prmLength, b.Length - start))
+        End Function
+
+        Public Function LeftB(ByVal prmValue As String, ByVal prmLength As Integer) As String
+            Return MidB(prmValue, 1, prmLength)
+        End Function
+
+        Public Function RightB(ByVal prmValue As String, ByVal prmLength As Integer) As String
+            Dim n As Integer = System.Text.Encoding.GetEncoding(932).GetByteCount(prmValue)
+            Return MidB(prmValue, Math.Max(1, n - prmLength + 1), prmLength)
+        End Function
+
         Public Function StringToDate(ByVal prmValue As String, ByVal prmFormat As String) As Date
             Return Date.ParseExact(prmValue, prmFormat, Globalization.CultureInfo.InvariantCulture)
         End Function

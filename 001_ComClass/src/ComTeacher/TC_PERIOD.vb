@@ -14,12 +14,20 @@ Namespace Global.ComTeacher
         Public Property Period2T As String = String.Empty
         Public Property Period3F As String = String.Empty
         Public Property Period3T As String = String.Empty
+        ''' <summary>学期制の一覧に無い学期の期間 (Gakisei 0 のときだけ読む。ここでは空)</summary>
+        Public Property Period4F As String = String.Empty
+        Public Property Period4T As String = String.Empty
         Public Property JidoSyuuan As Integer = 0
         Public Property KanryoFlg As Integer = 0
     End Class
 
     Public Class LIST_TC_PERIOD
         Public Property LIST As New List(Of TC_PERIOD)
+
+        ''' <summary>この先生の学期 (一覧の先頭)</summary>
+        Public Function FindData() As TC_PERIOD
+            Return LIST(0)
+        End Function
 
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             Using dt As DataTable = prmDB.Fill("SELECT * FROM M_PERIOD WHERE TeacherId = ? AND Nendo = ?", prmTeacherId, ComShare.GL.G_Nendo)
