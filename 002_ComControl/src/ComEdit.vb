@@ -11,6 +11,7 @@ Public Class ComEdit
     Public Enum 遷移タイプ
         標準
         名前指定
+        Enter
     End Enum
 
     Public Property ActiveBackColor As Color = Color.Empty

@@ -33,7 +33,7 @@ Partial Public Class F_SyuuanPrint
         subSetToComboBox()
         If cmbKeninSu.Items.Count = 0 Then cmbKeninSu.Items.AddRange({"0", "1", "2", "3", "4", "5"})
 
-        txtTannin.Text = plan.TeacherNm
+        txtTannin.Text = If(plan.TeacherNm <> "", plan.TeacherNm, DBGlobal.G_TC.D_TC_INFO.TeacherNm)
         txtKumi.Text = C_CL.D_CL_INFO.PrintKumi
         cmbKeninSu.SelectedIndex = Math.Max(0, plan.Kenin)
         txtKenin1.Text = plan.Kenin1

@@ -26,6 +26,8 @@ Namespace Global.ComShare.MS
             項目不当
             文字列同一
             出力範囲不正
+            情報_クラス週案読込み
+            情報_クラス週案読込みエラー
         End Enum
 
         Private Shared ReadOnly _Text As New Dictionary(Of メッセージID, String) From {
@@ -48,10 +50,12 @@ Namespace Global.ComShare.MS
             {メッセージID.必須入力, "{0}の名前を入力してください。"},
             {メッセージID.項目不当, "{0}の名前が長すぎるか、使えない文字 (: \ / ? * [ ]) が入っています。"},
             {メッセージID.文字列同一, "【週案】と【時数】に同じ名前は付けられません。"},
-            {メッセージID.出力範囲不正, "{0}が正しくありません。"}}
+            {メッセージID.出力範囲不正, "{0}が正しくありません。"},
+            {メッセージID.情報_クラス週案読込み, "クラス全体の週案を、入力の無いコマに読み込みます。よろしいですか。"},
+            {メッセージID.情報_クラス週案読込みエラー, "クラス全体の週案に入力がありません。"}}
 
         ''' <summary>問い合わせのメッセージ (はい/いいえ で答える)</summary>
-        Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q, メッセージID.科目の初期設定_Q}
+        Private Shared ReadOnly _Question As メッセージID() = {メッセージID.Misc0901, メッセージID.Nen0018, メッセージID.MSG020, メッセージID.DetailDel_Q, メッセージID.科目の初期設定_Q, メッセージID.情報_クラス週案読込み}
 
         Public Shared Function ShowMessage(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, Optional ByVal prmArg As String = "") As DialogResult
             If _Question.Contains(prmID) Then
