@@ -5,7 +5,7 @@ Public Class PrintTests
 
     ''' <summary>
     ''' T001 の 1年 国語・算数と、第2週 (2026/4/13 の週) の予定と実施:
-    ''' 4/13 1時限 国語→国語、2時限 算数→国語、4/14 1時限 算数→算数 (各45分)。
+    ''' 4/13 1時限 国語→国語、2時限 算数→国語、4/14 1時限 算数→算数 (各45分)。4/14 は行事 遠足。
     ''' </summary>
     Private Shared Sub Lessons(db As TestDb)
         db.Fix()
@@ -15,13 +15,14 @@ Public Class PrintTests
                 "('T001', 2026, 'C0101', '20260413', 1, 0, 1, 1, 1, 45), ('T001', 2026, 'C0101', '20260413', 1, 1, 1, 1, 1, 45), " &
                 "('T001', 2026, 'C0101', '20260413', 2, 0, 1, 3, 3, 45), ('T001', 2026, 'C0101', '20260413', 2, 1, 1, 1, 1, 45), " &
                 "('T001', 2026, 'C0101', '20260414', 1, 0, 1, 3, 3, 45), ('T001', 2026, 'C0101', '20260414', 1, 1, 1, 3, 3, 45)")
+        db.Exec("INSERT INTO M_YOTEI (TeacherId, Nendo, ClassId, YmdDate, Yotei) VALUES ('T001', 2026, 'C0101', '20260414', '遠足')")
     End Sub
 
     ''' <summary>
     ''' T001 の週案の作成で 1学期の第2週 (2026/4/13 の週) を出し、印刷 (prmExcel なら Excel) ボタンで開いた週案の印刷で prmRadio の表を選び、
-    ''' prmSet のあと OK を押す。プレビューなら開いたビューアーで prmView を行う。
+    ''' prmSet のあと OK を押す (prmOk が偽なら閉じる)。プレビューなら開いたビューアーで prmView を行う。
     ''' </summary>
-    Private Shared Sub Run(prmRadio As String, prmExcel As Boolean, prmSet As Action(Of Form), Optional prmView As Action(Of Form) = Nothing)
+    Private Shared Sub Run(prmRadio As String, prmExcel As Boolean, prmSet As Action(Of Form), Optional prmView As Action(Of Form) = Nothing, Optional prmOk As Boolean = True)
         ComShare.GL.G_TeacherId = "T001"
         ComShare.GL.G_ClassId = "C0101"
         ComShare.GL.G_Nen = 1
@@ -33,10 +34,10 @@ Public Class PrintTests
             ComDB.DBGlobal.G_DB.DisConnect(True)
             AddHandler syu.Shown, Sub()
                                       Ui.OnNextForm(Sub(f)
-                                                        Ui.Find(Of RadioButton)(f, prmRadio).Checked = True
+                                                        If prmRadio <> "" Then Ui.Find(Of RadioButton)(f, prmRadio).Checked = True
                                                         prmSet(f)
                                                         If prmView IsNot Nothing Then Ui.OnNextForm(prmView)
-                                                        Ui.Click(Ui.Find(Of Control)(f, "btnOk"))
+                                                        If prmOk Then Ui.Click(Ui.Find(Of Control)(f, "btnOk"))
                                                         If f.Visible Then f.Close()
                                                         syu.Close()
                                                     End Sub)
@@ -88,9 +89,9 @@ Public Class PrintTests
                 Assert.Equal({1}, pages)
                 Assert.True(New IO.FileInfo(pdf).Length > 0)
                 Run("rbtSyuuan", True, Sub(f) SaveAs(xlsx))
-                ' 5日の週: 曜日は H・T 列の10行目、1時限は19行目、2時限は24行目。時数は56行目 (教科)・59行目 (週実施) の M 列から3列ごと
-                Assert.Equal("4/13(月) 4/14(火) 国語 算数 算数" & vbLf & "→国語 / 国語 算数 総合計 / 2 1 3",
-                             Cells(xlsx, 1, "H10", "T10", "H19", "T19", "H24") & " / " & Cells(xlsx, 1, "M56", "P56", "S56") & " / " & Cells(xlsx, 1, "M59", "P59", "S59"))
+                ' 5日の週: 曜日は H・T 列の10行目、行事は11行目、1時限は19行目、2時限は24行目。時数は56行目 (教科)・59行目 (週実施) の M 列から3列ごと
+                Assert.Equal("4/13(月) 4/14(火) 遠足 国語 算数 算数" & vbLf & "→国語 / 国語 算数 総合計 / 2 1 3",
+                             Cells(xlsx, 1, "H10", "T10", "T11", "H19", "T19", "H24") & " / " & Cells(xlsx, 1, "M56", "P56", "S56") & " / " & Cells(xlsx, 1, "M59", "P59", "S59"))
             Finally
                 IO.File.Delete(pdf)
                 IO.File.Delete(xlsx)
@@ -168,6 +169,32 @@ Public Class PrintTests
                                                              Ui.Find(Of ComboBox)(f, "cmbWeekFrom").SelectedIndex = 0
                                                              Ui.Find(Of ComboBox)(f, "cmbWeekTo").SelectedIndex = 1
                                                          End Sub, 1, "D6", "F6", "H6", "L6", "D8", "F8", "H8", "L8", "F9", "H9", "L9"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChoicesComeBackWhenTheScreenOpensAgain()
+        Using db As New TestDb
+            Lessons(db)
+            Dim pdf As String = IO.Path.ChangeExtension(db.Path, ".pdf")
+            Try
+                Run("rbtJisuuTukibetu", False, Sub(f)
+                                                   Ui.Find(Of ComboBox)(f, "cmbPaperSizeJisuuTukibetu").SelectedValue = CInt(mdlSyuuanPrint.PaperSize.B4)
+                                                   Ui.Find(Of ComboBox)(f, "cmbPaperLayoutJisuuTukibetu").SelectedValue = CInt(mdlSyuuanPrint.PaperLayout.Tate)
+                                                   Ui.Find(Of CheckBox)(f, "chkKenin").Checked = True
+                                                   Ui.Find(Of ComboBox)(f, "cmbKeninSu").SelectedIndex = 2
+                                                   Ui.Find(Of TextBox)(f, "txtKenin1").Text = "校長"
+                                                   Ui.Find(Of TextBox)(f, "txtTannin").Text = "山田"
+                                               End Sub, Preview(pdf, New List(Of Integer)))
+            Finally
+                IO.File.Delete(pdf)
+            End Try
+            Dim got As String = Nothing
+            Run("", False, Sub(f) got = String.Join(" ", Ui.Find(Of RadioButton)(f, "rbtJisuuTukibetu").Checked, Ui.Find(Of ComboBox)(f, "cmbPaperSizeJisuuTukibetu").Text,
+                                                   Ui.Find(Of ComboBox)(f, "cmbPaperLayoutJisuuTukibetu").Text, Ui.Find(Of CheckBox)(f, "chkKenin").Checked,
+                                                   Ui.Find(Of ComboBox)(f, "cmbKeninSu").Text, Ui.Find(Of TextBox)(f, "txtKenin1").Text, Ui.Find(Of TextBox)(f, "txtTannin").Text),
+                prmOk:=False)
+            Assert.Equal("True B4 タテ True 2 校長 山田", got)
         End Using
     End Sub
 

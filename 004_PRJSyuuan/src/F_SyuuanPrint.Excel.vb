@@ -107,7 +107,7 @@ Partial Public Class F_SyuuanPrint
         Next
     End Sub
 
-    ''' <summary>授業案のシートの見出し・曜日・時限の授業・メモ。5日なら _1 の位置。prmOne は1枚 (メモは 68 行目から)。</summary>
+    ''' <summary>授業案のシートの見出し・曜日・行事 (11行目)・朝の時間 (14行目)・時限 (19行目から5行ごと) の授業・メモ。5日なら _1 の位置。prmOne は1枚 (メモは 68 行目から)。</summary>
     Private Function WriteLessonSheet(ByVal prmRows As List(Of DataRow), ByVal prmOne As Boolean) As Boolean
         Dim top As DataRow = prmRows(0)
         Dim five As Boolean = CStr(top("Days")) = "5"
@@ -121,10 +121,13 @@ Partial Public Class F_SyuuanPrint
         For d As Integer = 0 To days.Length - 1
             SetCell(days(d) & strRangeRowDate, top("D" & d.ToString()))
         Next
-        For i As Integer = 0 To Math.Min(prmRows.Count, TIME_ROWS.Length) - 1
-            SetCell(If(five, strRangeCol5Time, strRangeCol7Time) & TIME_ROWS(i), prmRows(i)("Line"))
+        For Each r As DataRow In prmRows
+            Dim koma As Integer = CInt(r("Koma"))
+            If koma > TIME_ROWS.Length Then Continue For
+            Dim row As String = If(koma = -1, strRangeRowEvent, If(koma = 0, strRangeRowMorning, TIME_ROWS(Math.Max(0, koma - 1))))
+            SetCell(If(five, strRangeCol5Time, strRangeCol7Time) & row, r("Line"))
             For d As Integer = 0 To days.Length - 1
-                SetCell(days(d) & TIME_ROWS(i), prmRows(i)("C" & d.ToString()))
+                SetCell(days(d) & row, r("C" & d.ToString()))
             Next
         Next
         If prmOne Then

@@ -29,6 +29,8 @@ Partial Public Class F_SyuuanPrint
         subSetGetudoComboBox(cmbGetudo)
         subSetSiteiComboBox(cmbSiteiFrom, True)
         subSetSiteiComboBox(cmbSiteiTo, False)
+        cmbGetudo.SelectedValue = CInt(m_strMonth)
+        cmbSiteiTo.SelectedValue = CInt(m_strMonth)
         subSetFromComboBox(m_intWeekNoKeep)
         subSetToComboBox()
         If cmbKeninSu.Items.Count = 0 Then cmbKeninSu.Items.AddRange({"0", "1", "2", "3", "4", "5"})
@@ -271,7 +273,7 @@ Partial Public Class F_SyuuanPrint
         s.updateM_PRINT_DEFAULT(DBGlobal.G_DB)
     End Sub
 
-    ''' <summary>時数表 prmTitle の月の選択と、出力した表を保存する。</summary>
+    ''' <summary>時数表 prmTitle の月の選択と、出力した表・検印など週案と共通の選択を保存する。</summary>
     Private Sub subUpdSetteiJisuuHyo(ByVal prmTitle As String)
         Dim p As ComTeacher.TC_PRINT_DEFAULT = Settei(prmTitle)
         If prmTitle = strPrintTitleJisuuGetudo Then p.S(2) = CStr(cmbGetudo.SelectedValue)
@@ -280,9 +282,7 @@ Partial Public Class F_SyuuanPrint
             p.S(3) = CStr(cmbSiteiTo.SelectedValue)
         End If
         p.updateM_PRINT_DEFAULT(DBGlobal.G_DB)
-        Dim s As ComTeacher.TC_PRINT_DEFAULT = Settei(strPrintTitleSyuuan)
-        s.SetIntValue("S01", m_intReportKbn)
-        s.updateM_PRINT_DEFAULT(DBGlobal.G_DB)
+        subUpdSetteiSyuuan()
     End Sub
 
     ''' <summary>週案の用紙 (m_intPrintNum, m_intPaperSize, m_intPaperLayout; 2枚はタテ)。</summary>

@@ -12,7 +12,8 @@ Partial Public Class F_SyuuanPrint
 
     Private Shared ReadOnly WEEK_COLUMNS As String() = {"Week", "Part", "Title", "Gakki", "Kumi", "Teacher", "WeekNm", "Kenin1", "Kenin2", "Kenin3", "Kenin4", "Kenin5",
         "MemoTitle", "Memo", "Days", "D0", "D1", "D2", "D3", "D4", "D5", "D6", "Line", "C0", "C1", "C2", "C3", "C4", "C5", "C6",
-        "H0", "H1", "H2", "H3", "H4", "H5", "H6", "Kind", "Subject", "Yotei", "Jissi", "Sa", "MRuikei", "GRuikei", "GZan", "NRuikei", "NZan"}
+        "GetuHoliday", "KaHoliday", "SuiHoliday", "MokuHoliday", "KinHoliday", "DoHoliday", "NichiHoliday",
+        "Kind", "Subject", "Yotei", "Jissi", "Sa", "MRuikei", "GRuikei", "GZan", "NRuikei", "NZan", "Koma"}
     Private Shared ReadOnly YOUBI As String() = {"月", "火", "水", "木", "金", "土", "日"}
 
 #Region "週案"
@@ -109,23 +110,29 @@ Partial Public Class F_SyuuanPrint
     End Function
 
     ''' <summary>
-    ''' 授業案の行: 時限ごとに曜日の授業 (予定。実施が予定と違えば改行して →実施)。学期の外の日は休日 (H)。
+    ''' 授業案の行 (Koma -1 行事、0 朝の時間、1 から時限): 曜日ごとの行事予定か授業 (予定。実施が予定と違えば改行して →実施)。
+    ''' 休日は fncSetHoliday (学期の外の日と、予定表の休日)。
     ''' </summary>
     Private Sub AddLessonRows(ByVal dt As DataTable)
         Dim week As ComTeacher.TC_PERIOD_WEEK = PrintWeek()
+        Dim plan As ComTeacher.TC_PLANS = C_TC_PLANS.FindData()
         Dim monday As Date = clsUtil.StringToDate(week.Monday, "yyyyMMdd")
         Dim days As Integer = If(chkDoNichi.Checked, 7, 5)
-        Dim dates As String() = Enumerable.Range(0, days).Select(Function(i) monday.AddDays(i).ToString("yyyyMMdd")).ToArray()
-        Dim times As List(Of Integer) = Enumerable.Range(1, 6).Union(C_JD_SYUUAN.LIST.Where(Function(k) dates.Contains(k.datDate)).Select(Function(k) k.intTime)).OrderBy(Function(t) t).ToList()
-        For Each t As Integer In times
+        Dim dates As String() = Enumerable.Range(0, 7).Select(Function(i) monday.AddDays(i).ToString("yyyyMMdd")).ToArray()
+        Dim komas As New List(Of Integer)
+        If chkEvent.Checked Then komas.Add(-1)
+        If chkMorning.Checked Then komas.Add(0)
+        komas.AddRange(Enumerable.Range(1, 6).Union(C_JD_SYUUAN.LIST.Where(Function(k) dates.Contains(k.datDate) AndAlso k.intTime > 0).Select(Function(k) k.intTime)).OrderBy(Function(t) t))
+        For Each t As Integer In komas
             Dim r As DataRow = NewWeekRow(dt, "S", week)
-            r("Line") = t.ToString()
+            r("Koma") = t
+            r("Line") = If(t = -1, plan.GyoujiNm, If(t = 0, plan.AsaKatudouNm, t.ToString()))
             For i As Integer = 0 To days - 1
-                Dim yotei As String = KomaText(0, dates(i), t)
-                Dim jissi As String = KomaText(1, dates(i), t)
+                Dim yotei As String = If(t = -1, C_TC_YOTEI.FindData(dates(i)).Yotei, KomaText(0, dates(i), t))
+                Dim jissi As String = If(t = -1, "", KomaText(1, dates(i), t))
                 r("C" & i.ToString()) = yotei & If(jissi <> "" AndAlso jissi <> yotei, vbLf & "→" & jissi, "")
-                r("H" & i.ToString()) = If(dates(i) < week.WeekF OrElse dates(i) > week.WeekT, "1", "0")
             Next
+            fncSetHoliday(r, "", dates)
         Next
     End Sub
 

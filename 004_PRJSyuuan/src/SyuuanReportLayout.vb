@@ -3,12 +3,13 @@ Imports GrapeCity.ActiveReports.Document.Section
 
 ''' <summary>
 ''' 週案の帳票 (R_Syuuan, R_Jisuu, R_SyuuanJisuu2) の枠。データは F_SyuuanPrint の印刷テーブル (週ごとの
-''' Week、Part S:授業案の行 / J:時数の行、見出し・検印・メモ、S の行の Line・C0-C6・H0-H6 (休日)、J の行の Subject・Yotei…NZan)。
+''' Week、Part S:授業案の行 / J:時数の行、見出し・検印・メモ、S の行の Line・C0-C6・GetuHoliday…NichiHoliday (休日)、J の行の Subject・Yotei…NZan)。
 ''' </summary>
 Public Module SyuuanReportLayout
 
     Private Const MARGIN As Single = 0.3F
     Private Const LINE_W As Single = 0.55F
+    Private ReadOnly HOLIDAYS As String() = {"GetuHoliday", "KaHoliday", "SuiHoliday", "MokuHoliday", "KinHoliday", "DoHoliday", "NichiHoliday"}
     Private ReadOnly HOURS As String() = {"Subject", "Yotei", "Jissi", "Sa", "MRuikei", "GRuikei", "GZan", "NRuikei", "NZan"}
 
     ''' <summary>用紙に合わせた本文の幅 (余白 0.3 インチ)。幅 0 の枠は値を読むだけで出さない。</summary>
@@ -79,19 +80,19 @@ Public Module SyuuanReportLayout
         Next
     End Sub
 
-    ''' <summary>授業案の一行 (時限などの Line と、曜日ごとの授業 C0-C6。休日 H0-H6 は灰色)。</summary>
+    ''' <summary>授業案の一行 (時限などの Line と、曜日ごとの授業 C0-C6。休日 (GetuHoliday…NichiHoliday が 1) は灰色)。</summary>
     Public Sub AddLessonLine(ByVal prmSection As AR.Section, ByVal prmWidth As Single, ByVal prmTop As Single)
         prmSection.Controls.Add(Cell("Line", 0, prmTop, LINE_W, 0.55F))
         prmSection.Controls.Add(Cell("Days", 0, 0, 0, 0, False))
         For i As Integer = 0 To 6
             prmSection.Controls.Add(Cell("C" & i.ToString(), 0, prmTop, 1, 0.55F, True, 8.0F))
-            prmSection.Controls.Add(Cell("H" & i.ToString(), 0, 0, 0, 0, False))
+            prmSection.Controls.Add(Cell(HOLIDAYS(i), 0, 0, 0, 0, False))
         Next
         AddHandler prmSection.Format, Sub()
                                           PlaceDays(prmSection, "C", prmWidth)
                                           For i As Integer = 0 To 6
                                               CType(prmSection.Controls("C" & i.ToString()), AR.TextBox).BackColor =
-                                                  If(CType(prmSection.Controls("H" & i.ToString()), AR.TextBox).Text = "1", Color.Gainsboro, Color.Transparent)
+                                                  If(CType(prmSection.Controls(HOLIDAYS(i)), AR.TextBox).Text = "1", Color.Gainsboro, Color.Transparent)
                                           Next
                                       End Sub
     End Sub
