@@ -24,9 +24,8 @@ Partial Public Class F_SyuuanPrint
         Dim intWeekSel As Integer
         Dim lstSubJisuu As ArrayList = Nothing
 
-        ' This is the 1-based position in the From list, not a week Id. After Excel export,
-        ' m_intWeekNo is set back to this position.
-        intWeekSel = cmbWeekFrom.SelectedIndex + 1
+        ' The shown week's Id. After Excel export, m_intWeekNo is set back to it.
+        intWeekSel = m_intWeekNoKeep
         ' m_intWeekNo holds the Id of the first week, and the print loops add one to it for each
         ' week printed.
         m_intWeekNo = CType(cmbWeekFrom.SelectedValue, Integer)

@@ -13,7 +13,7 @@ Partial Public Class F_SyuuanPrint
     Private Shared ReadOnly WEEK_COLUMNS As String() = {"Week", "Part", "Title", "Gakki", "Kumi", "Teacher", "WeekNm", "Kenin1", "Kenin2", "Kenin3", "Kenin4", "Kenin5",
         "MemoTitle", "Memo", "Days", "D0", "D1", "D2", "D3", "D4", "D5", "D6", "Line", "C0", "C1", "C2", "C3", "C4", "C5", "C6",
         "GetuHoliday", "KaHoliday", "SuiHoliday", "MokuHoliday", "KinHoliday", "DoHoliday", "NichiHoliday",
-        "Kind", "Subject", "Yotei", "Jissi", "Sa", "MRuikei", "GRuikei", "GZan", "NRuikei", "NZan", "Koma"}
+        "Kind", "Subject", "Yotei", "Jissi", "Sa", "MRuikei", "GRuikei", "GZan", "NRuikei", "NZan", "Koma", "PlanFont", "MemoFont"}
     Private Shared ReadOnly YOUBI As String() = {"月", "火", "水", "木", "金", "土", "日"}
 
 #Region "週案"
@@ -71,7 +71,7 @@ Partial Public Class F_SyuuanPrint
         Return C_TC_PERIOD_WEEK.LIST.Find(Function(w) w.WeekF & w.WeekT = m_strWeekCmbDate)
     End Function
 
-    ''' <summary>週の行 (Part) の共通の値: 週・学期・週の名前・曜日の見出し・メモ。</summary>
+    ''' <summary>週の行 (Part) の共通の値: 週・学期・週の名前・曜日の見出し・メモ・文字の大きさ (週案とメモ)。</summary>
     Private Function NewWeekRow(ByVal dt As DataTable, ByVal prmPart As String, ByVal prmWeek As ComTeacher.TC_PERIOD_WEEK) As DataRow
         Dim r As DataRow = dt.NewRow()
         r("Week") = prmWeek.WeekF
@@ -84,6 +84,8 @@ Partial Public Class F_SyuuanPrint
         For i As Integer = 0 To days - 1
             r("D" & i.ToString()) = monday.AddDays(i).ToString("M/d") & "(" & YOUBI(i) & ")"
         Next
+        r("PlanFont") = cmbPlanSize.Text
+        r("MemoFont") = cmbMemoSize.Text
         Dim save As JD_SYUUAN_SAVE = C_JD_SYUUAN_SAVE.FindData(prmWeek.Monday)
         r("Memo") = save.YMemo & If(save.JMemo <> "", vbLf & save.JMemo, "")
         dt.Rows.Add(r)
@@ -104,9 +106,10 @@ Partial Public Class F_SyuuanPrint
         Return If(prmRow.SubjectNm <> "", prmRow.SubjectNm, SubjectName(prmRow.SubjectSeqNo))
     End Function
 
-    ''' <summary>予定 (0) か実施 (1) のコマの科目名 (・でつなぐ)。</summary>
+    ''' <summary>予定 (0) か実施 (1) のコマの科目名 (・でつなぐ) と、その下に単元・めあての文。</summary>
     Private Function KomaText(ByVal prmYJ As Integer, ByVal prmDate As String, ByVal prmTime As Integer) As String
-        Return String.Join("・", C_JD_SYUUAN.FindData(prmYJ, prmDate, prmTime).Modules.Select(Function(m) SubjectName(m.SubjectSeqNo)))
+        Dim koma As JD_SYUUAN = C_JD_SYUUAN.FindData(prmYJ, prmDate, prmTime)
+        Return String.Join("・", koma.Modules.Select(Function(m) SubjectName(m.SubjectSeqNo))) & If(koma.Comment <> "", vbLf & koma.Comment, "")
     End Function
 
     ''' <summary>

@@ -80,7 +80,7 @@ Public Module SyuuanReportLayout
         Next
     End Sub
 
-    ''' <summary>授業案の一行 (時限などの Line と、曜日ごとの授業 C0-C6。休日 (GetuHoliday…NichiHoliday が 1) は灰色)。</summary>
+    ''' <summary>授業案の一行 (時限などの Line と、曜日ごとの授業 C0-C6、文字の大きさ PlanFont。休日 (GetuHoliday…NichiHoliday が 1) は灰色)。</summary>
     Public Sub AddLessonLine(ByVal prmSection As AR.Section, ByVal prmWidth As Single, ByVal prmTop As Single)
         prmSection.Controls.Add(Cell("Line", 0, prmTop, LINE_W, 0.55F))
         prmSection.Controls.Add(Cell("Days", 0, 0, 0, 0, False))
@@ -88,11 +88,14 @@ Public Module SyuuanReportLayout
             prmSection.Controls.Add(Cell("C" & i.ToString(), 0, prmTop, 1, 0.55F, True, 8.0F))
             prmSection.Controls.Add(Cell(HOLIDAYS(i), 0, 0, 0, 0, False))
         Next
+        prmSection.Controls.Add(Cell("PlanFont", 0, 0, 0, 0, False))
         AddHandler prmSection.Format, Sub()
                                           PlaceDays(prmSection, "C", prmWidth)
+                                          Dim size As Single = CSng(Val(CType(prmSection.Controls("PlanFont"), AR.TextBox).Text))
                                           For i As Integer = 0 To 6
-                                              CType(prmSection.Controls("C" & i.ToString()), AR.TextBox).BackColor =
-                                                  If(CType(prmSection.Controls(HOLIDAYS(i)), AR.TextBox).Text = "1", Color.Gainsboro, Color.Transparent)
+                                              Dim c As AR.TextBox = CType(prmSection.Controls("C" & i.ToString()), AR.TextBox)
+                                              c.BackColor = If(CType(prmSection.Controls(HOLIDAYS(i)), AR.TextBox).Text = "1", Color.Gainsboro, Color.Transparent)
+                                              If size > 0 Then c.Font = New Font(c.Font.FontFamily, size)
                                           Next
                                       End Sub
     End Sub
@@ -114,12 +117,17 @@ Public Module SyuuanReportLayout
                                       End Sub
     End Sub
 
-    ''' <summary>週の終わりのメモ欄 (MemoTitle が空なら出さない)。</summary>
+    ''' <summary>週の終わりのメモ欄 (MemoTitle が空なら出さない。文字の大きさ MemoFont)。</summary>
     Public Function MemoFooter(ByVal prmWidth As Single) As AR.GroupFooter
         Dim f As New AR.GroupFooter With {.Height = 1.1F}
         f.Controls.Add(Cell("MemoTitle", 0, 0.1F, prmWidth, 0.22F))
         f.Controls.Add(Cell("Memo", 0, 0.32F, prmWidth, 0.75F))
-        AddHandler f.Format, Sub() f.Visible = CType(f.Controls("MemoTitle"), AR.TextBox).Text <> ""
+        f.Controls.Add(Cell("MemoFont", 0, 0, 0, 0, False))
+        AddHandler f.Format, Sub()
+                                 f.Visible = CType(f.Controls("MemoTitle"), AR.TextBox).Text <> ""
+                                 Dim size As Single = CSng(Val(CType(f.Controls("MemoFont"), AR.TextBox).Text))
+                                 If size > 0 Then CType(f.Controls("Memo"), AR.TextBox).Font = New Font("ＭＳ ゴシック", size)
+                             End Sub
         Return f
     End Function
 
