@@ -198,4 +198,45 @@ Public Class PrintTests
         End Using
     End Sub
 
+    ''' <summary>次のメッセージに OK で答える。その文 (Mono のメッセージの窓は文を文字列の欄に持つ) を返す関数を返す。</summary>
+    Private Shared Function AnswerMessage() As Func(Of String)
+        Dim text As String = Nothing
+        Ui.OnNextForm(Sub(m)
+                          text = String.Join(" ", m.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                                    Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(m))))
+                          m.DialogResult = DialogResult.OK
+                      End Sub)
+        Return Function() text
+    End Function
+
+    <Fact>
+    Public Sub MoreThanTwentySubjectsDoNotFitOneA4PortraitSheet()
+        Using db As New TestDb
+            Lessons(db)
+            For seq As Integer = 101 To 119
+                db.Exec("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, Sort) VALUES ('T001', 2026, 1, ?, 0, ?, ?)", seq, "科目" & seq.ToString(), seq)
+            Next
+            Dim text As Func(Of String) = Nothing
+            Run("rbtSyuuan", False, Sub(f)
+                                        Ui.Find(Of RadioButton)(f, "rbtPrintOne").Checked = True
+                                        text = AnswerMessage()
+                                    End Sub)
+            Assert.Contains("Ａ４タテは科目の登録数が20を上回っている為、印刷できません。", text())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MonthRangeEndingBeforeItStartsIsRefused()
+        Using db As New TestDb
+            Lessons(db)
+            Dim text As Func(Of String) = Nothing
+            Run("rbtJisuuSitei", False, Sub(f)
+                                            Ui.Find(Of ComboBox)(f, "cmbSiteiFrom").SelectedIndex = 1
+                                            Ui.Find(Of ComboBox)(f, "cmbSiteiTo").SelectedIndex = 0
+                                            text = AnswerMessage()
+                                        End Sub)
+            Assert.Contains("月の範囲が正しくありません。", text())
+        End Using
+    End Sub
+
 End Class
