@@ -147,8 +147,13 @@ Partial Public Class F_SyuuanPrint
         Else
             SetPaperSizeList(cmbPaperSizeSyuuan, PaperSize.A4, PaperSize.B4, PaperSize.B5)
         End If
+        SetSubjectOver()
+    End Sub
+
+    Private Sub SetSubjectOver()
         Dim subjects As Integer = C_JD_MSUBJECT.LIST.Sum(Function(x) 1 + x.SubKamoku.Count)
-        lblSubjectOver.Visible = rbtSyuuan.Checked AndAlso one AndAlso CInt(cmbPaperLayout.SelectedValue) = PaperLayout.Tate AndAlso subjects > 20
+        lblSubjectOver.Visible = rbtSyuuan.Checked AndAlso rbtPrintOne.Checked AndAlso CInt(cmbPaperLayout.SelectedValue) = PaperLayout.Tate AndAlso
+                                 CInt(cmbPaperSizeSyuuan.SelectedValue) = PaperSize.A4 AndAlso subjects > 20
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
@@ -210,9 +215,12 @@ Partial Public Class F_SyuuanPrint
         If Not _LoadFlg Then subSetPaperSyuuan()
     End Sub
 
-    Private Sub cmbPaperLayout_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbPaperLayout.SelectedIndexChanged, cmbPaperSizeSyuuan.SelectedIndexChanged
-        If _LoadFlg OrElse sender Is cmbPaperSizeSyuuan Then Return
-        subSetPaperSyuuan()
+    Private Sub cmbPaperLayout_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbPaperLayout.SelectedIndexChanged
+        If Not _LoadFlg Then subSetPaperSyuuan()
+    End Sub
+
+    Private Sub cmbPaperSizeSyuuan_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbPaperSizeSyuuan.SelectedIndexChanged
+        If Not _LoadFlg Then SetSubjectOver()
     End Sub
 
     ''' <summary>時数表の用紙は A4・B4 をタテ・ヨコどちらでも。向きの表示を一覧に合わせる。</summary>
