@@ -11,10 +11,15 @@ Namespace Global.ComTeacher
         ''' <summary>週案の行の設定、道徳の教材 (週案の作成が開くときに読む)</summary>
         Public Property L_TC_PLANS As LIST_TC_PLANS
         Public Property L_TC_DOTOKU_TANGEN As LIST_TC_DOTOKU_TANGEN
+        ''' <summary>学年のカテゴリーと、その教科書の単元との結び付き</summary>
+        Public Property L_TC_BUNRUI_KOMOKU As LIST_TC_BUNRUI_KOMOKU
+        Public Property L_TC_KYOKASHO_BUNRUI_KOMOKU As LIST_TC_KYOKASHO_BUNRUI_KOMOKU
 
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             L_TC_PERIOD = New LIST_TC_PERIOD(prmDB, prmTeacherId)
             L_TC_PERIOD_WEEK = New LIST_TC_PERIOD_WEEK(prmDB, prmTeacherId, L_TC_PERIOD.LIST(0))
+            L_TC_BUNRUI_KOMOKU = New LIST_TC_BUNRUI_KOMOKU(prmDB, prmTeacherId)
+            L_TC_KYOKASHO_BUNRUI_KOMOKU = New LIST_TC_KYOKASHO_BUNRUI_KOMOKU(prmDB, prmTeacherId)
         End Sub
 
         ''' <summary>週案の作成の分: 学期と週に加えて、週案の行の設定、道徳の教材、選んだ教科書の単元を読む (prmDB は接続済み)。</summary>
