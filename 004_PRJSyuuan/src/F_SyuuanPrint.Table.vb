@@ -113,7 +113,7 @@ Partial Public Class F_SyuuanPrint
     End Function
 
     ''' <summary>
-    ''' 授業案の行 (Koma -1 行事、0 朝の時間、1 から時限): 曜日ごとの行事予定か授業 (予定。実施が予定と違えば改行して →実施)。
+    ''' 授業案の行 (Koma -1 行事、0 朝の時間、1-6 時限、予備時間なら 7 (その週の名前)): 曜日ごとの行事予定か授業 (予定。実施が予定と違えば改行して →実施)。
     ''' 休日は fncSetHoliday (学期の外の日と、予定表の休日)。
     ''' </summary>
     Private Sub AddLessonRows(ByVal dt As DataTable)
@@ -125,11 +125,12 @@ Partial Public Class F_SyuuanPrint
         Dim komas As New List(Of Integer)
         If chkEvent.Checked Then komas.Add(-1)
         If chkMorning.Checked Then komas.Add(0)
-        komas.AddRange(Enumerable.Range(1, 6).Union(C_JD_SYUUAN.LIST.Where(Function(k) dates.Contains(k.datDate) AndAlso k.intTime > 0).Select(Function(k) k.intTime)).OrderBy(Function(t) t))
+        komas.AddRange(Enumerable.Range(1, If(chkYobi.Checked, 7, 6)))
+        Dim yobi As String = C_JD_SYUUAN_SAVE.FindData(week.Monday).YobiNm
         For Each t As Integer In komas
             Dim r As DataRow = NewWeekRow(dt, "S", week)
             r("Koma") = t
-            r("Line") = If(t = -1, plan.GyoujiNm, If(t = 0, plan.AsaKatudouNm, t.ToString()))
+            r("Line") = If(t = -1, plan.GyoujiNm, If(t = 0, plan.AsaKatudouNm, If(t = 7 AndAlso yobi <> "", yobi, t.ToString())))
             For i As Integer = 0 To days - 1
                 Dim yotei As String = If(t = -1, C_TC_YOTEI.FindData(dates(i)).Yotei, KomaText(0, dates(i), t))
                 Dim jissi As String = If(t = -1, "", KomaText(1, dates(i), t))
