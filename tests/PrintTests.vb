@@ -4,13 +4,11 @@ Imports PRJ_Syuuan
 Public Class PrintTests
 
     ''' <summary>
-    ''' T001 の 1年 国語・算数と、第2週 (2026/4/13 の週) の予定と実施:
+    ''' T001 (科目は登録せず、標準の教科の 国語 1・算数 3) の第2週 (2026/4/13 の週) の予定と実施:
     ''' 4/13 1時限 国語→国語、2時限 算数→国語、4/14 1時限 算数→算数 (各45分)。4/14 は行事 遠足。
     ''' </summary>
     Private Shared Sub Lessons(db As TestDb)
         db.Fix()
-        db.Exec("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, PrintSubNm, BaseFlg, Sort) VALUES " &
-                "('T001', 2026, 1, 1, 1, '国語', '国語', 1, 1), ('T001', 2026, 1, 3, 3, '算数', '算数', 1, 2)")
         db.Exec("INSERT INTO D_SYUUAN (TeacherId, Nendo, ClassId, YmdDate, Time, YojitsuKbn, ModuleNo, SubjectCd, SubjectSeqNo, Minutes) VALUES " &
                 "('T001', 2026, 'C0101', '20260413', 1, 0, 1, 1, 1, 45), ('T001', 2026, 'C0101', '20260413', 1, 1, 1, 1, 1, 45), " &
                 "('T001', 2026, 'C0101', '20260413', 2, 0, 1, 3, 3, 45), ('T001', 2026, 'C0101', '20260413', 2, 1, 1, 1, 1, 45), " &
@@ -90,7 +88,7 @@ Public Class PrintTests
                 Assert.True(New IO.FileInfo(pdf).Length > 0)
                 Run("rbtSyuuan", True, Sub(f) SaveAs(xlsx))
                 ' 5日の週: 曜日は H・T 列の10行目、行事は11行目、1時限は19行目、2時限は24行目。時数は56行目 (教科)・59行目 (週実施) の M 列から3列ごと
-                Assert.Equal("4/13(月) 4/14(火) 遠足 国語 算数 算数" & vbLf & "→国語 / 国語 算数 総合計 / 2 1 3",
+                Assert.Equal("4/13(月) 4/14(火) 遠足 国語 算数 算数" & vbLf & "→国語 / 国語 算数 生活 / 2 1 0",
                              Cells(xlsx, 1, "H10", "T10", "T11", "H19", "T19", "H24") & " / " & Cells(xlsx, 1, "M56", "P56", "S56") & " / " & Cells(xlsx, 1, "M59", "P59", "S59"))
             Finally
                 IO.File.Delete(pdf)
@@ -213,7 +211,7 @@ Public Class PrintTests
     Public Sub MoreThanTwentySubjectsDoNotFitOneA4PortraitSheet()
         Using db As New TestDb
             Lessons(db)
-            For seq As Integer = 101 To 119
+            For seq As Integer = 101 To 121
                 db.Exec("INSERT INTO M_SUBJECT (TeacherId, Nendo, Nen, SubjectSeqNo, SubjectCd, SubjectNm, Sort) VALUES ('T001', 2026, 1, ?, 0, ?, ?)", seq, "科目" & seq.ToString(), seq)
             Next
             Dim text As Func(Of String) = Nothing

@@ -12,6 +12,8 @@ Partial Public Class F_SyuuanPrint
     ''' 表示中の週は呼び出し側が m_intWeekNo に入れておく。
     ''' </summary>
     Private Sub subInit()
+        ' 科目の無い学年は、週案の作成が出す標準の教科を科目として数える (保存はしない)
+        CLS_Syuuan.KamokuDefaultSetting(Me, Nothing, C_CL, False, False, False)
         Dim plan As ComTeacher.TC_PLANS = C_TC_PLANS.FindData()
         Dim s As ComTeacher.TC_PRINT_DEFAULT = Settei(strPrintTitleSyuuan)
 
