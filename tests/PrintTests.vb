@@ -25,6 +25,7 @@ Public Class PrintTests
         ComShare.GL.G_ClassId = "C0101"
         ComShare.GL.G_Nen = 1
         ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T001")
+        ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
         Using syu As New F_Syuuan With {.SyuuanMode = F_Syuuan.起動モード.通常, .ExecDate = New Date(2026, 4, 13)}
             syu.C_TCN = New ComTeacher.TCN(syu.MenuNo, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, "T001", 1, False, True)
             syu.C_CL = New ComClass.CL
