@@ -24,6 +24,12 @@ Namespace Global.ComShare.MS
             利用可能時間制_保存メッセージ
             未保存エラー
             _020クリア
+            M231
+            M232
+            必須入力
+            項目不当
+            文字列同一
+            出力範囲不正
             情報_クラス週案読込み
             情報_クラス週案読込みエラー
             未入力エラー
@@ -58,6 +64,12 @@ Namespace Global.ComShare.MS
             {メッセージID.未保存エラー, "{0}を時間割で置き換えます。よろしいですか。"},
             {メッセージID._020クリア, "{0}をクリアします。よろしいですか。"},
             {メッセージID.利用可能時間制_保存メッセージ, "読み込む科目のカテゴリーが設定されていません。保存してよろしいですか。"},
+            {メッセージID.M231, "{0}科目の登録数が20を上回っている為、{1}できません。"},
+            {メッセージID.M232, "出力する週の範囲が正しくありません。"},
+            {メッセージID.必須入力, "{0}の名前を入力してください。"},
+            {メッセージID.項目不当, "{0}の名前が長すぎるか、使えない文字 (: \ / ? * [ ]) が入っています。"},
+            {メッセージID.文字列同一, "【週案】と【時数】に同じ名前は付けられません。"},
+            {メッセージID.出力範囲不正, "{0}が正しくありません。"},
             {メッセージID.未入力エラー, "{0}を入力してください。"},
             {メッセージID.必須項目エラー, "{0}を選択してください。"},
             {メッセージID.科目名重複, "科目名が重複しています。"},
@@ -80,6 +92,11 @@ Namespace Global.ComShare.MS
                 Return ShowMessageEx(prmOwner, prmID, MessageBoxButtons.YesNo, MessageBoxIcon.Question, prmArg)
             End If
             Return ShowMessageEx(prmOwner, prmID, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, prmArg)
+        End Function
+
+        ''' <summary>{0} と {1} の二つを入れるメッセージ</summary>
+        Public Shared Function ShowMessage(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, ByVal prmArg As String, ByVal prmArg2 As String) As DialogResult
+            Return MessageBox.Show(prmOwner, String.Format(_Text(prmID), prmArg, prmArg2), "週案", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Function
 
         Public Shared Function ShowMessageEx(ByVal prmOwner As IWin32Window, ByVal prmID As メッセージID, ByVal prmButtons As MessageBoxButtons,

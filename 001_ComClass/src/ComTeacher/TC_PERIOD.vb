@@ -14,12 +14,20 @@ Namespace Global.ComTeacher
         Public Property Period2T As String = String.Empty
         Public Property Period3F As String = String.Empty
         Public Property Period3T As String = String.Empty
+        ''' <summary>学期制の一覧に無い学期の期間 (Gakisei 0 のときだけ読む。ここでは空)</summary>
+        Public Property Period4F As String = String.Empty
+        Public Property Period4T As String = String.Empty
         Public Property JidoSyuuan As Integer = 0
         Public Property KanryoFlg As Integer = 0
     End Class
 
     Public Class LIST_TC_PERIOD
         Public Property LIST As New List(Of TC_PERIOD)
+
+        ''' <summary>この先生の学期 (一覧の先頭)</summary>
+        Public Function FindData() As TC_PERIOD
+            Return LIST(0)
+        End Function
 
         Public Sub New(ByVal prmDB As ComLib.DB.clsDB, ByVal prmTeacherId As String)
             Using dt As DataTable = prmDB.Fill("SELECT * FROM M_PERIOD WHERE TeacherId = ? AND Nendo = ?", prmTeacherId, ComShare.GL.G_Nendo)
@@ -112,12 +120,13 @@ Namespace Global.ComTeacher
         End Sub
 
         ''' <summary>
-        ''' 学期 prmGaki (-1 は全学期) の週で、prmFrom から prmTo (yyyyMMdd) までの日を含むもの。無ければ Week が -1 の新しい週
-        ''' (prmWeek, prmWeekF, prmWeekT は使わない)。
+        ''' 学期 prmGaki (-1 は全学期) の週で、番号 prmWeek のもの (-1 なら prmFrom から prmTo (yyyyMMdd) までの日を含むもの)。
+        ''' 無ければ Week が -1 の新しい週 (prmWeekF, prmWeekT は使わない)。
         ''' </summary>
         Public Function FindData(ByVal prmGaki As Integer, ByVal prmWeek As Integer, ByVal prmWeekF As String, ByVal prmWeekT As String,
                                  ByVal prmFrom As String, ByVal prmTo As String) As TC_PERIOD_WEEK
-            Return If(LIST.Find(Function(w) (prmGaki = -1 OrElse w.Gaki = prmGaki) AndAlso w.WeekF <= prmTo AndAlso prmFrom <= w.WeekT), New TC_PERIOD_WEEK)
+            Return If(LIST.Find(Function(w) (prmGaki = -1 OrElse w.Gaki = prmGaki) AndAlso
+                                        If(prmWeek > -1, w.Week = prmWeek, w.WeekF <= prmTo AndAlso prmFrom <= w.WeekT)), New TC_PERIOD_WEEK)
         End Function
 
         ''' <summary>prmTeacherId の今年度の週を G_DB (接続済み) に書き直す。</summary>
