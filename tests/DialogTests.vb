@@ -45,6 +45,7 @@ Public Class DialogTests
             End Using
             ComDB.DBGlobal.G_DB.Connect()
             Assert.Equal("国語 120 算数 100", got)
+            Assert.Equal("国語", Rows("SELECT SubjectNm FROM M_SUBJECT WHERE TeacherId = 'T001' AND SubjectSeqNo = 101"))
         End Using
     End Sub
 

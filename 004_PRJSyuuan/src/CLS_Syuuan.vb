@@ -67,6 +67,13 @@ Public Class CLS_Syuuan
             If f.ShowDialog(prmOwner) <> DialogResult.OK Then Return False
             _Match = f.P_DIC
         End Using
+        ' 直した科目名を書いておく (次からはマッチングが要らない)
+        db.Connect()
+        Try
+            prmCL.L_JD_MSUBJECT.Save(ComShare.GL.G_TeacherId)
+        Finally
+            db.DisConnect(True)
+        End Try
         Return True
     End Function
 
