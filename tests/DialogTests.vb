@@ -4,16 +4,6 @@ Imports PRJ_Syuuan
 ''' <summary>The dialogs of the weekly plan editor and of the hours screen a teacher opens from it.</summary>
 Public Class DialogTests
 
-    ''' <summary>Types prmText into a grid cell as the user does.</summary>
-    Private Shared Sub Type(f As Form, grid As String, row As Integer, col As Integer, text As String)
-        Dim spr = Ui.Find(Of ComSpread.ComSpread)(f, grid)
-        spr.Focus()
-        spr.ActiveSheet.SetActiveCell(row, col)
-        spr.EditMode = True
-        spr.EditingControl.Text = text
-        spr.EditMode = False
-    End Sub
-
     <Fact>
     Public Sub SchoolStandardGoesToTheTeachersSubjectMatchedByName()
         Using db As New TestDb
@@ -50,19 +40,9 @@ Public Class DialogTests
     End Sub
 
     ''' <summary>Opens the weekly plan editor for T001 on Wednesday 2026/5/13 (as EditorTests does), runs prmAct once it is shown, then メニューに戻る. It runs as the start runs it (Application.Run), so that hiding it for a settings screen does not end it.</summary>
-    Private Shared Sub Editor(db As TestDb, prmAct As Action(Of F_Syuuan), Optional teacher As String = "T001", Optional nen As Integer = 1)
+    Private Shared Sub Editor(db As TestDb, prmAct As Action(Of F_Syuuan), Optional teacher As String = "T001")
         db.Fix()
-        ComShare.GL.G_TeacherId = teacher
-        ComShare.GL.G_ClassId = "C0" & nen & "01"
-        ComShare.GL.G_Nen = nen
-        ComShare.GL.G_JidoId = String.Empty
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, teacher)
-        ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
-        Using f As New F_Syuuan With {.SyuuanMode = F_Syuuan.起動モード.通常, .ExecDate = #5/13/2026#}
-            f.C_TCN = New ComTeacher.TCN(f.MenuNo, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, teacher, nen, False, True)
-            f.C_CL = New ComClass.CL
-            f.C_CL.LoadData(teacher, ComShare.GL.G_ClassId, f.MenuNo)
-            ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using f As F_Syuuan = Ui.Syuuan(teacher, #5/13/2026#)
             AddHandler f.Shown, Sub() f.BeginInvoke(Sub()
                                                         prmAct(f)
                                                         If f.Visible Then Ui.Click(Ui.Find(Of Control)(f, "btnClose"))
@@ -70,13 +50,6 @@ Public Class DialogTests
             Application.Run(f)
         End Using
         ComDB.DBGlobal.G_DB.Connect()
-    End Sub
-
-    ''' <summary>Enters prmText into a box of a form and leaves it, as the user does.</summary>
-    Private Shared Sub Enter(f As Form, name As String, text As String)
-        Dim c = Ui.Find(Of Control)(f, name)
-        c.Text = text
-        GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
     ''' <summary>Clicks prmButton of the editor; the dialog it opens gets prmAct, then its OK.</summary>
@@ -87,14 +60,6 @@ Public Class DialogTests
                       End Sub)
         Ui.Click(Ui.Find(Of Control)(f, prmButton))
     End Sub
-
-    Private Shared Function Text(f As Form, ParamArray names As String()) As String
-        Return String.Join(" ", names.Select(Function(n) Ui.Find(Of Control)(f, n).Text))
-    End Function
-
-    Private Shared Function Rows(sql As String) As String
-        Return String.Join(" ", ComDB.DBGlobal.G_DB.Fill(sql).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
-    End Function
 
     <Fact>
     Public Sub ClearEmptiesTheChosenDaysOnly()
@@ -218,7 +183,7 @@ Public Class DialogTests
                            Ui.AnswerMessage(DialogResult.Yes)
                            Ui.Click(Ui.Find(Of Control)(f, "btnLoadClass"))
                            Assert.Equal("算数 たし算", Text(f, "cmbGetuT1_1", "txtGetuT1"))
-                       End Sub, "T002", 2)
+                       End Sub, "T002")
             Assert.Equal("J001", Rows("SELECT JidoId FROM D_SYUUAN WHERE JidoId <> ''"))
         End Using
     End Sub

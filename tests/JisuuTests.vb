@@ -21,16 +21,6 @@ Public Class JisuuTests
         ComDB.DBGlobal.G_DB.Connect()
     End Sub
 
-    ''' <summary>Types prmText into a cell as the user does (edit, then leave the editor).</summary>
-    Private Shared Sub Type(f As Form, grid As String, row As Integer, col As Integer, text As String)
-        Dim spr = Ui.Find(Of ComSpread.ComSpread)(f, grid)
-        spr.Focus()
-        spr.ActiveSheet.SetActiveCell(row, col)
-        spr.EditMode = True
-        spr.EditingControl.Text = text
-        spr.EditMode = False
-    End Sub
-
     ''' <summary>The texts of cells (row, col pairs) of a grid and of labels, joined by spaces.</summary>
     Private Shared Function Texts(f As Form, grid As String, cells As Integer(), ParamArray labels As String()) As String
         Dim s = Ui.Find(Of ComSpread.ComSpread)(f, grid).ActiveSheet

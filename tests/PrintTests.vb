@@ -21,16 +21,7 @@ Public Class PrintTests
     ''' prmSet のあと OK を押す (prmOk が偽なら閉じる)。プレビューなら開いたビューアーで prmView を行う。
     ''' </summary>
     Private Shared Sub Run(prmRadio As String, prmExcel As Boolean, prmSet As Action(Of Form), Optional prmView As Action(Of Form) = Nothing, Optional prmOk As Boolean = True)
-        ComShare.GL.G_TeacherId = "T001"
-        ComShare.GL.G_ClassId = "C0101"
-        ComShare.GL.G_Nen = 1
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "T001")
-        ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
-        Using syu As New F_Syuuan With {.SyuuanMode = F_Syuuan.起動モード.通常, .ExecDate = New Date(2026, 4, 13)}
-            syu.C_TCN = New ComTeacher.TCN(syu.MenuNo, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, "T001", 1, False, True)
-            syu.C_CL = New ComClass.CL
-            syu.C_CL.LoadData("T001", "C0101", syu.MenuNo)
-            ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using syu As F_Syuuan = Ui.Syuuan("T001", New Date(2026, 4, 13))
             AddHandler syu.Shown, Sub()
                                       Ui.OnNextForm(Sub(f)
                                                         If prmRadio <> "" Then Ui.Find(Of RadioButton)(f, prmRadio).Checked = True

@@ -45,4 +45,47 @@ Public Module Ui
         ctls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
     End Sub
 
+    ''' <summary>Opens the weekly plan editor as the start does (Program.NewSyuuan) for prmTeacher on prmDate; G_DB is closed.</summary>
+    Public Function Syuuan(ByVal prmTeacher As String, ByVal prmDate As Date) As PRJ_Syuuan.F_Syuuan
+        ComShare.GL.G_TeacherId = prmTeacher
+        ComShare.GL.G_ClassId = String.Empty
+        ComShare.GL.G_Nen = -1
+        ComShare.GL.G_JidoId = String.Empty
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, prmTeacher)
+        ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
+        Return PRJ_Syuuan.Program.NewSyuuan(prmDate)
+    End Function
+
+    ''' <summary>Raises a control's event through its protected On… method (prmMethod), as Windows does.</summary>
+    Public Sub Raise(ByVal prmControl As Control, ByVal prmMethod As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(prmMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(prmControl, {e})
+    End Sub
+
+    ''' <summary>Enters prmText into a box (a subject name into a combo) and leaves it, as the user does.</summary>
+    Public Sub Enter(ByVal prmForm As Form, ByVal prmName As String, ByVal prmText As String)
+        Dim c As Control = Find(Of Control)(prmForm, prmName)
+        c.Text = prmText
+        Raise(c, "OnValidated", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Types prmText into a grid cell as the user does (edit, then leave the editor).</summary>
+    Public Sub Type(ByVal prmForm As Form, ByVal prmGrid As String, ByVal prmRow As Integer, ByVal prmCol As Integer, ByVal prmText As String)
+        Dim spr = Find(Of ComSpread.ComSpread)(prmForm, prmGrid)
+        spr.Focus()
+        spr.ActiveSheet.SetActiveCell(prmRow, prmCol)
+        spr.EditMode = True
+        spr.EditingControl.Text = prmText
+        spr.EditMode = False
+    End Sub
+
+    ''' <summary>The texts of the named controls of prmForm, joined by spaces.</summary>
+    Public Function Text(ByVal prmForm As Form, ParamArray prmNames As String()) As String
+        Return String.Join(" ", prmNames.Select(Function(n) Find(Of Control)(prmForm, n).Text))
+    End Function
+
+    ''' <summary>The first column of the rows of prmSql (on G_DB), joined by spaces.</summary>
+    Public Function Rows(ByVal prmSql As String) As String
+        Return String.Join(" ", ComDB.DBGlobal.G_DB.Fill(prmSql).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+    End Function
+
 End Module

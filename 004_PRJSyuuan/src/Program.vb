@@ -36,18 +36,7 @@ Module Program
         G_TC = New ComTeacher.TC(G_DB, G_SY, clsGlobal.G_TeacherId)
         clsGlobal.G_TeacherKbn = G_TC.D_TC_INFO.TeacherKbn
         If Not G_TC.全校管理アカウント Then
-            Dim cls As ComTeacher.TC_CLASS = G_TC.L_TC_CLASS.LIST.FirstOrDefault()
-            If cls IsNot Nothing Then
-                clsGlobal.G_ClassId = cls.ClassId
-                clsGlobal.G_Nen = cls.Nen
-            End If
-            Dim kanri As Boolean = G_TC.D_TC_INFO.TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.管理職)
-            Dim syu As New F_Syuuan With {.SyuuanMode = If(kanri, F_Syuuan.起動モード.全校, F_Syuuan.起動モード.通常), .ExecDate = Today}
-            syu.C_TCN = New ComTeacher.TCN(syu.MenuNo, G_DB, G_SY, G_TC, clsGlobal.G_TeacherId, clsGlobal.G_Nen, False, True)
-            syu.C_CL = New ComClass.CL
-            syu.C_CL.LoadData(clsGlobal.G_TeacherId, clsGlobal.G_ClassId, syu.MenuNo)
-            G_DB.DisConnect(True)
-            Application.Run(syu)
+            Application.Run(NewSyuuan(Today))
             Return
         End If
 
@@ -60,6 +49,25 @@ Module Program
         If frm.C_TCN.L_TC_PERIOD.LIST(0).KanryoFlg = 0 AndAlso Not RunZenkoSetup(frm.C_TCN, frm.C_CL) Then Return
         Application.Run(frm)
     End Sub
+
+    ''' <summary>
+    ''' 読み込んだ先生 (G_TC) の週案の作成を、先生の (最初の) 学級で prmDate の週に開くように作る。管理職は全校 (クラス別の参照)。
+    ''' 開いている G_DB は閉じる。
+    ''' </summary>
+    Function NewSyuuan(ByVal prmDate As Date) As F_Syuuan
+        Dim cls As ComTeacher.TC_CLASS = G_TC.L_TC_CLASS.LIST.FirstOrDefault()
+        If cls IsNot Nothing Then
+            clsGlobal.G_ClassId = cls.ClassId
+            clsGlobal.G_Nen = cls.Nen
+        End If
+        Dim kanri As Boolean = G_TC.D_TC_INFO.TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.管理職)
+        Dim syu As New F_Syuuan With {.SyuuanMode = If(kanri, F_Syuuan.起動モード.全校, F_Syuuan.起動モード.通常), .ExecDate = prmDate}
+        syu.C_TCN = New ComTeacher.TCN(syu.MenuNo, G_DB, G_SY, G_TC, clsGlobal.G_TeacherId, clsGlobal.G_Nen, False, True)
+        syu.C_CL = New ComClass.CL
+        syu.C_CL.LoadData(clsGlobal.G_TeacherId, clsGlobal.G_ClassId, syu.MenuNo)
+        G_DB.DisConnect(True)
+        Return syu
+    End Function
 
     ''' <summary>
     ''' 全校週案の初期設定: 学期 (F_Gakki) → 時間割 (F_WeekPlan) → 標準時数 (F_TukiJisu、次へで完了を保存)。
