@@ -26,12 +26,7 @@ Partial Public Class F_Syuuan
         If week.Week > -1 Then cmbGaki.SelectedValue = week.Gaki
         G_Gaki = CInt(cmbGaki.SelectedValue)
         ProcInit()
-        G_DB.Connect()
-        Try
-            fncGetTangen()
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+        ReadTangen()
         _LoadFlg = False
         ' 初期サイズを退避
         DefFormWidth = Me.Width
@@ -79,10 +74,15 @@ Partial Public Class F_Syuuan
         ChgF_SyuuanJisu(SJisuExecKbn.All)
     End Sub
 
-    ''' <summary>時数の表示 (F_SyuuanJisu) が開いていれば、prmKbn の分を描き直す。</summary>
+    ''' <summary>時数の表示 (F_SyuuanJisu) が開いていれば、今の学級・週・予定/実施で科目を並べ直して計算し直す。</summary>
     Private Sub ChgF_SyuuanJisu(ByVal prmKbn As SJisuExecKbn)
         If F_SyuuanJisu Is Nothing OrElse F_SyuuanJisu.IsDisposed Then Return
-        F_SyuuanJisu.Refresh()
+        F_SyuuanJisu.P_CL = C_CL
+        F_SyuuanJisu.P_TCN = C_TCN
+        F_SyuuanJisu.P_WEEK = ShownWeek()
+        F_SyuuanJisu.P_YJ = _YJKbn
+        F_SyuuanJisu.SetKamoku()
+        F_SyuuanJisu.Calculate()
     End Sub
 #End Region
 
@@ -150,15 +150,20 @@ Partial Public Class F_Syuuan
         G_Gaki = CInt(cmbGaki.SelectedValue)
         _LoadFlg = True
         subSetComboBox()
+        ReadTangen()
+        _LoadFlg = False
+        subChgWeek(True, True)
+        ChgF_SyuuanJisu(SJisuExecKbn.All)
+    End Sub
+
+    ''' <summary>単元・めあての右クリックメニューの元 (fncGetTangen) を、データファイルを開いて読み直す。</summary>
+    Private Sub ReadTangen()
         G_DB.Connect()
         Try
             fncGetTangen()
         Finally
             G_DB.DisConnect(True)
         End Try
-        _LoadFlg = False
-        subChgWeek(True, True)
-        ChgF_SyuuanJisu(SJisuExecKbn.All)
     End Sub
 
     ''' <summary>前の週。学期の最初の週なら前の学期の最後の週。</summary>

@@ -101,18 +101,12 @@ Partial Public Class F_Syuuan
         F_SyuuanHistory.ShowWeek()
     End Sub
 
-    ''' <summary>時数の表示: 科目ごとの時数の窓を横に出す。ChgF_SyuuanJisu (窓の Refresh) が今の週・予定/実施・学級で計算し直す。</summary>
+    ''' <summary>時数の表示: 科目ごとの時数の窓を横に出す。ChgF_SyuuanJisu が今の週・予定/実施・学級で計算し直す。</summary>
     Private Sub btnCallJisuu_Click(sender As Object, e As EventArgs) Handles btnCallJisuu.Click
         Me.Validate()
         If F_SyuuanJisu Is Nothing OrElse F_SyuuanJisu.IsDisposed Then
             F_SyuuanJisu = New Global.PRJ_Syuuan.F_SyuuanJisu
             F_SyuuanJisu.Location = New Point(Me.Right - F_SyuuanJisu.Width - 230, Me.Top + 60)
-            F_SyuuanJisu.P_SETUP = Sub()
-                                       F_SyuuanJisu.P_CL = C_CL
-                                       F_SyuuanJisu.P_TCN = C_TCN
-                                       F_SyuuanJisu.P_WEEK = ShownWeek()
-                                       F_SyuuanJisu.P_YJ = _YJKbn
-                                   End Sub
         End If
         F_SyuuanJisu.Show(Me)
         ChgF_SyuuanJisu(SJisuExecKbn.All)
@@ -169,12 +163,7 @@ Partial Public Class F_Syuuan
         cmbWeek.SelectedValue = week
         If cmbWeek.SelectedIndex < 0 AndAlso cmbWeek.Items.Count > 0 Then cmbWeek.SelectedIndex = 0
         SetClassInfo()
-        G_DB.Connect()
-        Try
-            fncGetTangen()
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+        ReadTangen()
         _LoadFlg = False
         subChgWeek(True, True)
         ChgF_SyuuanJisu(SJisuExecKbn.All)

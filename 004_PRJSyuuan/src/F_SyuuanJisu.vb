@@ -11,8 +11,6 @@ Public Class F_SyuuanJisu
     Public Property P_WEEK As ComTeacher.TC_PERIOD_WEEK
     ''' <summary>0:予定 1:実施</summary>
     Public Property P_YJ As Integer
-    ''' <summary>計算の前に週案の作成が今の学級・週・予定/実施を渡す</summary>
-    Public Property P_SETUP As Action
 
     Private ReadOnly grdJisu As New DataGridView With {.Name = "grdJisu", .ReadOnly = True, .AllowUserToAddRows = False, .RowHeadersVisible = False,
                                                        .Location = New Point(4, 38), .Size = New Size(452, 500), .Font = New Font("ＭＳ ゴシック", 10.0!),
@@ -56,15 +54,6 @@ Public Class F_SyuuanJisu
             Dim standard As Decimal = P_CL.L_JD_JISUU.GetNenkanJisuu(s.Nen, seq)
             grdJisu.Rows(r).SetValues(grdJisu.Rows(r).Cells(0).Value, hours(P_WEEK.WeekF), hours(gakiF), year, standard, standard - year)
         Next
-    End Sub
-
-    ''' <summary>週案の作成の ChgF_SyuuanJisu: 今の学級・週・予定/実施 (P_SETUP) で、科目を並べ直して計算し直す。</summary>
-    Public Overrides Sub Refresh()
-        MyBase.Refresh()
-        If P_SETUP Is Nothing Then Return
-        P_SETUP.Invoke()
-        SetKamoku()
-        Calculate()
     End Sub
 
     ''' <summary>閉じても隠すだけ (週案の作成がまた出す)。</summary>
