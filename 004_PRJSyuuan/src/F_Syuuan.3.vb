@@ -96,6 +96,7 @@ Partial Public Class F_Syuuan
         Dim load As Boolean = _LoadFlg
         _LoadFlg = True
         Dim monday As Date = ComShare.clsUtil.StringToDate(week.Monday, "yyyyMMdd")
+        Dim subjects As List(Of ComClass.JD_MSUBJECT) = C_CL.L_JD_MSUBJECT.FindListByNen(-1)
         For i As Integer = 0 To 6
             Dim stem As String = DayStems(i)
             Dim d As Date = monday.AddDays((i + 6) Mod 7)
@@ -113,7 +114,7 @@ Partial Public Class F_Syuuan
                     Dim row As String = stem & If(t = 0, "M", "T" & t)
                     PnlSyuuan.Controls("txt" & row).Text = syu.Comment
                     For k As Integer = 1 To 3
-                        Dim subj As ComClass.JD_MSUBJECT = If(k <= syu.Modules.Count, C_CL.L_JD_MSUBJECT.FindListByNen(-1).Find(Function(s) s.SubjectSeqNo = syu.Modules(k - 1).SubjectSeqNo), Nothing)
+                        Dim subj As ComClass.JD_MSUBJECT = If(k <= syu.Modules.Count, subjects.Find(Function(s) s.SubjectSeqNo = syu.Modules(k - 1).SubjectSeqNo), Nothing)
                         PnlSyuuan.Controls("cmb" & row & "_" & k).Text = If(subj Is Nothing, "", subj.SubjectNm)
                     Next
                 Next
