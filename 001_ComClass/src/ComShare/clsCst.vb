@@ -48,6 +48,9 @@ Namespace Global.ComShare.CS
         ''' <summary>強調するタイトルの背景 (週案の作成の予定の見出し)</summary>
         Public Shared ReadOnly Color_強調タイトルベース As System.Drawing.Color = System.Drawing.Color.FromArgb(255, 236, 204)
 
+        ''' <summary>選択する一覧 (使用選択) の罫線</summary>
+        Public Shared ReadOnly Color_パワーアップ罫線 As System.Drawing.Color = System.Drawing.Color.FromArgb(128, 128, 128)
+
         ''' <summary>教科コードの特別な値 (固定マスタ SY_SUBJECT)</summary>
         Public Enum 教科コード
             ''' <summary>教科の無い時間 (総合的な学習の時間 13 を含む)</summary>

@@ -14,6 +14,16 @@ Namespace Global.ComSys
         Public Property NmGaki As String = String.Empty
     End Class
 
+    ''' <summary>週案の教科書 (準拠) の選択肢。JunkyoCd "XX" は混在、空は未選択。</summary>
+    Public Class SY_SYUUAN_JUNKYO
+        Public Property JunkyoCd As String = String.Empty
+        Public Property JunkyoNm As String = String.Empty
+
+        Public Overrides Function ToString() As String
+            Return JunkyoNm
+        End Function
+    End Class
+
     ''' <summary>固定マスタの一覧から引く。</summary>
     Public Module SY_Find
 

@@ -17,7 +17,7 @@ Namespace Global.ComTangen
         Public Property Jisuu As Integer = -1
     End Class
 
-    Public Class LIST_FX_TANGEN
+    Public Class LIST_FX_KYOKASHO_TANGEN
         Inherits List(Of FX_TANGEN)
 
         ''' <summary>単元 prmTangenCd (prmNendo は使わない)。無ければ TangenCd が空の新しい行。</summary>
@@ -54,7 +54,7 @@ Namespace Global.ComTangen
         ''' <summary>教科・発行者の順</summary>
         Public Property L_FX_KYOKASHO As New List(Of FX_KYOKASHO)
         ''' <summary>教科書の単元 (時数) とめあて</summary>
-        Public Property L_FX_TANGEN As New LIST_FX_TANGEN
+        Public Property L_FX_TANGEN As New LIST_FX_KYOKASHO_TANGEN
         Public Property L_FX_MEATE As New LIST_FX_MEATE
 
         ''' <summary>prmDB は固定マスタに接続済みのもの。</summary>
