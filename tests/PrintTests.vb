@@ -141,11 +141,14 @@ Public Class PrintTests
     Public Sub MonthRangeTableCountsTheChosenMonths()
         Using db As New TestDb
             Lessons(db)
-            Assert.Equal("1 / 4月 2 1 5月 0 0 計 2 1",
+            db.Exec("INSERT INTO M_JISUU (TeacherId, Nendo, Nen, SubjectSeqNo, Default1, Tuki1) VALUES ('T001', 2026, 1, 1, 306, 10)")
+            ' R_JisuuTukisitei の一件 (月・計・年間) ごとの 標準・実施 (年間は累計)・残 の3行: Excel は 4月が 6-8行目、5月 9-11行目、計 12-14行目、年間 15-17行目
+            Assert.Equal("1 / 4月 標準 10 0 実施 2 1 残 8 -1 5月 0 0 計 2 1 年間 累計 2 残 304",
                          Output(db, "rbtJisuuSitei", Sub(f)
                                                          Ui.Find(Of ComboBox)(f, "cmbSiteiFrom").SelectedIndex = 0
                                                          Ui.Find(Of ComboBox)(f, "cmbSiteiTo").SelectedIndex = 1
-                                                     End Sub, 1, "D6", "H6", "L6", "D7", "H7", "L7", "D8", "H8", "L8"))
+                                                     End Sub, 1, "D6", "F6", "H6", "L6", "F7", "H7", "L7", "F8", "H8", "L8", "D9", "H10", "L10",
+                                "D12", "H13", "L13", "D15", "F16", "H16", "F17", "H17"))
         End Using
     End Sub
 

@@ -140,7 +140,7 @@ Partial Public Class F_SyuuanPrint
         Return five
     End Function
 
-    ''' <summary>時数表 (今出す表): 題・組と先生・検印、5行目から行の見出し (C0 を D 列、C1 を F 列) と科目ごとの時数 (H 列から4列ごと)。</summary>
+    ''' <summary>時数表 (今出す表): 題・組と先生・検印、5行目から行の見出し (C0 を D 列、C1 を F 列) と科目ごとの時数 (H 列から4列ごと)。月指定は一件を3行に。</summary>
     Private Function fncJisuuHyoExcelEdit() As Boolean
         Dim dt As DataTable = If(_dtJisuuGetudo, If(_dtJisuuTukibetu, If(_dtJisuuTukisitei, _dtJisuuSyuusitei)))
         Dim top As DataRow = dt.Rows(0)
@@ -151,6 +151,7 @@ Partial Public Class F_SyuuanPrint
         SetCell(strGRangeJisuu, "単位：時数")
         SetKenin(top, {strGRangeKenin1T, strGRangeKenin2T, strGRangeKenin3T, strGRangeKenin4T, strGRangeKenin5T})
         Dim row As Integer = CInt(strGRangeDate.Substring(1))
+        If dt Is _dtJisuuTukisitei Then dt = TukisiteiLines()
         For Each r As DataRow In dt.Rows
             SetCell(clsUtil.ExlR1C1ToA1(row, intGRangeSubjectCol - EXCEL_G_DATE_COL_NUM - EXCEL_G_WEEKDAY_COL_NUM), r("C0"))
             SetCell(clsUtil.ExlR1C1ToA1(row, intGRangeSubjectCol - EXCEL_G_WEEKDAY_COL_NUM), r("C1"))

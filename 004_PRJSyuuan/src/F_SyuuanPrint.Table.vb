@@ -307,34 +307,128 @@ Partial Public Class F_SyuuanPrint
         SetJisuuHyoInfo(_dtJisuuTukibetu, "時数表（月別・学期別）")
     End Sub
 
+    ''' <summary>
+    ''' 月指定の帳票 (R_JisuuTukisitei) のテーブル: 時数表のテーブル (V1-V31 は科目名) に、一件 (月・計・年間) ごとの
+    ''' 見出し (HeadTitle・OutDay・Nendo・ClassTeacher・HeadJisuu、科目の列の数 Sum、計の列の番号 Kei1-6)、MonthGakki、
+    ''' 3行の題 Title1-3 と、行・列ごとの時数の整数部 SubjectSuu{行}_{列} と小数部 SubjectBun{行}_{列}。
+    ''' </summary>
     Private Sub subJisuuTukisiteiCreatePrintTable()
         _dtJisuuTukisitei = NewJisuuHyoTable()
+        For Each c As String In {"HeadTitle", "OutDay", "Nendo", "ClassTeacher", "HeadJisuu", "Sum", "Kei1", "Kei2", "Kei3", "Kei4", "Kei5", "Kei6", "MonthGakki", "Title1", "Title2", "Title3"}
+            _dtJisuuTukisitei.Columns.Add(c, GetType(String))
+        Next
+        For r As Integer = 1 To 3
+            For i As Integer = 1 To intGRangeSubjectColNum
+                _dtJisuuTukisitei.Columns.Add("SubjectSuu" & r.ToString() & "_" & i.ToString(), GetType(String))
+                _dtJisuuTukisitei.Columns.Add("SubjectBun" & r.ToString() & "_" & i.ToString(), GetType(String))
+            Next
+        Next
     End Sub
 
     Private Sub subJisuuTukisiteiInitPrintTable()
         _dtJisuuTukisitei.Rows.Clear()
     End Sub
 
-    ''' <summary>月指定: From から To の月ごとの実施、その計・標準・残り、年間の累計・残り。</summary>
+    ''' <summary>月指定: From から To の月ごとの標準・実施・残、その計の標準・実施・残、年間の標準・累計・残。</summary>
     Private Sub subJisuuTukisiteiSetPrintData()
         Dim minus As Boolean = m_intHyojiMode = 0
         Dim f As Integer = MonthOf(cmbSiteiFrom.SelectedValue)
         Dim t As Integer = MonthOf(cmbSiteiTo.SelectedValue)
         Dim total As New LIST_JD_SYUUAN_PRINT(C_CL, 1, f, t, minus, HyojunMinutes())
-        AddJisuuHyoLine(_dtJisuuTukisitei, "1", "H", "", "", total, Nothing)
+        Dim month As Func(Of JD_SYUUAN_PRINT, Decimal()) = Function(p) {p.MHyojun, p.SResult, p.MZansu}
         For i As Integer = cmbSiteiFrom.SelectedIndex To cmbSiteiTo.SelectedIndex
             Dim m As Integer = MonthOf(CType(cmbSiteiFrom.Items(i), DataRowView)("Id"))
-            AddJisuuHyoLine(_dtJisuuTukisitei, "1", "D", m.ToString() & "月", "", New LIST_JD_SYUUAN_PRINT(C_CL, 1, m, minus, HyojunMinutes()), Function(p) p.SResult)
+            AddTukisiteiRecord(m.ToString() & "月", {"標準", "実施", "残"}, New LIST_JD_SYUUAN_PRINT(C_CL, 1, m, minus, HyojunMinutes()), month)
         Next
-        AddJisuuHyoLine(_dtJisuuTukisitei, "1", "T", "計", "", total, Function(p) p.SResult)
-        AddJisuuHyoLine(_dtJisuuTukisitei, "1", "T", "標準", "", total, Function(p) p.MHyojun)
-        AddJisuuHyoLine(_dtJisuuTukisitei, "1", "T", "残", "", total, Function(p) p.MZansu)
-        AddJisuuHyoLine(_dtJisuuTukisitei, "1", "T", "年間累計", "", total, Function(p) p.NRuikei)
-        AddJisuuHyoLine(_dtJisuuTukisitei, "1", "T", "年間残", "", total, Function(p) p.NZansu)
+        AddTukisiteiRecord("計", {"標準", "実施", "残"}, total, month)
+        AddTukisiteiRecord("年間", {"標準", "累計", "残"}, total, Function(p) {p.NHyojun, p.NRuikei, p.NZansu})
     End Sub
 
+    ''' <summary>一件: 科目の列は LIST_JD_SYUUAN_PRINT の行の順 (31 まで)、3行は prmValues の時数。教科合計・集計行の列が計の列。</summary>
+    Private Sub AddTukisiteiRecord(ByVal prmName As String, ByVal prmTitles As String(), ByVal prmList As LIST_JD_SYUUAN_PRINT,
+                                   ByVal prmValues As Func(Of JD_SYUUAN_PRINT, Decimal()))
+        Dim r As DataRow = _dtJisuuTukisitei.NewRow()
+        r("Week") = "1"
+        r("HeadTitle") = "月"
+        r("MonthGakki") = prmName
+        Dim n As Integer = Math.Min(prmList.LIST.Count, intGRangeSubjectColNum)
+        r("Sum") = n
+        Dim kei As Integer = 0
+        For k As Integer = 1 To 3
+            r("Title" & k.ToString()) = prmTitles(k - 1)
+        Next
+        For i As Integer = 1 To n
+            Dim p As JD_SYUUAN_PRINT = prmList.LIST(i - 1)
+            r("V" & i.ToString()) = RowName(p)
+            If kei < 6 AndAlso (p.行種別 = JD_SYUUAN_PRINT.Enum行種別.教科合計 OrElse p.行種別 = JD_SYUUAN_PRINT.Enum行種別.集計行) Then
+                kei += 1
+                r("Kei" & kei.ToString()) = i
+            End If
+            Dim v As Decimal() = prmValues(p)
+            For k As Integer = 1 To 3
+                Dim s As String() = Jisuu(v(k - 1)).Split("."c)
+                r("SubjectSuu" & k.ToString() & "_" & i.ToString()) = s(0)
+                r("SubjectBun" & k.ToString() & "_" & i.ToString()) = If(s.Length > 1, "." & s(1), "")
+            Next
+        Next
+        _dtJisuuTukisitei.Rows.Add(r)
+    End Sub
+
+    ''' <summary>月指定のテーブルを Excel の行に: 科目名の行と、一件ごとに3行 (最初の行に月、題、科目ごとの時数)。</summary>
+    Private Function TukisiteiLines() As DataTable
+        Dim dt As DataTable = NewJisuuHyoTable()
+        Dim n As Integer = CInt(_dtJisuuTukisitei.Rows(0)("Sum"))
+        Dim head As DataRow = dt.Rows.Add()
+        head("N") = n
+        For i As Integer = 1 To n
+            head("V" & i.ToString()) = _dtJisuuTukisitei.Rows(0)("V" & i.ToString())
+        Next
+        For Each r As DataRow In _dtJisuuTukisitei.Rows
+            For k As Integer = 1 To 3
+                Dim line As DataRow = dt.Rows.Add()
+                line("C0") = If(k = 1, r("MonthGakki"), "")
+                line("C1") = r("Title" & k.ToString())
+                line("N") = n
+                For i As Integer = 1 To n
+                    line("V" & i.ToString()) = CStr(r("SubjectSuu" & k.ToString() & "_" & i.ToString())) & CStr(r("SubjectBun" & k.ToString() & "_" & i.ToString()))
+                Next
+            Next
+        Next
+        Return dt
+    End Function
+
+    ''' <summary>
+    ''' 見出しの値と、帳票の枠の位置・幅・高さ・文字の大きさ (mdlSyuuanPrint): 横は R_JisuuTukisitei の用紙の幅 (PrintWidth、左右 0.3 インチを空ける) を
+    ''' 月・題の列と科目の列 (Sum) で分け、縦は見出しの下に全ての件が1ページに入る行の高さ (0.25 インチまで)。
+    ''' </summary>
     Private Sub subJisuuTukisiteiSetPrintInfo()
         SetJisuuHyoInfo(_dtJisuuTukisitei, "時数表（" & cmbSiteiFrom.Text & "～" & cmbSiteiTo.Text & "）")
+        For Each r As DataRow In _dtJisuuTukisitei.Rows
+            r("OutDay") = "印刷日 " & Date.Today.ToString("yyyy/MM/dd")
+            r("Nendo") = G_Nendo.ToString() & "年度"
+            r("ClassTeacher") = txtKumi.Text & "  " & txtTannin.Text
+            r("HeadJisuu") = "単位：時数"
+        Next
+        Dim n As Integer = Math.Max(1, CInt(_dtJisuuTukisitei.Rows(0)("Sum")))
+        Dim width As Double
+        Using rpt As New R_JisuuTukisitei
+            width = rpt.PrintWidth
+        End Using
+        Dim std As Double = Math.Floor((width - 0.6 - 0.9) / (2 * n) * 1000) / 1000
+        m_dblHdSize = 10
+        m_dblSubjectSize = Math.Min(9, Math.Floor(std * 72 * 0.8))
+        m_JisuuTukisiteiXInfo = New JisuuTukisiteiXInfo With {
+            .dblMonthGakkiX = 0.3, .dblMonthGakkiWidth = 0.45, .dblTitleX = 0.75, .dblTitleWidth = 0.45, .dblStdWidth = std,
+            .dblSubjectWidth = Math.Min(std, m_dblSubjectSize / 72 * 1.5), .dblWidth = 0.9 + 2 * n * std,
+            .dblNendoWidth = 1.0, .dblClassWidth = 1.0, .dblKeninX = width - 0.3 - 1.7, .dblKeninWidth = 0.55}
+        Dim tate As Boolean = m_intPaperLayout = PaperLayout.Tate
+        Dim height As Double = If(m_intPaperSize = PaperSize.B4, If(tate, 14.33, 10.12), If(tate, 11.69, 8.27))
+        Dim hd As Double = 0.25
+        Dim body As Double = height - 0.6 - (hd * 26 / 3 + 0.2) - 0.1
+        Dim dt As Double = Math.Min(0.25, Math.Floor(body / (3 * _dtJisuuTukisitei.Rows.Count) * 1000) / 1000)
+        m_JisuuTukisiteiYInfo = New JisuuTukisiteiYInfo With {.dblHdRowHeight = hd, .dblDtRowHeight = dt}
+        m_dblStdSize = Math.Min(9, Math.Floor(dt * 72 * 1.5) / 2)
+        m_intSemester = If(C_TC_PERIOD.LIST(0).Gakisei = 1, 1, 0)
     End Sub
 
     Private Sub subJisuuSyuusiteiCreatePrintTable()

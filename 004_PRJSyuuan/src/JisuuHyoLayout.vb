@@ -2,7 +2,7 @@ Imports AR = GrapeCity.ActiveReports.SectionReportModel
 Imports GrapeCity.ActiveReports.Document.Section
 
 ''' <summary>
-''' 時数表の帳票 (月度・月別/学期別・月指定・週指定) の共通の枠。データは F_SyuuanPrint の時数表テーブル
+''' 時数表の帳票 (月度・月別/学期別・週指定) の共通の枠。データは F_SyuuanPrint の時数表テーブル
 ''' (ページごとの Week、見出し・検印、Kind H:科目名の行 / D:明細 / T:計の行、C0 見出し・C1 曜日など、V1-V31 科目ごとの時数、N 科目の数)。
 ''' </summary>
 Public Module JisuuHyoLayout

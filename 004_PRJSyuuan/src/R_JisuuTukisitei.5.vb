@@ -944,5 +944,16 @@ Partial Public Class R_JisuuTukisitei
             Throw ex
         End Try
     End Sub
+
+    ''' <summary>
+    ''' 見出しの表示切替処理: txtSum の数より後の科目の見出しと罫線を隠す。
+    ''' </summary>
+    Private Sub SetHeaderVisible()
+        For i As Integer = CInt(txtSum.Text) + 1 To 31
+            GroupHeader1.Controls("txtHeadSubject_" & i.ToString).Visible = False
+            GroupHeader1.Controls("txtHeadSubjectSub_" & i.ToString).Visible = False
+            GroupHeader1.Controls("linHeadSubject_" & i.ToString).Visible = False
+        Next
+    End Sub
     
 End Class

@@ -80,4 +80,34 @@ Public Module mdlSyuuanPrint
     Public m_strMonth As String = String.Empty
     Public m_blnKenin As Boolean = False
 
+    ''' <summary>時数表 (月指定) R_JisuuTukisitei の横の位置と幅 (インチ)。1列の科目は dblStdWidth の2つ分。</summary>
+    Public Structure JisuuTukisiteiXInfo
+        Public dblMonthGakkiX As Double
+        Public dblMonthGakkiWidth As Double
+        Public dblTitleX As Double
+        Public dblTitleWidth As Double
+        Public dblStdWidth As Double
+        Public dblSubjectWidth As Double
+        Public dblWidth As Double
+        Public dblNendoWidth As Double
+        Public dblClassWidth As Double
+        Public dblKeninX As Double
+        Public dblKeninWidth As Double
+    End Structure
+
+    ''' <summary>時数表 (月指定) の見出しの行と明細の行の高さ (インチ)。</summary>
+    Public Structure JisuuTukisiteiYInfo
+        Public dblHdRowHeight As Double
+        Public dblDtRowHeight As Double
+    End Structure
+
+    Public m_JisuuTukisiteiXInfo As JisuuTukisiteiXInfo
+    Public m_JisuuTukisiteiYInfo As JisuuTukisiteiYInfo
+    ''' <summary>時数表 (月指定) の文字の大きさ (ポイント): 見出し・科目名・時数</summary>
+    Public m_dblHdSize As Double = 10
+    Public m_dblSubjectSize As Double = 9
+    Public m_dblStdSize As Double = 9
+    ''' <summary>学期制 (0:二学期制 1:三学期制)</summary>
+    Public m_intSemester As Integer = 0
+
 End Module

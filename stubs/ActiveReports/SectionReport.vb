@@ -163,7 +163,8 @@ Namespace GrapeCity.ActiveReports
             _page = Nothing
         End Sub
 
-        ' Records the section's controls as they stand now onto the page, the section's top at y.
+        ' Records the section's controls as they stand now onto the page, the section's top at y;
+        ' what a control draws outside the section's height (beyond a hair's breadth) is cut off.
         Private Sub Place(s As Section, y As Single)
             Dim x As Single = PageSettings.Margins.Left
             If s.BackColor.A > 0 Then
@@ -174,9 +175,16 @@ Namespace GrapeCity.ActiveReports
                                     End Using
                                 End Sub)
             End If
-            For Each c In s.Controls
-                If c.Visible Then _page.Steps.Add(c.Snapshot(x, y))
-            Next
+            Dim steps = s.Controls.Where(Function(c) c.Visible).Select(Function(c) c.Snapshot(x, y)).ToList()
+            Dim top As Single = y - 0.01F, height As Single = s.Height + 0.02F
+            _page.Steps.Add(Sub(g, dpi)
+                                Dim state As Drawing2D.GraphicsState = g.Save()
+                                g.IntersectClip(New RectangleF(-10000, top * dpi, 20000, height * dpi))
+                                For Each d In steps
+                                    d(g, dpi)
+                                Next
+                                g.Restore(state)
+                            End Sub)
         End Sub
 
     End Class

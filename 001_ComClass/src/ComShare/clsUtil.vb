@@ -8,6 +8,11 @@ Namespace Global.ComShare
             Return Math.Truncate(prmValue * scale) / scale
         End Function
 
+        ''' <summary>prmValue を小数 prmDigits 桁に四捨五入する (.5 は 0 から遠い方へ)。</summary>
+        Public Function ToHalfAdjust(ByVal prmValue As Double, ByVal prmDigits As Integer) As Double
+            Return Math.Round(prmValue, prmDigits, MidpointRounding.AwayFromZero)
+        End Function
+
         ''' <summary>
         ''' 時数の集計に使う科目番号。基本科目 (prmBaseFlg = 1) は学校共通の教科コード、それ以外は科目連番。
         ''' </summary>
