@@ -53,4 +53,34 @@ Public Class ZenkoTests
         End Using
     End Sub
 
+    ''' <summary>STEP3 (標準時数) of the setup has the grade combo: the hours typed for two grades are saved under them.</summary>
+    <Fact>
+    Public Sub SetupSavesTheHoursTypedUnderTheirGrades()
+        Using db As New TestDb
+            db.Fix()
+            ComShare.GL.G_TeacherId = "ZENKO"
+            ComShare.GL.G_ClassId = ""
+            ComShare.GL.G_Nen = -1
+            ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "ZENKO")
+            ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
+            Dim cl As New ComClass.CL
+            cl.LoadData("ZENKO", "", ComShare.CS.clsCst.メニューNO.全校学習活動)
+            Dim act As Action(Of Form) = Nothing
+            act = Sub(f)
+                      If TypeOf f Is F_TukiJisu Then
+                          Ui.Type(f, "sprJisuList", 0, 2, "150")
+                          Ui.Find(Of ComControl.ComHimaNenCombo)(f, "cmbJisuuNen").SelectedValue = 2
+                          Ui.Type(f, "sprJisuList", 1, 3, "66")
+                      Else
+                          Ui.OnNextForm(act)
+                      End If
+                      Ui.Click(Ui.Find(Of Control)(f, "btnNext"))
+                  End Sub
+            Ui.OnNextForm(act)
+            Assert.True(Program.RunZenkoSetup(New ComTeacher.TCN(ComDB.DBGlobal.G_DB, "ZENKO"), cl))
+            ComDB.DBGlobal.G_DB.Connect()
+            Assert.Equal("1 1 150 0 2 3 0 66", Rows("SELECT Nen || ' ' || SubjectSeqNo || ' ' || Default1 || ' ' || Default2 FROM M_JISUU WHERE Default1 + Default2 > 0 ORDER BY Nen"))
+        End Using
+    End Sub
+
 End Class

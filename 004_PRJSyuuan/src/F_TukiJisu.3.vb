@@ -76,6 +76,7 @@ Partial Public Class F_TukiJisu
         '' 年度を指定するコンボをセット(Hack)
         If Me.起動モード = Enum起動モード.全校 OrElse _
             Me.起動モード = Enum起動モード.全校メニューから OrElse _
+            Me.起動モード = Enum起動モード.全校初期設定 OrElse _
             Me.起動モード = Enum起動モード.年間指導計画初期設定 Then
             ' In these modes _JisuuNen is not assigned here, and the year combo is filled only on
             ' form load.
