@@ -58,6 +58,33 @@ Public Class EditorTests
         End Using
     End Sub
 
+    ''' <summary>A unit picked from the right-click menu of a box not clicked before is kept after 右, 左 and on the next start, shown there by the 管理職's view, whose 切り取り/貼り付け change nothing.</summary>
+    <Fact>
+    Public Sub UnitPickedByRightClickOnlyIsKept()
+        Using db As New TestDb
+            Run(db, Sub(f)
+                        Enter(f, "cmbGetuT1_1", "算数")
+                        Raise(Ui.Find(Of Control)(f, "txtGetuT1"), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                        Dim cms = DirectCast(GetType(F_Syuuan).GetField("cms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ContextMenuStrip)
+                        DirectCast(DirectCast(cms.Items(4), ToolStripMenuItem).DropDownItems(1), ToolStripMenuItem).DropDownItems(0).PerformClick()
+                        cms.Close()
+                        For Each b In {"btnNextWeek", "btnBeforeWeek"}   ' a click selects the button, then clicks it
+                            Ui.Find(Of Control)(f, b).Select()
+                            Ui.Click(Ui.Find(Of Control)(f, b))
+                        Next
+                        Assert.Equal("「たしざん」  /10", Text(f, "txtGetuT1").Trim())
+                    End Sub)
+            Run(db, Sub(f)
+                        Dim box = Ui.Find(Of ComControl.ComEdit)(f, "txtGetuT1")
+                        Raise(box, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                        Dim menu = Sub(m As String) DirectCast(GetType(F_Syuuan).GetProperty(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()
+                        Clipboard.SetText("貼")
+                        box.Select(0, 3) : menu("tsmCat") : menu("tsmPaste")
+                        Assert.Equal("1年1組 「たしざん」  /10", Text(f, "cmbClass", "txtGetuT1").Trim())
+                    End Sub, "K001")
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CutCopyPasteAndClearActOnTheBox()
         Using db As New TestDb

@@ -290,6 +290,7 @@ Partial Public Class F_Syuuan
     Private Sub txt_MouseDown(sender As Object, e As MouseEventArgs)
         If e.Button <> MouseButtons.Right Then Return
         txtSyuuan = DirectCast(sender, ComControl.ComEdit)
+        txtSyuuan.Focus()
         subContextMakeMenu(txtSyuuan)
         cms.Items.Insert(3, tsmClear)
         cms.Show(txtSyuuan, e.Location)
@@ -333,7 +334,7 @@ Partial Public Class F_Syuuan
     End Sub
 
     Private Sub tsmCat_Click(sender As Object, e As EventArgs) Handles tsmCat.Click
-        If txtSyuuan IsNot Nothing Then txtSyuuan.Cut()
+        If txtSyuuan IsNot Nothing AndAlso Not txtSyuuan.ReadOnly Then txtSyuuan.Cut()
     End Sub
 
     Private Sub tsmCopy_Click(sender As Object, e As EventArgs) Handles tsmCopy.Click
@@ -341,7 +342,7 @@ Partial Public Class F_Syuuan
     End Sub
 
     Private Sub tsmPaste_Click(sender As Object, e As EventArgs) Handles tsmPaste.Click
-        If txtSyuuan IsNot Nothing Then txtSyuuan.Paste()
+        If txtSyuuan IsNot Nothing AndAlso Not txtSyuuan.ReadOnly Then txtSyuuan.Paste()
     End Sub
 
     Private Sub tsmClear_Click(sender As Object, e As EventArgs) Handles tsmClear.Click
