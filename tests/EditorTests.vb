@@ -6,8 +6,11 @@ Public Class EditorTests
     ''' <summary>Opens F_Syuuan as the start does for prmTeacher on Wednesday 2026/5/13, runs prmAct once it is shown.</summary>
     Private Shared Sub Run(db As TestDb, prmAct As Action(Of F_Syuuan), Optional teacher As String = "T001")
         db.Fix()
+        Dim shown As Boolean = False
         Using f As F_Syuuan = Ui.Syuuan(teacher, #5/13/2026#)
             AddHandler f.Shown, Sub()
+                                    If shown Then Return ' Mono raises Shown again when a settings screen gives the editor back
+                                    shown = True
                                     prmAct(f)
                                     If f.Visible Then Ui.Click(Ui.Find(Of Control)(f, "btnClose"))
                                 End Sub
@@ -82,6 +85,21 @@ Public Class EditorTests
                         box.Select(0, 3) : menu("tsmCat") : menu("tsmPaste")
                         Assert.Equal("1年1組 「たしざん」  /10", Text(f, "cmbClass", "txtGetuT1").Trim())
                     End Sub, "K001")
+        End Using
+    End Sub
+
+    ''' <summary>標準時数の設定 → 戻る keeps the lessons entered before it, on screen and after closing.</summary>
+    <Fact>
+    Public Sub StandardHoursVisitKeepsTheLessons()
+        Using db As New TestDb
+            Run(db, Sub(f)
+                        Enter(f, "cmbKaT4_1", "道徳")
+                        Enter(f, "txtKaT4", "moral")
+                        Ui.OnNextForm(Sub(t) Ui.Click(Ui.Find(Of Control)(t, "btnClose")))
+                        Ui.Click(Ui.Find(Of Control)(f, "btnTukiJisuu"))
+                        Assert.Equal("道徳 moral", Text(f, "cmbKaT4_1", "txtKaT4"))
+                    End Sub)
+            Assert.Equal("moral", Rows("SELECT Comment FROM D_SYUUAN WHERE YmdDate = '20260512' AND Time = 4"))
         End Using
     End Sub
 

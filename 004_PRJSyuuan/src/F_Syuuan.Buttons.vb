@@ -3,7 +3,7 @@ Imports ComDB.DBGlobal
 
 ''' <summary>
 ''' 週案の作成の右の操作盤のボタン: 開くダイアログに今の週・予定/実施を渡し、OK の結果を C_CL (と G_TC・C_TCN) に入れて表示し直す。
-''' 保存は メニューに戻る (OnCloseButton) がまとめて行う。
+''' 保存は メニューに戻る (OnCloseButton) がまとめて行う (学期・時間割・標準時数の設定を開く前にも)。
 ''' </summary>
 Partial Public Class F_Syuuan
 
@@ -135,9 +135,9 @@ Partial Public Class F_Syuuan
         ChgF_SyuuanJisu(SJisuExecKbn.CalcOnly)
     End Sub
 
-    ''' <summary>学期の設定・時間割の設定・標準時数の設定: 週案から の画面を開き、戻ると学期・週・科目を読み直す。</summary>
+    ''' <summary>学期の設定・時間割の設定・標準時数の設定: 今までの入力を書いて (標準時数の設定は保存で学級のデータを読み直す)、週案から の画面を開き、戻ると学期・週・科目を読み直す。</summary>
     Private Sub btnSettings_Click(sender As Object, e As EventArgs) Handles btnGakkiSet.Click, btnJikanwari.Click, btnTukiJisuu.Click
-        Me.Validate()
+        OnCloseButton()
         Me.Hide()
         If sender Is btnGakkiSet Then
             Using f As New F_Gakki With {.起動モード = F_Gakki.Enum起動モード.週案から, .C_TCN = C_TCN, .C_CL = C_CL, .MenuNo = Me.MenuNo, .P_FX = C_FX}
