@@ -6,8 +6,11 @@ Public Class EditorTests
     ''' <summary>Opens F_Syuuan as the start does for prmTeacher on Wednesday 2026/5/13, runs prmAct once it is shown.</summary>
     Private Shared Sub Run(db As TestDb, prmAct As Action(Of F_Syuuan), Optional teacher As String = "T001")
         db.Fix()
+        Dim shown As Boolean = False
         Using f As F_Syuuan = Ui.Syuuan(teacher, #5/13/2026#)
             AddHandler f.Shown, Sub()
+                                    If shown Then Return ' Mono raises Shown again when a settings screen gives the editor back
+                                    shown = True
                                     prmAct(f)
                                     If f.Visible Then Ui.Click(Ui.Find(Of Control)(f, "btnClose"))
                                 End Sub
@@ -55,6 +58,48 @@ Public Class EditorTests
                         Raise(box, "OnValidated", EventArgs.Empty)
                     End Sub)
             Assert.Equal("「たしざん」  /10", Rows("SELECT substr(Comment, 1, 11) FROM D_SYUUAN WHERE YmdDate = '20260511' AND Time = 1"))
+        End Using
+    End Sub
+
+    ''' <summary>A unit picked from the right-click menu of a box not clicked before is kept after 右, 左 and on the next start, shown there by the 管理職's view, whose 切り取り/貼り付け change nothing.</summary>
+    <Fact>
+    Public Sub UnitPickedByRightClickOnlyIsKept()
+        Using db As New TestDb
+            Run(db, Sub(f)
+                        Enter(f, "cmbGetuT1_1", "算数")
+                        Raise(Ui.Find(Of Control)(f, "txtGetuT1"), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                        Dim cms = DirectCast(GetType(F_Syuuan).GetField("cms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ContextMenuStrip)
+                        DirectCast(DirectCast(cms.Items(4), ToolStripMenuItem).DropDownItems(1), ToolStripMenuItem).DropDownItems(0).PerformClick()
+                        cms.Close()
+                        For Each b In {"btnNextWeek", "btnBeforeWeek"}   ' a click selects the button, then clicks it
+                            Ui.Find(Of Control)(f, b).Select()
+                            Ui.Click(Ui.Find(Of Control)(f, b))
+                        Next
+                        Assert.Equal("「たしざん」  /10", Text(f, "txtGetuT1").Trim())
+                    End Sub)
+            Run(db, Sub(f)
+                        Dim box = Ui.Find(Of ComControl.ComEdit)(f, "txtGetuT1")
+                        Raise(box, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                        Dim menu = Sub(m As String) DirectCast(GetType(F_Syuuan).GetProperty(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()
+                        Clipboard.SetText("貼")
+                        box.Select(0, 3) : menu("tsmCat") : menu("tsmPaste")
+                        Assert.Equal("1年1組 「たしざん」  /10", Text(f, "cmbClass", "txtGetuT1").Trim())
+                    End Sub, "K001")
+        End Using
+    End Sub
+
+    ''' <summary>標準時数の設定 → 戻る keeps the lessons entered before it, on screen and after closing.</summary>
+    <Fact>
+    Public Sub StandardHoursVisitKeepsTheLessons()
+        Using db As New TestDb
+            Run(db, Sub(f)
+                        Enter(f, "cmbKaT4_1", "道徳")
+                        Enter(f, "txtKaT4", "moral")
+                        Ui.OnNextForm(Sub(t) Ui.Click(Ui.Find(Of Control)(t, "btnClose")))
+                        Ui.Click(Ui.Find(Of Control)(f, "btnTukiJisuu"))
+                        Assert.Equal("道徳 moral", Text(f, "cmbKaT4_1", "txtKaT4"))
+                    End Sub)
+            Assert.Equal("moral", Rows("SELECT Comment FROM D_SYUUAN WHERE YmdDate = '20260512' AND Time = 4"))
         End Using
     End Sub
 
