@@ -39,11 +39,8 @@ Public Class SyuuanSpread
     ''' blnHScroll・blnVScroll が True ならスクロールバーの分を空ける。
     ''' </summary>
     Public Sub SetSpreadAndFormSize(ByVal f As Form, ByVal blnHScroll As Boolean, ByVal blnVScroll As Boolean)
-        Dim s = ActiveSheet
-        Dim w As Integer = 2 + Enumerable.Range(0, s.ColumnCount).Where(Function(c) s.Columns(c).Visible).Sum(Function(c) CInt(s.Columns(c).Width)) +
-                           If(blnVScroll, SystemInformation.VerticalScrollBarWidth, 0)
-        Dim h As Integer = 2 + Enumerable.Range(0, s.RowCount).Where(Function(r) s.Rows(r).Visible).Sum(Function(r) CInt(s.Rows(r).Height)) +
-                           If(blnHScroll, SystemInformation.HorizontalScrollBarHeight, 0)
+        Dim w As Integer = 2 + VisibleColumnsWidth() + If(blnVScroll, SystemInformation.VerticalScrollBarWidth, 0)
+        Dim h As Integer = 2 + VisibleRowsHeight() + If(blnHScroll, SystemInformation.HorizontalScrollBarHeight, 0)
         f.ClientSize = New Size(f.ClientSize.Width + w - Me.Width, f.ClientSize.Height + h - Me.Height)
         Me.Size = New Size(w, h)
     End Sub

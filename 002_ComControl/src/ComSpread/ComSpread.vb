@@ -221,19 +221,31 @@ Namespace Global.ComSpread
             End With
         End Sub
 
+        ''' <summary>表示中の行の高さの合計</summary>
+        Protected Function VisibleRowsHeight() As Integer
+            Dim s = ActiveSheet
+            Return Enumerable.Range(0, s.RowCount).Where(Function(r) s.Rows(r).Visible).Sum(Function(r) CInt(s.Rows(r).Height))
+        End Function
+
+        ''' <summary>表示中の列の幅の合計</summary>
+        Protected Function VisibleColumnsWidth() As Integer
+            Dim s = ActiveSheet
+            Return Enumerable.Range(0, s.ColumnCount).Where(Function(c) s.Columns(c).Visible).Sum(Function(c) CInt(s.Columns(c).Width))
+        End Function
+
         ''' <summary>
         ''' 表示幅（行ヘッダ・縦スクロールバーを除く）に列幅の合計が合うよう、指定した列の幅を均等に増減する。
         ''' </summary>
         Public Sub ArrangeColumnWidth(ByVal ParamArray intCols As Integer())
             Dim s = ActiveSheet
             If intCols.Length = 0 Then Return
-            Dim height As Integer = Enumerable.Range(0, s.RowCount).Where(Function(r) s.Rows(r).Visible).Sum(Function(r) CInt(s.Rows(r).Height))
+            Dim height As Integer = VisibleRowsHeight()
             Dim width As Integer = ClientSize.Width - If(BorderStyle = BorderStyle.None, 0, 2) - s.RowHeader.Extent
             If VerticalScrollBarPolicy = ScrollBarPolicy.Always OrElse
                (VerticalScrollBarPolicy = ScrollBarPolicy.AsNeeded AndAlso height > ClientSize.Height - s.ColumnHeader.Extent) Then
                 width -= SystemInformation.VerticalScrollBarWidth
             End If
-            Dim diff As Integer = width - Enumerable.Range(0, s.ColumnCount).Where(Function(c) s.Columns(c).Visible).Sum(Function(c) CInt(s.Columns(c).Width))
+            Dim diff As Integer = width - VisibleColumnsWidth()
             For i As Integer = 0 To intCols.Length - 1
                 Dim add As Integer = CInt(Math.Floor(diff * (i + 1) / intCols.Length) - Math.Floor(diff * i / intCols.Length))
                 s.Columns(intCols(i)).Width = Math.Max(10, s.Columns(intCols(i)).Width + add)
