@@ -37,6 +37,17 @@ Public Class EditorTests
         End Using
     End Sub
 
+    ''' <summary>Right-clicks prmBox as the user does; returns the editor's menu that opens.</summary>
+    Private Shared Function RightClick(f As F_Syuuan, prmBox As Control) As ContextMenuStrip
+        Raise(prmBox, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        Return DirectCast(GetType(F_Syuuan).GetField("cms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ContextMenuStrip)
+    End Function
+
+    ''' <summary>Clicks the editor's menu item prmName (tsmCat, tsmPaste, tsmClear).</summary>
+    Private Shared Sub ClickItem(f As F_Syuuan, prmName As String)
+        DirectCast(GetType(F_Syuuan).GetProperty(prmName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()
+    End Sub
+
     ''' <summary>The right-click menu of a lesson box offers the units (and goals) of the textbook chosen for its subject, in the term of the week.</summary>
     <Fact>
     Public Sub RightClickInsertsAUnitOfTheChosenTextbookAndAGoal()
@@ -44,14 +55,12 @@ Public Class EditorTests
             Run(db, Sub(f)
                         Enter(f, "cmbGetuT1_1", "算数")
                         Dim box = Ui.Find(Of ComControl.ComEdit)(f, "txtGetuT1")
-                        Raise(box, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
-                        Dim cms = DirectCast(GetType(F_Syuuan).GetField("cms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ContextMenuStrip)
+                        Dim cms = RightClick(f, box)
                         Assert.Equal("切り取り コピー 貼り付け クリア 算数", String.Join(" ", cms.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text)))
                         Dim units = DirectCast(cms.Items(4), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripMenuItem).ToList()
                         Assert.Equal("「なんばんめ」  /4 「たしざん」  /10", String.Join(" ", units.Select(Function(i) i.Text)))
                         units(1).DropDownItems(0).PerformClick()
-                        Raise(box, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
-                        cms = DirectCast(GetType(F_Syuuan).GetField("cms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ContextMenuStrip)
+                        cms = RightClick(f, box)
                         DirectCast(DirectCast(cms.Items(4), ToolStripMenuItem).DropDownItems(1), ToolStripMenuItem).DropDownItems(2).PerformClick()
                         cms.Close()
                         Assert.Equal("「たしざん」  /10" & vbCrLf & "「たしざん」  /10" & vbCrLf & "ふえると いくつかを かんがえる" & vbCrLf, box.Text)
@@ -67,8 +76,7 @@ Public Class EditorTests
         Using db As New TestDb
             Run(db, Sub(f)
                         Enter(f, "cmbGetuT1_1", "算数")
-                        Raise(Ui.Find(Of Control)(f, "txtGetuT1"), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
-                        Dim cms = DirectCast(GetType(F_Syuuan).GetField("cms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ContextMenuStrip)
+                        Dim cms = RightClick(f, Ui.Find(Of Control)(f, "txtGetuT1"))
                         DirectCast(DirectCast(cms.Items(4), ToolStripMenuItem).DropDownItems(1), ToolStripMenuItem).DropDownItems(0).PerformClick()
                         cms.Close()
                         For Each b In {"btnNextWeek", "btnBeforeWeek"}   ' a click selects the button, then clicks it
@@ -79,10 +87,9 @@ Public Class EditorTests
                     End Sub)
             Run(db, Sub(f)
                         Dim box = Ui.Find(Of ComControl.ComEdit)(f, "txtGetuT1")
-                        Raise(box, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
-                        Dim menu = Sub(m As String) DirectCast(GetType(F_Syuuan).GetProperty(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()
+                        RightClick(f, box)
                         Clipboard.SetText("貼")
-                        box.Select(0, 3) : menu("tsmCat") : menu("tsmPaste")
+                        box.Select(0, 3) : ClickItem(f, "tsmCat") : ClickItem(f, "tsmPaste")
                         Assert.Equal("1年1組 「たしざん」  /10", Text(f, "cmbClass", "txtGetuT1").Trim())
                     End Sub, "K001")
         End Using
@@ -112,11 +119,11 @@ Public Class EditorTests
                         a.Text = "たしざん"
                         Raise(a, "OnGotFocus", EventArgs.Empty)
                         a.SelectAll()
-                        DirectCast(GetType(F_Syuuan).GetProperty("tsmCat", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()
+                        ClickItem(f, "tsmCat")
                         Raise(b, "OnGotFocus", EventArgs.Empty)
-                        DirectCast(GetType(F_Syuuan).GetProperty("tsmPaste", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()
+                        ClickItem(f, "tsmPaste")
                         Assert.Equal("/たしざん", a.Text & "/" & b.Text)
-                        DirectCast(GetType(F_Syuuan).GetProperty("tsmClear", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem).PerformClick()
+                        ClickItem(f, "tsmClear")
                         Assert.Equal("", b.Text)
                     End Sub)
         End Using

@@ -26,17 +26,24 @@ Public Class ZenkoTests
         End Using
     End Sub
 
+    ''' <summary>Runs the school-wide account's initial setup as the start does for ZENKO, prmAct on its first step; G_DB is open again after it.</summary>
+    Private Shared Function Setup(db As TestDb, prmAct As Action(Of Form)) As Boolean
+        db.Fix()
+        ComShare.GL.G_TeacherId = "ZENKO"
+        ComShare.GL.G_ClassId = ""
+        ComShare.GL.G_Nen = -1
+        ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "ZENKO")
+        ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
+        Dim cl As New ComClass.CL
+        cl.LoadData("ZENKO", "", ComShare.CS.clsCst.メニューNO.全校学習活動)
+        Ui.OnNextForm(prmAct)
+        Setup = Program.RunZenkoSetup(New ComTeacher.TCN(ComDB.DBGlobal.G_DB, "ZENKO"), cl)
+        ComDB.DBGlobal.G_DB.Connect()
+    End Function
+
     <Fact>
     Public Sub StartRunsTheSetupStepsForwardAndBackUntilTheHoursAreSaved()
         Using db As New TestDb
-            Dim fx = db.Fix()
-            ComShare.GL.G_TeacherId = "ZENKO"
-            ComShare.GL.G_ClassId = ""
-            ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "ZENKO")
-            ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
-            Dim tcn As New ComTeacher.TCN(ComDB.DBGlobal.G_DB, "ZENKO")
-            Dim cl As New ComClass.CL
-            cl.LoadData("ZENKO", "", ComShare.CS.clsCst.メニューNO.全校学習活動)
             Dim clicks As String() = {"btnNext", "btnBack", "btnNext", "btnNext", "btnNext"}
             Dim steps As New List(Of String)
             Dim act As Action(Of Form) = Nothing
@@ -45,10 +52,8 @@ Public Class ZenkoTests
                       If steps.Count < clicks.Length Then Ui.OnNextForm(act)
                       Ui.Click(Ui.Find(Of Control)(f, clicks(steps.Count - 1)))
                   End Sub
-            Ui.OnNextForm(act)
-            Assert.True(Program.RunZenkoSetup(tcn, cl))
+            Assert.True(Setup(db, act))
             Assert.Equal({"F_Gakki", "F_WeekPlan", "F_Gakki", "F_WeekPlan", "F_TukiJisu"}, steps)
-            ComDB.DBGlobal.G_DB.Connect()
             Assert.Equal(1L, ComDB.DBGlobal.G_DB.Fill("SELECT KanryoFlg FROM M_PERIOD WHERE TeacherId = 'ZENKO'").Rows(0)(0))
         End Using
     End Sub
@@ -57,14 +62,6 @@ Public Class ZenkoTests
     <Fact>
     Public Sub SetupSavesTheHoursTypedUnderTheirGrades()
         Using db As New TestDb
-            db.Fix()
-            ComShare.GL.G_TeacherId = "ZENKO"
-            ComShare.GL.G_ClassId = ""
-            ComShare.GL.G_Nen = -1
-            ComDB.DBGlobal.G_TC = New ComTeacher.TC(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, "ZENKO")
-            ComShare.GL.G_TeacherKbn = ComDB.DBGlobal.G_TC.D_TC_INFO.TeacherKbn
-            Dim cl As New ComClass.CL
-            cl.LoadData("ZENKO", "", ComShare.CS.clsCst.メニューNO.全校学習活動)
             Dim act As Action(Of Form) = Nothing
             act = Sub(f)
                       If TypeOf f Is F_TukiJisu Then
@@ -76,9 +73,7 @@ Public Class ZenkoTests
                       End If
                       Ui.Click(Ui.Find(Of Control)(f, "btnNext"))
                   End Sub
-            Ui.OnNextForm(act)
-            Assert.True(Program.RunZenkoSetup(New ComTeacher.TCN(ComDB.DBGlobal.G_DB, "ZENKO"), cl))
-            ComDB.DBGlobal.G_DB.Connect()
+            Assert.True(Setup(db, act))
             Assert.Equal("1 1 150 0 2 3 0 66", Rows("SELECT Nen || ' ' || SubjectSeqNo || ' ' || Default1 || ' ' || Default2 FROM M_JISUU WHERE Default1 + Default2 > 0 ORDER BY Nen"))
         End Using
     End Sub
