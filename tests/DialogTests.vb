@@ -125,7 +125,7 @@ Public Class DialogTests
             Editor(db, Sub(f)
                            Enter(f, "cmbGetuT1_1", "国語")
                            Ui.Click(Ui.Find(Of Control)(f, "btnCallJisuu"))
-                           Dim jisu = Application.OpenForms.OfType(Of F_SyuuanJisu).Single()
+                           Dim jisu = f.OwnedForms.OfType(Of F_SyuuanJisu).Single()
                            Enter(f, "cmbKaT2_1", "国語")
                            Dim row As Func(Of String) = Function() String.Join(" ", Ui.Find(Of DataGridView)(jisu, "grdJisu").Rows(0).Cells.Cast(Of DataGridViewCell).Take(4).Select(Function(c) c.Value))
                            Assert.Equal("国語 2 2 2", row())

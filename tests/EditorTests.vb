@@ -234,6 +234,24 @@ Public Class EditorTests
         End Using
     End Sub
 
+    ''' <summary>In the 管理職's view, the open 時数の表示 follows the class combo: each class's own lessons are counted.</summary>
+    <Fact>
+    Public Sub ManagerHoursWindowFollowsTheClass()
+        Using db As New TestDb
+            db.Exec("INSERT INTO D_SYUUAN (TeacherId, Nendo, ClassId, JidoId, YmdDate, Time, YojitsuKbn, ModuleNo, SubjectCd, SubjectSeqNo, Minutes) VALUES ('T001', 2026, 'C0101', '', '20260511', 1, 0, 0, 1, 1, 45), ('T001', 2026, 'C0101', '', '20260512', 1, 0, 0, 1, 1, 45)")
+            Run(db, Sub(f)
+                        Ui.Click(Ui.Find(Of Control)(f, "btnCallJisuu"))
+                        Dim grid = Ui.Find(Of DataGridView)(f.OwnedForms.OfType(Of F_SyuuanJisu).Single(), "grdJisu")
+                        Dim row As Func(Of String) = Function() String.Join(" ", grid.Rows(0).Cells.Cast(Of DataGridViewCell).Take(4).Select(Function(c) c.Value))
+                        Dim cls = Ui.Find(Of ComboBox)(f, "cmbClass")
+                        Dim got As New List(Of String) From {row()}
+                        cls.SelectedIndex = 1 : got.Add(row())
+                        cls.SelectedIndex = 0 : got.Add(row())
+                        Assert.Equal("国語 2 2 2 / 国語 0 0 0 / 国語 2 2 2", String.Join(" / ", got))
+                    End Sub, "K001")
+        End Using
+    End Sub
+
     ''' <summary>The scroll bars move the grid with its day headers and period labels; resizing refits their range.</summary>
     <Fact>
     Public Sub ScrollBarsMoveTheGridAndResizeRefitsThem()

@@ -236,6 +236,7 @@ Partial Public Class F_Syuuan
         Finally
             G_DB.DisConnect(True)
         End Try
+        ChgF_SyuuanJisu(SJisuExecKbn.All)
     End Sub
 #End Region
 
