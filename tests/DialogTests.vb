@@ -125,16 +125,14 @@ Public Class DialogTests
             Editor(db, Sub(f)
                            Enter(f, "cmbGetuT1_1", "国語")
                            Ui.Click(Ui.Find(Of Control)(f, "btnCallJisuu"))
-                           Dim jisu = f.OwnedForms.OfType(Of F_SyuuanJisu).Single()
                            Enter(f, "cmbKaT2_1", "国語")
-                           Dim row As Func(Of String) = Function() String.Join(" ", Ui.Find(Of DataGridView)(jisu, "grdJisu").Rows(0).Cells.Cast(Of DataGridViewCell).Take(4).Select(Function(c) c.Value))
-                           Assert.Equal("国語 2 2 2", row())
+                           Assert.Equal("国語 2 2 2", Ui.HoursRow(f))
                            Ui.Click(Ui.Find(Of Control)(f, "btnNextWeek"))
                            Ui.Click(Ui.Find(Of Control)(f, "btnBeforeRefer"))
                            Dim history = Application.OpenForms.OfType(Of F_SyuuanHistory).Single()
                            Dim grid = Ui.Find(Of DataGridView)(history, "grdHistory")
                            Assert.Equal("5/11 (月) 国語", grid.Columns(1).HeaderText & " " & grid.Rows(2).Cells(1).Value.ToString())
-                           Assert.Equal("国語 0 2 2", row())
+                           Assert.Equal("国語 0 2 2", Ui.HoursRow(f))
                        End Sub)
         End Using
     End Sub

@@ -241,12 +241,10 @@ Public Class EditorTests
             db.Exec("INSERT INTO D_SYUUAN (TeacherId, Nendo, ClassId, JidoId, YmdDate, Time, YojitsuKbn, ModuleNo, SubjectCd, SubjectSeqNo, Minutes) VALUES ('T001', 2026, 'C0101', '', '20260511', 1, 0, 0, 1, 1, 45), ('T001', 2026, 'C0101', '', '20260512', 1, 0, 0, 1, 1, 45)")
             Run(db, Sub(f)
                         Ui.Click(Ui.Find(Of Control)(f, "btnCallJisuu"))
-                        Dim grid = Ui.Find(Of DataGridView)(f.OwnedForms.OfType(Of F_SyuuanJisu).Single(), "grdJisu")
-                        Dim row As Func(Of String) = Function() String.Join(" ", grid.Rows(0).Cells.Cast(Of DataGridViewCell).Take(4).Select(Function(c) c.Value))
                         Dim cls = Ui.Find(Of ComboBox)(f, "cmbClass")
-                        Dim got As New List(Of String) From {row()}
-                        cls.SelectedIndex = 1 : got.Add(row())
-                        cls.SelectedIndex = 0 : got.Add(row())
+                        Dim got As New List(Of String) From {Ui.HoursRow(f)}
+                        cls.SelectedIndex = 1 : got.Add(Ui.HoursRow(f))
+                        cls.SelectedIndex = 0 : got.Add(Ui.HoursRow(f))
                         Assert.Equal("国語 2 2 2 / 国語 0 0 0 / 国語 2 2 2", String.Join(" / ", got))
                     End Sub, "K001")
         End Using

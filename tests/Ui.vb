@@ -56,6 +56,12 @@ Public Module Ui
         Return PRJ_Syuuan.Program.NewSyuuan(prmDate)
     End Function
 
+    ''' <summary>The first row of the 時数の表示 window that the editor prmEditor opened: subject, this week, term, year.</summary>
+    Public Function HoursRow(ByVal prmEditor As PRJ_Syuuan.F_Syuuan) As String
+        Dim grid = Find(Of DataGridView)(prmEditor.OwnedForms.OfType(Of PRJ_Syuuan.F_SyuuanJisu).Single(), "grdJisu")
+        Return String.Join(" ", grid.Rows(0).Cells.Cast(Of DataGridViewCell).Take(4).Select(Function(c) c.Value))
+    End Function
+
     ''' <summary>Raises a control's event through its protected On… method (prmMethod), as Windows does.</summary>
     Public Sub Raise(ByVal prmControl As Control, ByVal prmMethod As String, ByVal e As EventArgs)
         GetType(Control).GetMethod(prmMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(prmControl, {e})
