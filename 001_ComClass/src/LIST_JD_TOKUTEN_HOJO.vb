@@ -972,7 +972,7 @@ Public Class LIST_JD_TOKUTEN_HOJO
         If decTokuten >= intSaiyoKijunA Then
             strHyoka = JD_HYOKA.HYOKA_A
         Else
-            If intTokuten >= intSaiyoKijunB Then
+            If decTokuten >= intSaiyoKijunB Then
                 strHyoka = JD_HYOKA.HYOKA_B
             Else
                 strHyoka = JD_HYOKA.HYOKA_C
@@ -1383,6 +1383,8 @@ Public Class LIST_JD_TOKUTEN_HOJO
                 End If
                 rtn.Tokuten = Test_Tokuten + Hod_Tokuten_Conv
                 rtn.Haiten = Test_Haiten + Hod_Haiten_Conv
+                rtn.KijunA = CInt(ComShare.clsUtil.ToRoundUp(CDbl(Test_KijunA), 0))
+                rtn.KijunB = CInt(ComShare.clsUtil.ToRoundUp(CDbl(Test_KijunB), 0))
             Else
                 rtn.Hyoka = String.Empty
             End If
@@ -1596,7 +1598,7 @@ Public Class LIST_JD_TOKUTEN_HOJO
                 intHojoboHaiten = clsUtil.ToRoundDown(CDec(TC_SAIYOKANTEN.HojoOmomi * JD_RESULT_TEST.HaitenEx / TC_SAIYOKANTEN.TestOmomi), 0)
             End If
             '補助簿の点数の換算
-            Dim intHojoboTokuten As Integer = clsUtil.ToRoundDown(JD_RESULT_HOJO.Tokuten * intHojoboHaiten / JD_RESULT_HOJO.Haiten, 0)
+            Dim intHojoboTokuten As Integer = clsUtil.ToRoundDown(CDec(JD_RESULT_HOJO.TokutenDec * intHojoboHaiten / JD_RESULT_HOJO.Haiten), 0)
 
             '補助簿の基準点の換算
             Dim intHojoboKijunA As Integer = clsUtil.ToRoundUp(intHojoboHaiten * TC_SAIYOKANTEN.RitsuA / 100, 0)
