@@ -147,8 +147,8 @@ Public Class DIC_PR_月縦
         Dim intLineMax As Integer = lstKamoku.GetMaxLines(intMonth)
         Dim dat As REP_MONTH = prnMonth.Item(intMonth)
         ' PrintH is stored on the shared REP_MONTH, so 5 lines give 5 times P_LineHeight.
-        ' Nothing raises a small count to 3 here.
-        dat.PrintH = P_LineHeight * intLineMax
+        ' A count below 3 is raised to the 3-line minimum reserved by the constructor.
+        dat.PrintH = P_LineHeight * Math.Max(intLineMax, 3)
         Dim YotNum As WK_YOTEI
         For Each rk As REP_KAMOKU In lstKamoku
             ' Unvisible hides all separators on each pass. They are shown again only after the
