@@ -192,6 +192,7 @@ Public Class DIC_PR_月横
             ' hidden.
             Me._LineV(Me._LineV.Count - 2).Visible = False
         Else
+            Me._LineV(Me._LineV.Count - 2).Visible = True
             For Each dt As GrapeCity.ActiveReports.SectionReportModel.Line In Me._LineD
                 dt.Y2 = DAT.PrintH
                 If P_合計出力 Then
