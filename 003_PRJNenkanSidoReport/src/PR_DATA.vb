@@ -106,6 +106,7 @@ Public Class PR_DATA
         End If
 
         ' The schedule entry takes over the neighbouring columns to use the full row width.
+        If Not Jisuu Is Nothing Then TangenNm.Width = P_TangenWidth
         If Not Dotoku Is Nothing Then
             TangenNm.Left = Dotoku.Left
             TangenNm.Width += Dotoku.Width
@@ -131,8 +132,10 @@ Public Class PR_DATA
             Dotoku.Top = sngY
             Dotoku.Height = TAN.PrintHeight
             Dotoku.Visible = True
+            TangenNm.Left = Dotoku.Left + Dotoku.Width
         End If
         TangenNm.Text = TAN.TangenNm
+        TangenNm.Width = P_TangenWidth
         TangenNm.Top = sngY
         TangenNm.Height = TAN.PrintHeight
         TangenNm.Font = TAN.PrintTangenFont
@@ -159,6 +162,7 @@ Public Class PR_DATA
     End Sub
 
     Public Sub Print(ByVal decJisuu As Decimal, ByVal sngY As Single)
+        TangenNm.Width = P_TangenWidth
         If Not Dotoku Is Nothing Then
             Dotoku.Visible = False
             TangenNm.Left = Dotoku.Left
