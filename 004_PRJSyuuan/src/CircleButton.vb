@@ -14,8 +14,11 @@ Public Class CircleButton
 
     Protected Overrides Sub OnSizeChanged(ByVal e As System.EventArgs)
         MyBase.OnSizeChanged(e)
-        Dim circle As System.Drawing.Drawing2D.GraphicsPath = New System.Drawing.Drawing2D.GraphicsPath()
-        circle.AddEllipse(Me.ClientRectangle)
-        Me.Region = New System.Drawing.Region(circle)
+        Dim oldRegion As System.Drawing.Region = Me.Region
+        Using circle As System.Drawing.Drawing2D.GraphicsPath = New System.Drawing.Drawing2D.GraphicsPath()
+            circle.AddEllipse(Me.ClientRectangle)
+            Me.Region = New System.Drawing.Region(circle)
+        End Using
+        If oldRegion IsNot Nothing Then oldRegion.Dispose()
     End Sub
 End Class
