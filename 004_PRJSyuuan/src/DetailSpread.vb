@@ -638,8 +638,10 @@ Public Class DetailSpread
         ' Any text typed in the unit cell becomes a hand-typed unit ("MI"). An empty cell clears
         ' the unit, and empties and locks the goal.
         MDL.TangenNm = Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, 2).Text
+        MDL.Comment = Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, 3).Text
         If String.IsNullOrEmpty(MDL.TangenNm) Then
             MDL.TangenCd = String.Empty
+            MDL.Comment = String.Empty
             Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, 3).Text = String.Empty
             Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, 3).Locked = True
         Else
@@ -648,6 +650,9 @@ Public Class DetailSpread
         End If
 
         Call PaintModule(Me.ActiveSheet.ActiveRowIndex, MDL)
+        If String.IsNullOrEmpty(MDL.TangenNm) Then
+            Me.LockCellEx(Me.ActiveSheet.ActiveRowIndex, 3, True)
+        End If
     End Sub
 
     Protected Overrides Sub AcceptsArrowKeys(ByVal ge As FarPoint.Win.Spread.CellType.GeneralEditor)
@@ -954,6 +959,7 @@ Public Class DetailSpread
                 MDL.TangenCd = String.Empty
                 MDL.Kaisuu = 0
                 Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, 3).Text = String.Empty
+                MDL.Comment = String.Empty
             End If
         Else
             ' Picking the same unit and split again keeps Kaisuu; only the goal is replaced.
@@ -1071,6 +1077,8 @@ Public Class DetailSpread
                 Me.AddEmptyRow()
             End If
             Call Me.CalculateMinutes()
+        ElseIf Me.P_SUBJECT.SubjectCd = 99 AndAlso Me.P_SYUUAN.Count = 0 Then
+            Me.AddEmptyRow()
         End If
 
         Call Me.PaintTangenName()
