@@ -657,9 +657,9 @@ Public Class ExcelOkinawa
                 ' goal and items in turn.
                 kmkname = SYU.Modules.SenkaClassName(P_CL)
                 For Each M As ComClass.JD_MODULE In SYU.Modules
-                    subKamoku = clsUtil.科目連番変換(MDL.SubjectCd, MDL.SubjectSeqNo, 1)
-                    MDS = P_TCN.L_TC_KYOUKASHO_TANGEN.FindData(MDL.TangenCd, MDL.BunkatuNo, subKamoku)
-                    If String.IsNullOrEmpty(MDL.TangenCd) = False Then
+                    subKamoku = clsUtil.科目連番変換(M.SubjectCd, M.SubjectSeqNo, 1)
+                    MDS = P_TCN.L_TC_KYOUKASHO_TANGEN.FindData(M.TangenCd, M.BunkatuNo, subKamoku)
+                    If String.IsNullOrEmpty(M.TangenCd) = False Then
                         If String.IsNullOrEmpty(kmkname) = False Then kmkname = kmkname & vbNewLine
                         kmkname = kmkname + SyuuanSpread.GetTangenName(P_TCN, M)
                     End If
