@@ -351,7 +351,7 @@ Public Class ExcelSyuuan
 
             For t As Integer = 時数表位置 To 時数表位置 + 7
 
-                .Cell(clsUtil.ExlR1C1ToA1(t, 1)).RowHeight = .Cell(clsUtil.ExlR1C1ToA1(t, 1)).RowHeight * 2 / 3
+                .Cell(clsUtil.ExlR1C1ToA1(t, 1)).RowHeight = .Cell(clsUtil.ExlR1C1ToA1(t, 1)).RowHeight / 3
 
             Next
 
@@ -1383,7 +1383,7 @@ Public Class ExcelSyuuan
                 .Cell(clsUtil.ExlR1C1ToA1(科目行位置, コマ名位置)).Value = "【年間】"
             End If
 
-            If P_TCN.L_TC_PLANS.LIST(0).Jisu = enmJisuuSindan.Nenkan_Gakki_Gestu_Week Then
+            If P_TCN.L_TC_PLANS.LIST.Count > 0 AndAlso P_TCN.L_TC_PLANS.LIST(0).Jisu = enmJisuuSindan.Nenkan_Gakki_Gestu_Week Then
                 ' WeekF and WeekT are yyyyMMdd, so characters 4-5 are the month. A week
                 ' spanning months 04 and 05 prints "4月" above 累計, because CInt drops the
                 ' leading zero.
