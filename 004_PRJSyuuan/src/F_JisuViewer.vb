@@ -548,7 +548,7 @@ Public Class F_JisuViewer
                     End If
 
 
-                    If Not (blnKeiHyouJi = 1) Then
+                    If Not blnKeiHyouJi Then
 
                         dicTotalSuu(0) = dicTotalSuu(0) + LstJsu.Default1
 
