@@ -45,8 +45,8 @@ Public Partial Class F_ReadWeekPlan
 
         End If
 
-        ' Throws if no timetable was listed, so at least one entry must exist.
-        Me.cmbJikanwari.SelectedIndex = 0
+        ' The first entry is selected only when at least one timetable was listed.
+        If Me.cmbJikanwari.Items.Count > 0 Then Me.cmbJikanwari.SelectedIndex = 0
 
     End Sub
 

@@ -48,7 +48,7 @@ Partial Public Class F_Syuuan
     ''' <summary>時間割の読込: 時間割の一つを、表示中の週の今の予定/実施に読み込む。</summary>
     Private Sub btnJikanwariSet_Click(sender As Object, e As EventArgs) Handles btnJikanwariSet.Click
         Me.Validate()
-        ' F_ReadWeekPlan は時間割が一つも無いと開けない
+        ' 時間割が一つも無ければ読み込むものが無い
         If C_CL.L_JD_JIKANWARI_NAME.Count = 0 Then
             ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.対象がありません, "時間割")
             Return
