@@ -9,10 +9,13 @@ Public Class F_SetteiOpen
         '全校の処理期間の完了フラグを確認
         'DBオープン
         ComDB.DBGlobal.G_DB.Connect()
-        L_TC_PERIOD = New ComTeacher.LIST_TC_PERIOD(ComDB.DBGlobal.G_DB, "ZENKO")
-        L_JD_SYUUAN_OPEN = New ComClass.LIST_JD_SYUUAN_OPEN(ComDB.DBGlobal.G_DB)
-        'DBクローズ
-        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Try
+            L_TC_PERIOD = New ComTeacher.LIST_TC_PERIOD(ComDB.DBGlobal.G_DB, "ZENKO")
+            L_JD_SYUUAN_OPEN = New ComClass.LIST_JD_SYUUAN_OPEN(ComDB.DBGlobal.G_DB)
+        Finally
+            'DBクローズ
+            ComDB.DBGlobal.G_DB.DisConnect(True)
+        End Try
         sprOpen.P_JD_SYUUAN_OPEN = L_JD_SYUUAN_OPEN
         sprOpen.Initialize()
         ' An empty period list counts as not complete; the error shows and the form closes.
