@@ -218,12 +218,15 @@ Public Class EditorTests
         End Using
     End Sub
 
-    ''' <summary>A 管理職 opens the all-school view: any class's plan, read-only, not saved.</summary>
+    ''' <summary>A 管理職 opens the all-school view: any class's plan, with its teacher's rows, read-only, not saved.</summary>
     <Fact>
     Public Sub ManagerSeesAnyClassReadOnly()
         Using db As New TestDb
             db.Exec("INSERT INTO D_SYUUAN (TeacherId, Nendo, ClassId, JidoId, YmdDate, Time, YojitsuKbn, ModuleNo, SubjectCd, SubjectSeqNo, Comment) VALUES ('T002', 2026, 'C0201', '', '20260511', 1, 0, 0, 1, 1, '二年の国語')")
+            db.Exec("UPDATE M_PLANS SET GyoujiNm = '学年行事', AsaKatudouFlg = 0 WHERE TeacherId = 'T001'")
             Run(db, Sub(f)
+                        ' the rows as the shown class's teacher set them, not the 管理職's own
+                        Assert.Equal("学年行事 False", Text(f, "lblEvent") & " " & Ui.Find(Of Control)(f, "txtGetuM").Visible)
                         Dim cls = Ui.Find(Of ComboBox)(f, "cmbClass")
                         Assert.Equal("週案【クラス別】 1年1組 2年1組", f.Text & " " & String.Join(" ", cls.Items.Cast(Of Object)))
                         cls.SelectedIndex = 1

@@ -227,6 +227,7 @@ Partial Public Class F_Syuuan
         Try
             G_TC = New ComTeacher.TC(G_DB, G_SY, G_TeacherId)
             C_TCN = New ComTeacher.TCN(Me.MenuNo, G_DB, G_SY, G_TC, G_TeacherId, G_Nen, False, True)
+            C_TC_PLANS = C_TCN.L_TC_PLANS
             _LoadFlg = True
             Dim wk As Object = cmbWeek.SelectedValue
             subSetComboBox()

@@ -300,6 +300,8 @@ Partial Public Class F_Syuuan
                     G_TC = New ComTeacher.TC(G_DB, G_SY, G_TeacherId)
                     'C_TCNの初期化
                     C_TCN = New TCN(Me.MenuNo, G_DB, G_SY, G_TC, G_TeacherId, G_Nen, False, True)
+                    '教師行事
+                    C_TC_PLANS = C_TCN.L_TC_PLANS
                 End If
 
                 Dim bGjflg As Boolean
