@@ -468,6 +468,7 @@ Partial Public Class F_SyuuanPrint2021
         rdbHun1.TabStop = True
         rdbHun1.Text = "分単位（〇分）"
         rdbHun1.UseVisualStyleBackColor = True
+        rdbHun1.オンの値 = 1
         rdbHun1.値連携１ = Me.rdbHun2
         rdbHun1.値連携２ = Me.rdbHun3
         rdbHun1.格納場所 = "時数単位"
