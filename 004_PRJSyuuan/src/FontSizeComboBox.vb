@@ -96,6 +96,8 @@ Public Class FontSizeComboBox
     End Sub
 
     Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+        MyBase.OnSelectedIndexChanged(e)
+
         ' LoadFlag is raised by a linked box while it pushes its index in, so the change is not
         ' passed on again and linked boxes cannot bounce changes back and forth.
         If LoadFlag Then Exit Sub
