@@ -80,12 +80,17 @@ Public Class HimaTab
                 Dim pnt As Point = New Point(X + 4, 4)
                 Dim rp As New Rectangle(pnt, New Size(ItemSize.Width - 12, ItemSize.Height))
                 Dim ooo As String = page.Text.Replace("{CR}", vbCrLf)
-                e.Graphics.DrawString(ooo, page.Font, New SolidBrush(page.ForeColor), rp, sf)
+                Using foreBrush As New SolidBrush(page.ForeColor)
+                    e.Graphics.DrawString(ooo, page.Font, foreBrush, rp, sf)
+                End Using
             End If
             ' Tab positions come from ItemSize alone, starting at 0, so the third tab starts at 2
             ' × ItemSize.Width.
             X += ItemSize.Width
         Next
+        sf.Dispose()
+        rectLine.Dispose()
+        rectLine3.Dispose()
     End Sub
 
     <System.ComponentModel.DefaultValue(GetType(タイトルカラー), "オレンジ")>
@@ -148,6 +153,8 @@ Public Class HimaTab
         e.Graphics.FillRectangle(backb, e.Bounds)
 
         e.Graphics.DrawString(txt, e.Font, foreb, e.Bounds, sf)
+        sf.Dispose()
+        backb.Dispose()
 
     End Sub
     
