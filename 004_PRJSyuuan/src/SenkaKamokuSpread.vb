@@ -311,6 +311,9 @@ Public Class SenkaKamokuSpread
                 If dat.SubjectCd.ToString() = InputCharTypeExtend.ToID(clsCst.教科コード.特活教科コード) Then
                     ' For grades below 5, the 特活 code is replaced by SY_KAMOKU entry 14.
                     If prmNen < 5 Then
+                        If lstData2.Contains("14") Then
+                            Continue For
+                        End If
                         Dim kamoku As ComSys.SY_KAMOKU = ComDB.DBGlobal.G_SY.L_SY_KAMOKU.FindData(14)
                         lstDisp2.Add(kamoku.SubjectNm)
                         ' The Integer is turned into the string "14", so ItemData stays a list of
@@ -375,6 +378,8 @@ Public Class SenkaKamokuSpread
         Dim DAT As JD_MSUBJECT = DirectCast(Me.ActiveSheet.Rows(Me.ActiveSheet.ActiveRowIndex).Tag, JD_MSUBJECT)
         If DAT Is Nothing Then
             DAT = New JD_MSUBJECT
+            DAT.TeacherId = G_TeacherId
+            DAT.Nendo = G_Nendo
         End If
         DAT.SubjectNm = Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, 3).Text
 
@@ -442,6 +447,8 @@ Public Class SenkaKamokuSpread
 
         If DAT Is Nothing Then
             DAT = New JD_MSUBJECT
+            DAT.TeacherId = G_TeacherId
+            DAT.Nendo = G_Nendo
             Me.ActiveSheet.Rows(intRow).Tag = DAT
         End If
 
@@ -499,7 +506,9 @@ Public Class SenkaKamokuSpread
         ' A ticked subtotal row is always saved with grade -1, an empty class and subject code 99,
         ' whatever its cells show.
         If CBool(Me.ActiveSheet.Cells(intRow, 4).Value) Then
-            MSB.SubjectSeqNo = 0
+            If MSB.KeiHyojiFlg <> 1 Then
+                MSB.SubjectSeqNo = 0
+            End If
             MSB.Nen = -1
             MSB.SenkaNen = -1
             MSB.Kumi = String.Empty
