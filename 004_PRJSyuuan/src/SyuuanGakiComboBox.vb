@@ -36,9 +36,15 @@ Public Class SyuuanGakiComboBox
             R.NmGakiOmit2 = "年間"
             Me.Items.Add(R)
         End If
-        ' Selects by position, so it matches G_Gaki only while terms sit in order 1, 2, and so on.
-        ' G_Gaki 0 leaves nothing selected, and a value past the end throws.
-        Me.SelectedIndex = G_Gaki - 1
+        ' Selects the item whose Gaki matches G_Gaki; when none matches, nothing is selected.
+        Dim idx As Integer = -1
+        For i As Integer = 0 To Me.Items.Count - 1
+            If DirectCast(Me.Items(i), ComSys.SY_GAKI).Gaki = G_Gaki Then
+                idx = i
+                Exit For
+            End If
+        Next
+        Me.SelectedIndex = idx
 
     End Sub
 
