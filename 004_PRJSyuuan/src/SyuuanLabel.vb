@@ -15,5 +15,6 @@ Public Class SyuuanLabel
         ' Subtracting 1 keeps the right and bottom edges inside the client area, so the whole
         ' frame shows.
         g.DrawRectangle(p, New Rectangle(0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1))
+        p.Dispose()
     End Sub
 End Class
