@@ -338,7 +338,7 @@ Partial Public Class SyuuanMainSpread
         Dim SaveInfo As JD_SYUUAN_SAVE = P_CL.L_JD_SYUUAN_SAVE.FindData(Me.ActiveSheet.Cells(0, GetWeekLeftCol(True, 1)).Tag.ToString)
 
         ' すでに付けてある場合は何もしない
-        If SaveInfo.LoadFlg = 0 Then
+        If SaveInfo.LoadFlg <> 0 Then
             Return
         End If
 
@@ -467,7 +467,7 @@ Partial Public Class SyuuanMainSpread
                 ' On No, totals are recounted and the paste is rerun with the update flag forced
                 ' on. S02 becomes "0", so later pastes start with blnUpdateFlag True.
                 If clsMsg.ShowMessage(Me.FindForm, clsMsg.メッセージID.Q0556台帳貼付け更新条件来期以降无) = Windows.Forms.DialogResult.No Then
-                    TangeMeateWeek.SyuukeiTangen(P_TCN, P_CL, _YJ, GetDate(1), strDay, RowInfo.Time, False)
+                    TangeMeateWeek.SyuukeiTangen(P_TCN, P_CL, _YJ, GetDate(1), strDay, intTime, False)
                     If blnMeateNeedSaveFlag Then
                         TangeMeateWeek.SetSyuukeiData(P_TCN, SYU)
                     End If
@@ -754,7 +754,7 @@ Partial Public Class SyuuanMainSpread
                         ' 貼り付けない場合
 
                         ' 実績情報が無ければ新規作成
-                        If SYU Is Nothing = True Then
+                        If String.IsNullOrEmpty(SYU.datDate) = True Then
                             SYU = CreateSyuuanInfo(intRow, intWeek, RowInfo.Time)
 
                             Dim JD_MOD As JD_MODULE = New JD_MODULE
