@@ -331,7 +331,7 @@ Partial Public Class SyuuanMainSpread
                 JD_SYUUAN.Modules.Add(JD_MODULE)
             End If
             ' Picking the subject already set leaves goal and comment untouched.
-            If JD_SYUUAN.Modules(0).SubjectSeqNo = JD_MSUBJECT.SubjectSeqNo Then Exit Sub
+            If JD_SYUUAN.Modules(0).SubjectCd = JD_MSUBJECT.SubjectCd AndAlso JD_SYUUAN.Modules(0).SubjectSeqNo = clsUtil.科目連番変換(JD_MSUBJECT.SubjectCd, JD_MSUBJECT.SubjectSeqNo, JD_MSUBJECT.BaseFlg) Then Exit Sub
             If JD_SYUUAN.Modules(0).SubjectCd <> 0 AndAlso Not String.IsNullOrEmpty(JD_SYUUAN.Modules(0).TangenCd) Then
                 TangenTextDpMode = New TangenMeateCondition
                 TangenTextDpMode.Add(JD_SYUUAN.Modules(0).SubjectCd, JD_SYUUAN.Modules(0).SubjectSeqNo)
