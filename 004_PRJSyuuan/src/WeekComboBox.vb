@@ -76,6 +76,7 @@ Public Class WeekComboBox
             Return DirectCast(Me.Items(Me.SelectedIndex), TC_PERIOD_WEEK)
         End Get
         Set(value As TC_PERIOD_WEEK)
+            If value Is Nothing Then Exit Property
             For index = 0 To Me.Items.Count - 1
                 Dim Wc As TC_PERIOD_WEEK = DirectCast(Me.Items(index), TC_PERIOD_WEEK)
                 ' Matches by Week number, not by reference, and with no match the selection stays
@@ -156,10 +157,11 @@ Public Class WeekComboBox
         If Not 値連携 Is Nothing Then
             ' The linked box is set by index, so both lists must hold the same weeks in the same
             ' order.
-            If 値連携.Items.Count = 0 Then Exit Sub
-            値連携.LoadFlag = True
-            値連携.SelectedIndex = Me.SelectedIndex
-            値連携.LoadFlag = False
+            If 値連携.Items.Count <> 0 Then
+                値連携.LoadFlag = True
+                値連携.SelectedIndex = Me.SelectedIndex
+                値連携.LoadFlag = False
+            End If
         End If
 
         MyBase.OnSelectedIndexChanged(e)
