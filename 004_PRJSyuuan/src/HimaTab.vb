@@ -68,10 +68,10 @@ Public Class HimaTab
                 Dim pnt As Point = New Point(X + 4, 4)
                 Dim rp As New Rectangle(pnt, New Size(ItemSize.Width - 12, ItemSize.Height))
                 ' "{CR}" in a page's Text marks a line break in its caption.
-                Dim ooo As String = page.Text.Replace("{CR}", vbCrLf)
+                Dim caption As String = page.Text.Replace("{CR}", vbCrLf)
                 ' The selected caption is drawn in the theme colour on the light panel; other
                 ' captions use the page's ForeColor.
-                e.Graphics.DrawString(ooo, page.Font, rectLine, rp, sf)
+                e.Graphics.DrawString(caption, page.Font, rectLine, rp, sf)
 
             Else
                 Dim r_ As New Rectangle(X, 0, ItemSize.Width - 4, ItemSize.Height)
@@ -79,9 +79,9 @@ Public Class HimaTab
 
                 Dim pnt As Point = New Point(X + 4, 4)
                 Dim rp As New Rectangle(pnt, New Size(ItemSize.Width - 12, ItemSize.Height))
-                Dim ooo As String = page.Text.Replace("{CR}", vbCrLf)
+                Dim caption As String = page.Text.Replace("{CR}", vbCrLf)
                 Using foreBrush As New SolidBrush(page.ForeColor)
-                    e.Graphics.DrawString(ooo, page.Font, foreBrush, rp, sf)
+                    e.Graphics.DrawString(caption, page.Font, foreBrush, rp, sf)
                 End Using
             End If
             ' Tab positions come from ItemSize alone, starting at 0, so the third tab starts at 2
