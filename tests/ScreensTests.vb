@@ -130,6 +130,7 @@ Public Class ScreensTests
     Public Sub JisuViewerPreviewsTheHoursAndExportsThemToExcel()
         Using db As New TestDb
             Dim cl = Subjects(db)
+            cl.L_JD_MSUBJECT.LIST(1).KeiHyojiFlg = 1 ' 算数 as a 計 row: its standard hours stay out of the 総時数
             ComShare.GL.G_Nen = 1
             Dim path As String = IO.Path.ChangeExtension(db.Path, ".xlsx")
             ' the hours grids of 標準時数の設定: 国語 with 10 hours in the first term and in April, 算数 with 5
@@ -166,7 +167,9 @@ Public Class ScreensTests
                     Dim ws = p.Workbook.Worksheets(1)
                     Assert.Equal("1年1組 / 国語 10 10 / 算数 5 5", String.Join(" / ", {"E1", "B3 D3 G3", "B4 D4 G4"}.Select(Function(a) String.Join(" ", a.Split(" "c).Select(Function(c) ws.Cells(c).Text)))))
                     ' 初期値: 固定マスタの 1年 国語 306 時間
-                    Assert.Equal("国語 306", p.Workbook.Worksheets(2).Cells("B3").Text & " " & p.Workbook.Worksheets(2).Cells("R3").Text)
+                    Dim dft = p.Workbook.Worksheets(2)
+                    Dim total = dft.Cells("B3:B60").First(Function(c) c.Text = "総時数").Start.Row
+                    Assert.Equal("国語 306 総時数 408", String.Join(" ", dft.Cells("B3").Text, dft.Cells("R3").Text, dft.Cells(total, 2).Text, dft.Cells(total, 18).Text))
                 End Using
             Finally
                 IO.File.Delete(path)
