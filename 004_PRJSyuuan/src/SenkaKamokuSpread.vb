@@ -375,12 +375,7 @@ Public Class SenkaKamokuSpread
     Private Sub Me_CustomCellCheckedChanged(sender As Object, e As System.EventArgs) Handles Me.CustomCellCheckedChanged
 
         ' An empty row gets a new object here, so ticking it still stores an object in the Tag.
-        Dim DAT As JD_MSUBJECT = DirectCast(Me.ActiveSheet.Rows(Me.ActiveSheet.ActiveRowIndex).Tag, JD_MSUBJECT)
-        If DAT Is Nothing Then
-            DAT = New JD_MSUBJECT
-            DAT.TeacherId = G_TeacherId
-            DAT.Nendo = G_Nendo
-        End If
+        Dim DAT As JD_MSUBJECT = GetClass(Me.ActiveSheet.ActiveRowIndex)
         DAT.SubjectNm = Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, 3).Text
 
         If CBool(Me.ActiveSheet.Cells(Me.ActiveSheet.ActiveRowIndex, 4).Value) Then
