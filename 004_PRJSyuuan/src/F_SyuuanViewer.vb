@@ -276,6 +276,13 @@ Public Class F_SyuuanViewer
 
             End Try
 
+            ' KagetuKeikaku and ChousaKeikaku build no report here, so the form closes as on a
+            ' report error.
+            If r1 Is Nothing Then
+                Me.Close()
+                Exit Sub
+            End If
+
             If m_intReportKbn = ReportKbn.Syuuan AndAlso m_intPrintNum = PrintNum.Two Then
                 r1 = r3
 
